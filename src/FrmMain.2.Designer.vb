@@ -1,0 +1,53 @@
+Partial Class FrmMain
+    Inherits C1.Win.C1Ribbon.C1RibbonForm
+
+    Friend WithEvents C1MainMenu1 As C1.Win.C1Command.C1MainMenu
+    Friend WithEvents C1CommandHolder1 As C1.Win.C1Command.C1CommandHolder
+    Friend WithEvents C1CommandLink1 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 文件 As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents C1CommandLink3 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 打开账套 As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink7 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 退出 As C1.Win.C1Command.C1Command
+    Friend WithEvents 帮助 As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents C1CommandLink12 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink11 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 帮助手册 As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink13 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 萨博软件网站 As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink14 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 显示产品编号 As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink15 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 激活加密狗 As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink16 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 关于萨博财务通 As C1.Win.C1Command.C1Command
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents Link2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents C1Command1 As C1.Win.C1Command.C1Command
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents BackPanel As System.Windows.Forms.Panel
+    Friend WithEvents 网络设置 As C1.Win.C1Command.C1Command
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents 凭证管理 As System.Windows.Forms.Label
+    Friend WithEvents 财务处理 As C1.Win.C1Command.C1TopicBar
+    Friend WithEvents 凭证录入 As System.Windows.Forms.Label
+    Friend WithEvents 期末结账 As System.Windows.Forms.Label
+    Friend WithEvents 凭证过账 As System.Windows.Forms.Label
+    Friend WithEvents 结转损益 As System.Windows.Forms.Label
+    Friend WithEvents 自动转账 As System.Windows.Forms.Label
+    Friend WithEvents MainPanel As System.Windows.Forms.Panel
+    Friend WithEvents LeftPanel As System.Windows.Forms.Panel
+    Friend WithEvents MySelItem As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents TopPanel As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents 工作量管理 As System.Windows.Forms.Label
+    Friend WithEvents 计提折旧 As System.Windows.Forms.Label
+    Friend WithEvents 固定资产变动 As System.Windows.Forms.Label
+    Friend WithEvents 固定资产 As C1.Win.C1Command.C1TopicBar
+    Friend WithEvents 固定资产增加 As System.Windows.Forms.Label
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents 出纳管理 As C1.Win.C1Command.C1TopicBar
+    Friend WithEvents 出纳结账 As System.Windows.Forms.Label
+    Friend WithEvents 银行对账 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,14 @@
+Public Class Frm固定资产_变动情况表
+
+    ''' <summary>
+    ''' Defaults to the first day of the current period and the first grouping.
+    ''' </summary>
+    Private Sub Frm固定资产变动情况表_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.TextChanged
+        Try
+            期间.Value = DateSerial(CDate(FrmMdi.当前期间.Text).Year, CDate(FrmMdi.当前期间.Text).Month, 1)
+            汇总项目.SelectedIndex = 0
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,53 @@
+Partial Class Frm财务处理_记账凭证
+    Inherits C1.Win.C1Ribbon.C1RibbonForm
+
+    Friend WithEvents C1FlexGrid1 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents 科目 As C1.Win.C1Command.C1Command
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents 保存 As C1.Win.C1Command.C1Command
+    Friend WithEvents 取消 As C1.Win.C1Command.C1Command
+    Friend WithEvents 审核 As C1.Win.C1Command.C1Command
+    Friend WithEvents 打印 As C1.Win.C1Command.C1Command
+    Friend WithEvents 预览 As C1.Win.C1Command.C1Command
+    Friend WithEvents 插入分录 As C1.Win.C1Command.C1Command
+    Friend WithEvents 删除分录 As C1.Win.C1Command.C1Command
+    Friend WithEvents 复制分录 As C1.Win.C1Command.C1Command
+    Friend WithEvents 粘贴分录 As C1.Win.C1Command.C1Command
+    Friend WithEvents 第一张凭证 As C1.Win.C1Command.C1Command
+    Friend WithEvents 上一张凭证 As C1.Win.C1Command.C1Command
+    Friend WithEvents 下一张凭证 As C1.Win.C1Command.C1Command
+    Friend WithEvents 最后一张凭证 As C1.Win.C1Command.C1Command
+    Friend WithEvents 自动找平 As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink3 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink4 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink5 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink6 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink7 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink9 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink10 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 借贷方切换 As C1.Win.C1Command.C1Command
+    Friend WithEvents 辅助项目 As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink12 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink13 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink18 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 套打设置 As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink14 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink16 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink19 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 关闭 As C1.Win.C1Command.C1Command
+    Friend WithEvents 会计科目 As C1.Win.C1Input.C1DropDownControl
+    Friend WithEvents 摘要 As C1.Win.C1Input.C1TextBox
+    Friend WithEvents 编辑 As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents C1CommandLink21 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink22 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink23 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink25 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink26 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink20 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink31 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink33 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 查看 As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents C1CommandLink34 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink35 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink36 As C1.Win.C1Command.C1CommandLink
+End Class

@@ -1,0 +1,67 @@
+Partial Class Frm固定资产_固定资产卡片
+    Inherits C1.Win.C1Ribbon.C1RibbonForm
+
+    Friend WithEvents C1CommandHolder1 As C1.Win.C1Command.C1CommandHolder
+    Friend WithEvents 文件 As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents C1CommandLink2 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 保存 As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink12 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 取消 As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink13 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 审核 As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink14 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 打印 As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink16 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 预览 As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink19 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 关闭 As C1.Win.C1Command.C1Command
+    Friend WithEvents 第一张卡片 As C1.Win.C1Command.C1Command
+    Friend WithEvents 上一张卡片 As C1.Win.C1Command.C1Command
+    Friend WithEvents 下一张卡片 As C1.Win.C1Command.C1Command
+    Friend WithEvents 最后一张卡片 As C1.Win.C1Command.C1Command
+    Friend WithEvents 查看 As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents C1CommandLink34 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink35 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink36 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink37 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 工具 As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents C1CommandLink41 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents 计算器 As C1.Win.C1Command.C1Command
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents C1CommandDock1 As C1.Win.C1Command.C1CommandDock
+    Friend WithEvents C1ToolBar1 As C1.Win.C1Command.C1ToolBar
+    Friend WithEvents C1CommandLink8 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink15 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink28 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink3 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink4 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink27 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink6 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink7 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink29 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1MainMenu1 As C1.Win.C1Command.C1MainMenu
+    Friend WithEvents C1CommandLink1 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink33 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink40 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents Lblname As System.Windows.Forms.Label
+    Friend WithEvents 制单人 As System.Windows.Forms.Label
+    Friend WithEvents 审核人 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents 资产编码 As C1.Win.C1Input.C1TextBox
+    Friend WithEvents 资产名称 As C1.Win.C1Input.C1TextBox
+    Friend WithEvents 变动日期 As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents 资产类别 As C1.Win.C1Input.C1DropDownControl
+    Friend WithEvents 变动方式 As C1.Win.C1Input.C1DropDownControl
+    Friend WithEvents 经济用途 As C1.Win.C1Input.C1DropDownControl
+    Friend WithEvents 计量单位 As C1.Win.C1Input.C1DropDownControl
+    Friend WithEvents 数量 As C1.Win.C1Input.C1NumericEdit
+    Friend WithEvents 存放地点 As C1.Win.C1Input.C1DropDownControl
+    Friend WithEvents 原值 As C1.Win.C1Input.C1TextBox
+    Friend WithEvents 开始使用日期 As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents 期初已使用期间数 As C1.Win.C1Input.C1NumericEdit
+    Friend WithEvents 预计使用期数 As C1.Win.C1Input.C1NumericEdit
+    Friend WithEvents 预计净残值 As C1.Win.C1Input.C1TextBox
+    Friend WithEvents 期初累计折旧 As C1.Win.C1Input.C1TextBox
+
+End Class

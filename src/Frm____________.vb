@@ -1,0 +1,18 @@
+Public Class Frm固定资产_折旧费用分配表
+
+    ''' <summary>
+    ''' Any Text change resets both months to day 1 of the current period, and the grouping to its
+    ''' first item.
+    ''' </summary>
+    Private Sub Frm折旧费用分配表_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.TextChanged
+        Try
+
+            起始期间.Value = DateSerial(CDate(FrmMdi.当前期间.Text).Year, CDate(FrmMdi.当前期间.Text).Month, 1)
+            截止期间.Value = DateSerial(CDate(FrmMdi.当前期间.Text).Year, CDate(FrmMdi.当前期间.Text).Month, 1)
+            汇总项目.SelectedIndex = 0
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+End Class
