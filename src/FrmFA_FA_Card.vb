@@ -30,7 +30,9 @@ Partial Public Class Frm固定资产_固定资产卡片
                     累计折旧科目.Value = Myreader.Item("累计折旧科目")
                     累计折旧科目.Text = Myreader.Item("累计折旧科目全称")
                     折旧方法.Text = Myreader.Item("折旧方法")
-                    If Myreader.Item("卡片编码前缀") <> "" Then
+                    If Not 资产编码.Enabled Then
+                        ' 变动 keeps the asset's code.
+                    ElseIf Myreader.Item("卡片编码前缀") <> "" Then
                         ' No code with this prefix exists yet, so numbering starts at 1, padded to
                         ' 卡片编码位数 characters. For example, prefix "FA" and 6 digits give "FA" +
                         ' "000" + "1" = "FA0001".
@@ -148,23 +150,21 @@ Partial Public Class Frm固定资产_固定资产卡片
                     ' column list exactly. 备注 is a literal, which leaves 28 placeholders for 28
                     ' values.
                     Cmd = New OleDbCommand("INSERT INTO 固定资产(会计期间,备注,资产编码,资产名称,变动日期,资产类别,变动方式,经济用途,计量单位,数量,存放地点,原值,期初累计折旧,累计折旧,预计净残值,预计使用期数,期初已使用期间数,已使用期间数,开始使用日期,固定资产科目,累计折旧科目,折旧方法,工作量单位,减值准备,折旧费用科目,使用部门,使用状态,制单人,审核人) VALUES (?,'新增',?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", FrmLogin.SystemCon)
-                    ' 会计期间 is the change date formatted as year, dot, two-digit month. 期初累计折旧 is
-                    ' passed twice, so the current accumulated depreciation starts at the opening
-                    ' amount.
-                    For Each 参数值 As Object In New Object() {Format(CDate(变动日期.Value), "yyyy.MM"), 资产编码.Text, 资产名称.Text, 变动日期.Text, 资产类别.Text, 变动方式.Text, 经济用途.Text, 计量单位.Text, 数量.Text, 存放地点.Text, 原值.Text, 期初累计折旧.Text, 期初累计折旧.Text, 预计净残值.Text, 预计使用期数.Text, 期初已使用期间数.Text, 已使用期间数.Text, 开始使用日期.Text, 固定资产科目.Value.ToString, 累计折旧科目.Value.ToString, 折旧方法.Text, 工作量单位.Text, 减值准备.Text, 折旧费用科目.Value.ToString, 使用部门.Value.ToString, 使用状态.Text, 制单人.Text, 审核人.Text}
+                    ' 会计期间 is the change date formatted as year, dot, two-digit month. 期初累计折旧 and
+                    ' 期初已使用期间数 are passed twice, so the current figures start at the opening ones.
+                    For Each 参数值 As Object In New Object() {Format(CDate(变动日期.Value), "yyyy.MM"), 资产编码.Text, 资产名称.Text, 变动日期.Text, 资产类别.Text, 变动方式.Text, 经济用途.Text, 计量单位.Text, 数量.Text, 存放地点.Text, 原值.Text, 期初累计折旧.Text, 期初累计折旧.Text, 预计净残值.Text, 预计使用期数.Text, 期初已使用期间数.Text, 期初已使用期间数.Text, 开始使用日期.Text, 固定资产科目.Value.ToString, 累计折旧科目.Value.ToString, 折旧方法.Text, 工作量单位.Text, 减值准备.Text, 折旧费用科目.Value.ToString, 使用部门.Value.ToString, 使用状态.Text, 制单人.Text, 审核人.Text}
                         Cmd.Parameters.AddWithValue("?", 参数值)
                     Next
                     Cmd.ExecuteNonQuery()
                 Case "复制"
-                    Cmd = New OleDbCommand("SELECT 资产编码 FROM 固定资产 WHERE 资产编码=? AND ID=?", FrmLogin.SystemCon)
+                    Cmd = New OleDbCommand("SELECT 资产编码 FROM 固定资产 WHERE 资产编码=?", FrmLogin.SystemCon)
                     Cmd.Parameters.AddWithValue("?", 资产编码.Text)
-                    Cmd.Parameters.AddWithValue("?", ID)
                     If Not IsNothing(Cmd.ExecuteScalar()) Then
                         MsgBox("资产编码已存在，请重设！", MsgBoxStyle.Exclamation)
                         Exit Sub
                     Else
                         Cmd = New OleDbCommand("INSERT INTO 固定资产(会计期间,备注,资产编码,资产名称,变动日期,资产类别,变动方式,经济用途,计量单位,数量,存放地点,原值,期初累计折旧,累计折旧,预计净残值,预计使用期数,期初已使用期间数,已使用期间数,开始使用日期,固定资产科目,累计折旧科目,折旧方法,工作量单位,减值准备,折旧费用科目,使用部门,使用状态,制单人,审核人) VALUES (?,'新增',?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", FrmLogin.SystemCon)
-                        For Each 参数值 As Object In New Object() {Format(CDate(变动日期.Value), "yyyy.MM"), 资产编码.Text, 资产名称.Text, 变动日期.Text, 资产类别.Text, 变动方式.Text, 经济用途.Text, 计量单位.Text, 数量.Text, 存放地点.Text, 原值.Text, 期初累计折旧.Text, 期初累计折旧.Text, 预计净残值.Text, 预计使用期数.Text, 期初已使用期间数.Text, 已使用期间数.Text, 开始使用日期.Text, 固定资产科目.Value.ToString, 累计折旧科目.Value.ToString, 折旧方法.Text, 工作量单位.Text, 减值准备.Text, 折旧费用科目.Value.ToString, 使用部门.Value.ToString, 使用状态.Text, 制单人.Text, 审核人.Text}
+                        For Each 参数值 As Object In New Object() {Format(CDate(变动日期.Value), "yyyy.MM"), 资产编码.Text, 资产名称.Text, 变动日期.Text, 资产类别.Text, 变动方式.Text, 经济用途.Text, 计量单位.Text, 数量.Text, 存放地点.Text, 原值.Text, 期初累计折旧.Text, 期初累计折旧.Text, 预计净残值.Text, 预计使用期数.Text, 期初已使用期间数.Text, 期初已使用期间数.Text, 开始使用日期.Text, 固定资产科目.Value.ToString, 累计折旧科目.Value.ToString, 折旧方法.Text, 工作量单位.Text, 减值准备.Text, 折旧费用科目.Value.ToString, 使用部门.Value.ToString, 使用状态.Text, 制单人.Text, 审核人.Text}
                             Cmd.Parameters.AddWithValue("?", 参数值)
                         Next
                         Cmd.ExecuteNonQuery()
@@ -174,15 +174,16 @@ Partial Public Class Frm固定资产_固定资产卡片
                     ' as control values and dates as CDate(...).Date, not as the raw text used by
                     ' the inserts.
                     Cmd = New OleDbCommand("UPDATE 固定资产 SET 会计期间=?,资产编码=?,资产名称=?,变动日期=?,资产类别=?,变动方式=?,经济用途=?,计量单位=?,数量=?,存放地点=?,原值=?,期初累计折旧=?,累计折旧=?,预计净残值=?,预计使用期数=?,期初已使用期间数=?,已使用期间数=?,开始使用日期=?,固定资产科目=?,累计折旧科目=?,折旧方法=?,工作量单位=?,减值准备=?,折旧费用科目=?,使用部门=?,使用状态=?,制单人=?,审核人=? WHERE ID=?", FrmLogin.SystemCon)
-                    For Each 参数值 As Object In New Object() {Format(CDate(变动日期.Value), "yyyy.MM"), 资产编码.Text, 资产名称.Text, CDate(变动日期.Text).Date, 资产类别.Text, 变动方式.Text, 经济用途.Text, 计量单位.Text, 数量.Text, 存放地点.Text, 原值.Value.ToString, 期初累计折旧.Value.ToString, 期初累计折旧.Value.ToString, 预计净残值.Value.ToString, 预计使用期数.Text, 期初已使用期间数.Text, 已使用期间数.Text, CDate(开始使用日期.Text).Date, 固定资产科目.Value.ToString, 累计折旧科目.Value.ToString, 折旧方法.Text, 工作量单位.Text, 减值准备.Value.ToString, 折旧费用科目.Value.ToString, 使用部门.Value.ToString, 使用状态.Text, 制单人.Text, 审核人.Text, ID}
+                    For Each 参数值 As Object In New Object() {Format(CDate(变动日期.Value), "yyyy.MM"), 资产编码.Text, 资产名称.Text, CDate(变动日期.Text).Date, 资产类别.Text, 变动方式.Text, 经济用途.Text, 计量单位.Text, 数量.Text, 存放地点.Text, 原值.Value.ToString, 期初累计折旧.Value.ToString, 期初累计折旧.Value.ToString, 预计净残值.Value.ToString, 预计使用期数.Text, 期初已使用期间数.Text, 期初已使用期间数.Text, CDate(开始使用日期.Text).Date, 固定资产科目.Value.ToString, 累计折旧科目.Value.ToString, 折旧方法.Text, 工作量单位.Text, 减值准备.Value.ToString, 折旧费用科目.Value.ToString, 使用部门.Value.ToString, 使用状态.Text, 制单人.Text, 审核人.Text, ID}
                         Cmd.Parameters.AddWithValue("?", 参数值)
                     Next
                     Cmd.ExecuteNonQuery()
                 Case "变动"
-                    ' A change adds a new row marked '变动' and keeps the earlier row. Unlike 新增, it
-                    ' stores 累计折旧 itself rather than repeating the opening amount.
+                    ' A change adds a new row marked '变动' and keeps the earlier row. The shown 累计折旧
+                    ' and 已使用期间数 are the row's opening figures too: 计提折旧 adds only the
+                    ' depreciation of later periods to them.
                     Cmd = New OleDbCommand("INSERT INTO 固定资产(会计期间,备注,资产编码,资产名称,变动日期,资产类别,变动方式,经济用途,计量单位,数量,存放地点,原值,期初累计折旧,累计折旧,预计净残值,预计使用期数,期初已使用期间数,已使用期间数,开始使用日期,固定资产科目,累计折旧科目,折旧方法,工作量单位,减值准备,折旧费用科目,使用部门,使用状态,制单人,审核人) VALUES (?,'变动',?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", FrmLogin.SystemCon)
-                    For Each 参数值 As Object In New Object() {Format(CDate(变动日期.Value), "yyyy.MM"), 资产编码.Text, 资产名称.Text, 变动日期.Text, 资产类别.Text, 变动方式.Text, 经济用途.Text, 计量单位.Text, 数量.Text, 存放地点.Text, 原值.Text, 期初累计折旧.Text, 累计折旧.Text, 预计净残值.Text, 预计使用期数.Text, 期初已使用期间数.Text, 已使用期间数.Text, 开始使用日期.Text, 固定资产科目.Value.ToString, 累计折旧科目.Value.ToString, 折旧方法.Text, 工作量单位.Text, 减值准备.Text, 折旧费用科目.Value.ToString, 使用部门.Value.ToString, 使用状态.Text, 制单人.Text, 审核人.Text}
+                    For Each 参数值 As Object In New Object() {Format(CDate(变动日期.Value), "yyyy.MM"), 资产编码.Text, 资产名称.Text, 变动日期.Text, 资产类别.Text, 变动方式.Text, 经济用途.Text, 计量单位.Text, 数量.Text, 存放地点.Text, 原值.Text, 累计折旧.Text, 累计折旧.Text, 预计净残值.Text, 预计使用期数.Text, 已使用期间数.Text, 已使用期间数.Text, 开始使用日期.Text, 固定资产科目.Value.ToString, 累计折旧科目.Value.ToString, 折旧方法.Text, 工作量单位.Text, 减值准备.Text, 折旧费用科目.Value.ToString, 使用部门.Value.ToString, 使用状态.Text, 制单人.Text, 审核人.Text}
                         Cmd.Parameters.AddWithValue("?", 参数值)
                     Next
                     Cmd.ExecuteNonQuery()

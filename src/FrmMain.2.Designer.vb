@@ -6,6 +6,7 @@ Partial Class FrmMain
     Friend WithEvents C1CommandLink1 As C1.Win.C1Command.C1CommandLink
     Friend WithEvents 文件 As C1.Win.C1Command.C1CommandMenu
     Friend WithEvents C1CommandLink3 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents C1CommandLink2 As C1.Win.C1Command.C1CommandLink
     Friend WithEvents 打开账套 As C1.Win.C1Command.C1Command
     Friend WithEvents C1CommandLink7 As C1.Win.C1Command.C1CommandLink
     Friend WithEvents 退出 As C1.Win.C1Command.C1Command

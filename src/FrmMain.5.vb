@@ -63,9 +63,10 @@ Partial Public Class FrmMain
                 End If
 
                 ' Takes the database file name without its last four characters and appends
-                ' today's date: "C:\data\abc.mdb" gives "abc(" + short date + ")". This assumes a
+                ' today's date: "C:\data\abc.mdb" gives "abc(2008-01-31)". The date is written as
+                ' yyyy-MM-dd, since a short date may hold "/", which no file name can. This assumes a
                 ' three-letter extension.
-                .FileName = FrmLogin.SystemCon.DataSource.Substring(FrmLogin.SystemCon.DataSource.LastIndexOf("\") + 1, Len(FrmLogin.SystemCon.DataSource) - FrmLogin.SystemCon.DataSource.LastIndexOf("\") - 5) & "(" & Date.Today.ToShortDateString & ")"
+                .FileName = FrmLogin.SystemCon.DataSource.Substring(FrmLogin.SystemCon.DataSource.LastIndexOf("\") + 1, Len(FrmLogin.SystemCon.DataSource) - FrmLogin.SystemCon.DataSource.LastIndexOf("\") - 5) & "(" & Date.Today.ToString("yyyy-MM-dd") & ")"
 
                 If .ShowDialog = DialogResult.OK And .FileName.Length > 0 Then
                     B.Create(.FileName)
@@ -105,7 +106,7 @@ Partial Public Class FrmMain
 
 
     Private Sub 菜单_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles _
-        打开账套.Click, 退出.Click, 帮助手册.Click, 萨博软件网站.Click, 显示产品编号.Click, 激活加密狗.Click, 关于萨博财务通.Click
+        打开账套.Click, 网络设置.Click, 退出.Click, 帮助手册.Click, 萨博软件网站.Click, 显示产品编号.Click, 激活加密狗.Click, 关于萨博财务通.Click
 
         Try
 
@@ -116,6 +117,10 @@ Partial Public Class FrmMain
                     FrmLogin.C1DropDownControl1.Enabled = True
                     FrmLogin.TextBox1.Text = ""
                     FrmLogin.Show()
+
+                Case "网络设置"
+                    Dim MyNet As New FrmNet
+                    MyNet.ShowDialog()
 
                 Case "退出"
                     FrmMdi.Close()

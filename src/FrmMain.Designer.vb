@@ -157,6 +157,7 @@ Partial Class FrmMain
         网络设置 = New C1.Win.C1Command.C1Command
         文件 = New C1.Win.C1Command.C1CommandMenu
         C1CommandLink3 = New C1.Win.C1Command.C1CommandLink
+        C1CommandLink2 = New C1.Win.C1Command.C1CommandLink
         C1CommandLink7 = New C1.Win.C1Command.C1CommandLink
         退出 = New C1.Win.C1Command.C1Command
         帮助手册 = New C1.Win.C1Command.C1Command
@@ -311,7 +312,7 @@ Partial Class FrmMain
         '
         '文件
         '
-        Me.文件.CommandLinks.AddRange(New C1.Win.C1Command.C1CommandLink() {Me.C1CommandLink3, Me.C1CommandLink7})
+        Me.文件.CommandLinks.AddRange(New C1.Win.C1Command.C1CommandLink() {Me.C1CommandLink3, Me.C1CommandLink2, Me.C1CommandLink7})
         Me.文件.HideNonRecentLinks = False
         Me.文件.Name = "文件"
         Me.文件.Text = "文件(&F)"
@@ -321,11 +322,16 @@ Partial Class FrmMain
         '
         Me.C1CommandLink3.Command = Me.打开账套
         '
+        'C1CommandLink2
+        '
+        Me.C1CommandLink2.Command = Me.网络设置
+        Me.C1CommandLink2.SortOrder = 1
+        '
         'C1CommandLink7
         '
         Me.C1CommandLink7.Command = Me.退出
         Me.C1CommandLink7.Delimiter = True
-        Me.C1CommandLink7.SortOrder = 1
+        Me.C1CommandLink7.SortOrder = 2
         '
         '退出
         '

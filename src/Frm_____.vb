@@ -113,11 +113,11 @@ Public Class Frm公共_过滤
                     If MsgBox("方案""" & strResult & """已存在，是否覆盖？", MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.No Then Exit Sub '存在相同方案
                     Me.Cmd = New System.Data.OleDb.OleDbCommand("UPDATE 过滤方案 SET 过滤条件=? WHERE  所属窗体=? AND 方案名称=?", FrmLogin.SystemCon)
                     Me.Cmd.Parameters.AddWithValue("?", ReadStr)
-                    Me.Cmd.Parameters.AddWithValue("?", Me.Text.Substring(0, Me.Text.IndexOf("-") - 1))
+                    Me.Cmd.Parameters.AddWithValue("?", Me.Text)
                     Me.Cmd.Parameters.AddWithValue("?", strResult)
                 Else
                     Me.Cmd = New System.Data.OleDb.OleDbCommand("INSERT INTO  过滤方案(所属窗体,方案名称,过滤条件) values (?,?,?)", FrmLogin.SystemCon)
-                    Me.Cmd.Parameters.AddWithValue("?", Me.Text.Substring(0, Me.Text.IndexOf("-") - 1))
+                    Me.Cmd.Parameters.AddWithValue("?", Me.Text)
                     Me.Cmd.Parameters.AddWithValue("?", strResult)
                     Me.Cmd.Parameters.AddWithValue("?", ReadStr)
                     Me.Planname.Items.Add(strResult)

@@ -46,9 +46,9 @@ Partial Public Class Frm固定资产账表
 
 
     Private Sub FieldSet()
-        ' Only visible columns are returned, in stored order, and they fill grid columns 0, 1, 2
-        ' and so on. The grid needs at least that many columns.
-        Cmd = New OleDbCommand("SELECT 列名,列宽,显示,数据类型 FROM 列属性 WHERE 所属窗体=? AND 显示=True ORDER BY 排序 ASC", FrmLogin.SystemCon)
+        ' All the window's columns are returned, in stored order, and they fill grid columns 0, 1, 2
+        ' and so on; a column not shown is hidden in place. The grid needs at least that many columns.
+        Cmd = New OleDbCommand("SELECT 列名,列宽,显示,数据类型 FROM 列属性 WHERE 所属窗体=? ORDER BY 排序 ASC", FrmLogin.SystemCon)
         Cmd.Parameters.AddWithValue("@所属窗体", Me.Text)
         Myreader = Cmd.ExecuteReader
         Dim I As Short = 0
@@ -58,6 +58,7 @@ Partial Public Class Frm固定资产账表
             C1FlexGrid1.Cols(I).Name = Myreader("列名")
             C1FlexGrid1.Cols(I).Caption = Myreader("列名")
             C1FlexGrid1.Cols(I).Width = Myreader("列宽")
+            C1FlexGrid1.Cols(I).Visible = Myreader("显示")
             C1FlexGrid1.Cols(I).TextAlignFixed = TextAlignEnum.CenterCenter
 
             ' An unrecognised data type keeps the column's existing type, format and alignment.

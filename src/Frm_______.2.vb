@@ -84,6 +84,11 @@ Public Class Frm公共_树型资料
                 n.Parent.SelectedImageIndex = 0
             End If
             Cmd.ExecuteNonQuery()
+            ' 项目全称 is the names along the path from the root, joined as 会计科目.科目全称 is ("一车间 - 甲班").
+            Cmd = New OleDbCommand("UPDATE " + Me.Text + " SET 项目全称=? WHERE 项目代码=?", FrmLogin.SystemCon)
+            Cmd.Parameters.AddWithValue("@项目全称", 全称(n))
+            Cmd.Parameters.AddWithValue("@项目代码", n.Text.Substring(0, 10).TrimEnd(" "))
+            Cmd.ExecuteNonQuery()
             For Each tn In n.Nodes
                 Round(tn)
             Next
@@ -92,8 +97,13 @@ Public Class Frm公共_树型资料
         End Try
     End Sub
 
+    Private Function 全称(ByVal n As TreeNode) As String
+        If n.Parent Is Nothing Then Return n.Text.Substring(10)
+        Return 全称(n.Parent) & " - " & n.Text.Substring(10)
+    End Function
+
     ''' <summary>
-    ''' Rewrites position and parent for every node. Up, Down and drag moves reach the table only
+    ''' Rewrites position, parent and full name for every node. Up, Down and drag moves reach the table only
     ''' through this call, so Add, Modify and Delete also persist any earlier moves.
     ''' </summary>
     Private Sub Save()
@@ -166,6 +176,9 @@ Public Class Frm公共_树型资料
             If Not IsNothing(Cmd.ExecuteScalar()) Then
                 If MsgBox("" + Me.Text + """" + TreeView1.SelectedNode.Text.Substring(10, Len(TreeView1.SelectedNode.Text) - 10) + """存在下级,删除将同步删除所属下级" + Me.Text + ",确定删除吗？", MsgBoxStyle.OkCancel Or MsgBoxStyle.Information) = MsgBoxResult.Ok Then
                     '删除下级
+                    For Each Child As TreeNode In TreeView1.SelectedNode.Nodes
+                        删除下级(Child)
+                    Next
                     Cmd = New OleDbCommand("DELETE * FROM " + Me.Text + " WHERE 上级代码=?", FrmLogin.SystemCon)
                     Cmd.Parameters.AddWithValue("@上级代码", TreeView1.SelectedNode.Text.Substring(0, 10).TrimEnd(" "))
                     Cmd.ExecuteNonQuery()
@@ -192,6 +205,18 @@ Public Class Frm公共_树型资料
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
+    End Sub
+    ''' <summary>
+    ''' Deletes every level below n (n itself goes with its parent's children), so no grandchild
+    ''' is left in the table without a node.
+    ''' </summary>
+    Private Sub 删除下级(ByVal n As TreeNode)
+        For Each Child As TreeNode In n.Nodes
+            删除下级(Child)
+        Next
+        Cmd = New OleDbCommand("DELETE * FROM " + Me.Text + " WHERE 上级代码=?", FrmLogin.SystemCon)
+        Cmd.Parameters.AddWithValue("@上级代码", n.Text.Substring(0, 10).TrimEnd(" "))
+        Cmd.ExecuteNonQuery()
     End Sub
     Private Sub BtnUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnUp.Click
         Try

@@ -262,7 +262,6 @@ Partial Class Frm固定资产_清理
         '
         'BtnOK
         '
-        Me.BtnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.BtnOK.Location = New System.Drawing.Point(193, 229)
         Me.BtnOK.Name = "BtnOK"
         Me.BtnOK.Size = New System.Drawing.Size(75, 23)

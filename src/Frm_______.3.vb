@@ -70,7 +70,7 @@ Public Class Frm固定资产_清理
                     Cmd.Parameters.AddWithValue("摘要", 摘要.Text)
                     Cmd.ExecuteNonQuery()
                 Case "修改"
-                    Cmd = New OleDbCommand("UPDATE 固定资产 SET 资产编码=?,变动日期=?,变动方式=?,清理费用=?,残值收入=?,清理费用对应科目=?,残值收入对应科目=?,摘要=? WHERE ID=?", FrmLogin.SystemCon)
+                    Cmd = New OleDbCommand("UPDATE 固定资产清理 SET 资产编码=?,变动日期=?,变动方式=?,清理费用=?,残值收入=?,清理费用对应科目=?,残值收入对应科目=?,摘要=? WHERE ID=?", FrmLogin.SystemCon)
                     Cmd.Parameters.AddWithValue("资产编码", 资产编码.Text)
                     ' Going through ToShortDateString drops the time of day on update, while the
                     ' insert keeps whatever time was parsed.

@@ -58,8 +58,9 @@ Public Class Frm工资管理_人员选择
 
     Private Sub Sub_Tree(ByVal n As TreeNode)
         Try
-            ' Every department node below the branch is collected, not only the leaves.
-            If n.SelectedImageIndex = 2 Then Sub_TreeNode = Sub_TreeNode & "部门='" & n.Text & "' OR "
+            ' Every leaf department below the branch is collected by its full name, which is what
+            ' 人事档案.部门 holds.
+            If n.SelectedImageIndex = 2 Then Sub_TreeNode = Sub_TreeNode & "部门='" & n.Name & "' OR "
             For Each n2 As TreeNode In n.Nodes
                 Sub_Tree(n2)
             Next

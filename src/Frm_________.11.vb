@@ -21,6 +21,12 @@ Public Class Frm工资管理_工价设置
         Try
             ' RowSel 0 is the header row and must not be removed.
             If C1FlexGrid1.RowSel > 0 Then
+                ' A saved rate is deleted from 工价 as well, or it would come back on the next load.
+                If Not IsNothing(C1FlexGrid1.Rows(C1FlexGrid1.RowSel).Item("ID")) Then
+                    Cmd = New OleDbCommand("DELETE * FROM 工价 WHERE ID=?", FrmLogin.SystemCon)
+                    Cmd.Parameters.AddWithValue("?", C1FlexGrid1.Rows(C1FlexGrid1.RowSel).Item("ID"))
+                    Cmd.ExecuteNonQuery()
+                End If
                 C1FlexGrid1.RemoveItem(C1FlexGrid1.RowSel)
             End If
         Catch ex As Exception
@@ -57,6 +63,11 @@ Public Class Frm工资管理_工价设置
                 ' Each row is written on its own. If one fails, the loop stops and the rows before
                 ' it stay saved.
                 Cmd.ExecuteNonQuery()
+                ' An inserted row takes its new ID, so saving again updates it instead of inserting it twice.
+                If IsNothing(C1FlexGrid1.Rows(i).Item("ID")) Then
+                    Cmd = New OleDbCommand("SELECT MAX(ID) FROM 工价", FrmLogin.SystemCon)
+                    C1FlexGrid1.Rows(i).Item("ID") = Cmd.ExecuteScalar
+                End If
             Next
             MsgBox("保存成功！", vbInformation Or vbOKOnly)
         Catch ex As Exception

@@ -162,7 +162,7 @@ Public Class Frm工资管理_工资项目
         Try
             If MsgBox("确定删除项目""" & C1FlexGrid1(C1FlexGrid1.RowSel, 0) & """吗？", MsgBoxStyle.OkCancel + MsgBoxStyle.Information) = MsgBoxResult.Ok Then
                 If C1FlexGrid1(C1FlexGrid1.RowSel, 1) <> "人事项目" Then
-                    Cmd = New OleDbCommand("SELECT " & QuoteName(C1FlexGrid1(C1FlexGrid1.RowSel, 0).ToString) & " FROM 工资表 WHERE " & QuoteName(C1FlexGrid1(C1FlexGrid1.RowSel, 0).ToString) & "<>Null", FrmLogin.SystemCon)
+                    Cmd = New OleDbCommand("SELECT " & QuoteName(C1FlexGrid1(C1FlexGrid1.RowSel, 0).ToString) & " FROM 工资表 WHERE " & QuoteName(C1FlexGrid1(C1FlexGrid1.RowSel, 0).ToString) & " IS NOT NULL", FrmLogin.SystemCon)
                     If Not IsNothing(Cmd.ExecuteScalar) Then
                         If MsgBox("项目""" & C1FlexGrid1(C1FlexGrid1.RowSel, 0) & """已存在工资数据,确定永久删除此项目和相关联的工资数据吗？", MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question) = MsgBoxResult.Cancel Then
                             Exit Sub

@@ -37,6 +37,13 @@ Public Class Frm工资管理_月末处理
                         Exit Sub
                     End If
 
+                    ' The ledger setting 不允许跨年度反结账 forbids going back from January into the previous year.
+                    Cmd = New OleDbCommand("SELECT 不允许跨年度反结账 FROM 账套设置", FrmLogin.SystemCon)
+                    If Cmd.ExecuteScalar() = True And Date当前期间.Month = 1 Then
+                        MsgBox("不允许跨年度反结账！", MsgBoxStyle.Exclamation)
+                        Exit Sub
+                    End If
+
                     Cmd = New OleDbCommand("UPDATE 账套设置 SET 工资管理当前期间='" & Format(Date当前期间.AddMonths(-1), "yyyy年MM月").ToString & "'", FrmLogin.SystemCon)
                     Cmd.ExecuteNonQuery()
 
@@ -79,7 +86,8 @@ Public Class Frm工资管理_月末处理
                             If CDate(Myreader("工资管理当前期间")) >= CDate(Myreader("启用期间")).AddMonths(2) Then
                                 MsgBox("软件处于试用状态，不能超过三期！", MsgBoxStyle.Information)
                                 ' Exit Select skips the copy but still reaches the OK result
-                                ' below.
+                                ' below; the reader is closed first so the connection is free.
+                                Myreader.Close()
                                 Exit Select
                             End If
                         Loop

@@ -219,6 +219,10 @@ Public Class Frm工资管理_职员信息
                     Cmd.Parameters.Add(New OleDb.OleDbParameter("相片", OleDb.OleDbType.VarBinary, Bytlng.Length, "相片")).Value = Bytlng
                     Cmd.ExecuteNonQuery()
                 End If
+                '----保存不参与工资核算 (it has no label, so the insert above leaves it out)
+                Cmd = New OleDb.OleDbCommand("UPDATE 人事档案 SET 不参与工资核算=? WHERE ID=(SELECT MAX(ID) FROM 人事档案)", FrmLogin.SystemCon)
+                Cmd.Parameters.AddWithValue("?", Me.不参与工资核算.Checked)
+                Cmd.ExecuteNonQuery()
                 '-----更新工资表
                 If Not Me.不参与工资核算.Checked Then
                     ' The period text "X年Y月" becomes "X.Y" for 月份. The new employee is found as

@@ -21,16 +21,16 @@ Public Class Frm财务处理_结转损益
                     Panel3.Visible = True
                 Case Panel3.Visible = True
                     ' The transfer stops while any unposted, non-voided line on a profit and loss
-                    ' account exists in the period of the chosen date.
-                    Cmd = New OleDbCommand("SELECT COUNT(记账凭证.ID) AS 合计 FROM 会计科目 INNER JOIN 记账凭证 ON 会计科目.科目代码 = 记账凭证.科目代码 WHERE 会计科目.类别='损益' AND 记账凭证.过账标志=FALSE AND 记账凭证.作废标志=FALSE AND 记账凭证.会计期间=" & Format(日期.Value, "yyyy.MM"), FrmLogin.SystemCon)
+                    ' account exists in the current period, the one the voucher goes into.
+                    Cmd = New OleDbCommand("SELECT COUNT(记账凭证.ID) AS 合计 FROM 会计科目 INNER JOIN 记账凭证 ON 会计科目.科目代码 = 记账凭证.科目代码 WHERE 会计科目.类别='损益' AND 记账凭证.过账标志=FALSE AND 记账凭证.作废标志=FALSE AND 记账凭证.会计期间=" & Format(CDate(FrmMdi.当前期间.Text), "yyyy.MM"), FrmLogin.SystemCon)
                     If Cmd.ExecuteScalar > 0 Then
                         MsgBox("本期还有未过账的损益科目凭证，不能结转损益！", 48)
                         Exit Sub
                     End If
-                    ' This builds the next voucher label for the chosen word in the date's period.
+                    ' This builds the next voucher label for the chosen word in the current period.
                     ' If the word is 转 and the highest number is 7, the result is 转-8; with no
                     ' vouchers it is 转-1.
-                    Cmd = New OleDbCommand("SELECT IIF(MAX(凭证号) IS NULL,?+'-1',?+'-'+CSTR(MAX(凭证号)+1)) AS 凭证字号 FROM 记账凭证 WHERE 会计期间=" & Format(日期.Value, "yyyy.MM") & " AND 凭证字=?", FrmLogin.SystemCon)
+                    Cmd = New OleDbCommand("SELECT IIF(MAX(凭证号) IS NULL,?+'-1',?+'-'+CSTR(MAX(凭证号)+1)) AS 凭证字号 FROM 记账凭证 WHERE 会计期间=" & Format(CDate(FrmMdi.当前期间.Text), "yyyy.MM") & " AND 凭证字=?", FrmLogin.SystemCon)
                     ' There are three placeholders, two in IIF and one in WHERE, so the same value
                     ' is added three times.
                     Cmd.Parameters.AddWithValue("凭证字1", 凭证字.Text)

@@ -104,14 +104,14 @@ Public Class Frm财务处理_自动转账
                     "' AND '" & F & "' OR 科目代码 LIKE '" & F & "%')) " & C & " AND 作废标志=FALSE AND (会计期间 BETWEEN " & Year & ".01 AND " & Year & "." & 月2 & ")", FrmLogin.SystemCon)
                     ACCT = Cmd.ExecuteScalar
                 Case "SY" '本期发生净额
-                    Cmd = New OleDbCommand("SELECT IIF(借贷方向='贷',-1,1)*IIF(金额 IS NULL,0,金额) FROM " & _
+                    Cmd = New OleDbCommand("SELECT SUM(IIF(借贷方向='贷',-1,1)*IIF(金额 IS NULL,0,金额)) FROM " & _
                     "(SELECT 借贷方向,(SELECT SUM(借方金额)-SUM(贷方金额) FROM 记账凭证 WHERE 记账凭证.科目代码=会计科目.科目代码 " & C & _
                     " AND 作废标志=FALSE AND 会计期间 BETWEEN " & Year & "." & 月1 & " AND " & Year & "." & 月2 & _
                     ")  AS 金额 FROM 会计科目 WHERE 科目代码 IN (SELECT 科目代码 FROM 会计科目 WHERE (科目代码 BETWEEN '" & _
                   N & "' AND '" & F & "' OR 科目代码 LIKE '" & F & "%')))", FrmLogin.SystemCon)
                     ACCT = Cmd.ExecuteScalar
                 Case "SL" '本年累计发生净额
-                    Cmd = New OleDbCommand("SELECT IIF(借贷方向='贷',-1,1)*IIF(金额 IS NULL,0,金额) FROM " & _
+                    Cmd = New OleDbCommand("SELECT SUM(IIF(借贷方向='贷',-1,1)*IIF(金额 IS NULL,0,金额)) FROM " & _
                     "(SELECT 借贷方向,(SELECT SUM(借方金额)-SUM(贷方金额) FROM 记账凭证 WHERE 记账凭证.科目代码=会计科目.科目代码 " & C & _
                     " AND 作废标志=FALSE AND 会计期间 BETWEEN " & Year & ".01 AND " & Year & "." & 月2 & _
                     ")  AS 金额 FROM 会计科目 WHERE 科目代码 IN (SELECT 科目代码 FROM 会计科目 WHERE (科目代码 BETWEEN '" & _
@@ -177,6 +177,15 @@ Public Class Frm财务处理_自动转账
                         Dim dba As New OleDb.OleDbDataAdapter
                         dba.SelectCommand = New OleDbCommand("SELECT * FROM 自动转账明细 WHERE 序号ID=" & C1FlexGrid1.Rows(i).Item("ID").ToString, FrmLogin.SystemCon)
                         dba.Fill(dt)
+                        '生成凭证
+                        '计算凭证字号:
+                        Cmd = New OleDbCommand("SELECT IIF(MAX(凭证号) IS NULL,'" & SqlText(C1FlexGrid1.Rows(i).Item("凭证字")) & "-1','" & SqlText(C1FlexGrid1.Rows(i).Item("凭证字")) & _
+                        "-'+CSTR(MAX(凭证号)+1)) AS 凭证字号 FROM 记账凭证 WHERE 会计期间=" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & _
+                        " AND 凭证字='" & SqlText(C1FlexGrid1.Rows(i).Item("凭证字")) & "'", FrmLogin.SystemCon)
+                        Dim 凭证字号 As String = Cmd.ExecuteScalar
+                        '计算顺序号:
+                        Cmd = New OleDbCommand("SELECT IIF(MAX(顺序号) IS NULL,1,MAX(顺序号)+1) FROM 记账凭证", FrmLogin.SystemCon)
+                        Dim 顺序号 As String = Cmd.ExecuteScalar
                         '计算取数公式
                         For j As Short = 0 To dt.Rows.Count - 1
                             Dim sStr As String = dt.Rows(j).Item("取数公式").ToString
@@ -192,32 +201,22 @@ Public Class Frm财务处理_自动转账
                             End If
                             dt.Rows(j).Item("取数公式") = AxScriptControl1.Eval(sStr).ToString
                             Dim 金额文本 As String = CDbl(dt.Rows(j).Item("取数公式")).ToString("R", System.Globalization.CultureInfo.InvariantCulture)
-                            '生成凭证
-                            '计算凭证字号:
-                            Cmd = New OleDbCommand("SELECT IIF(MAX(凭证号) IS NULL,'" & SqlText(C1FlexGrid1.Rows(i).Item("凭证字")) & "-1','" & SqlText(C1FlexGrid1.Rows(i).Item("凭证字")) & _
-                            "-'+CSTR(MAX(凭证号)+1)) AS 凭证字号 FROM 记账凭证 WHERE 会计期间=" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & _
-                            " AND 凭证字='" & SqlText(C1FlexGrid1.Rows(i).Item("凭证字")) & "'", FrmLogin.SystemCon)
-                            Dim 凭证字号 As String = Cmd.ExecuteScalar
-                            '计算顺序号:
-                            Cmd = New OleDbCommand("SELECT IIF(MAX(顺序号) IS NULL,1,MAX(顺序号)+1) FROM 记账凭证", FrmLogin.SystemCon)
-                            Dim 顺序号 As String = Cmd.ExecuteScalar
                             '合成记账凭证:
                             Cmd = New OleDbCommand("INSERT INTO 记账凭证(顺序号,系统模块,业务描述,会计期间,日期,凭证字,凭证号,摘要,科目代码,借方金额,贷方金额,制单人) SELECT TOP 1 " & 顺序号 & _
                             " AS 顺序号,'财务处理' AS 系统模块,'自动转账' AS 业务描述,'" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & "' AS 会计期间,'" & _
                             DateSerial(CDate(FrmMdi.当前期间.Text).Year, CDate(FrmMdi.当前期间.Text).Month + 1, 0).ToShortDateString & "' AS 日期, '" & _
-                            SqlText(C1FlexGrid1.Rows(i).Item("凭证字")) & "' AS 凭证字, (SELECT IIF(MAX(凭证号) IS NULL,1,MAX(凭证号)+1) FROM 记账凭证 WHERE 会计期间=" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & _
-                            " AND 凭证字='" & SqlText(C1FlexGrid1.Rows(i).Item("凭证字")) & "') AS 凭证号, '" & SqlText(dt.Rows(j).Item("摘要")) & "' AS 摘要, '" & SqlText(dt.Rows(j).Item("科目代码")) & "' AS 科目代码, IIF('" & SqlText(dt.Rows(j).Item("借贷")) & "'='借'," & 金额文本 & _
-                            ",0) AS 借方, IIF('" & SqlText(dt.Rows(j).Item("借贷")) & "'='贷'," & 金额文本 & ",0) AS 贷方, '" & SqlText(FrmMdi.操作员.Text) & "' AS 制单人 FROM 记账凭证", FrmLogin.SystemCon)
+                            SqlText(C1FlexGrid1.Rows(i).Item("凭证字")) & "' AS 凭证字, " & 凭证字号.Substring(凭证字号.LastIndexOf("-") + 1) & " AS 凭证号, '" & SqlText(dt.Rows(j).Item("摘要")) & "' AS 摘要, '" & SqlText(dt.Rows(j).Item("科目代码")) & "' AS 科目代码, IIF('" & SqlText(dt.Rows(j).Item("借贷")) & "'='借'," & 金额文本 & _
+                            ",0) AS 借方, IIF('" & SqlText(dt.Rows(j).Item("借贷")) & "'='贷'," & 金额文本 & ",0) AS 贷方, '" & SqlText(FrmMdi.操作员.Text) & "' AS 制单人 FROM 账套设置", FrmLogin.SystemCon)
                             Cmd.ExecuteNonQuery()
-                            '记录自动凭证生成，用于记账时更新:
-                            Cmd = New OleDbCommand("INSERT INTO 自动凭证(所属窗体,会计期间,顺序号) VALUES ('自动转账','" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & _
-                            "','" & 顺序号 & "')", FrmLogin.SystemCon)
-                            Cmd.ExecuteNonQuery()
-                            ShowInfo &= "生成一张凭证字号为" & Chr(34) & 凭证字号 & Chr(34) & "的转账凭证！" & vbCrLf
                         Next
+                        '记录自动凭证生成，用于记账时更新:
+                        Cmd = New OleDbCommand("INSERT INTO 自动凭证(所属窗体,会计期间,顺序号) VALUES ('自动转账','" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & _
+                        "','" & 顺序号 & "')", FrmLogin.SystemCon)
+                        Cmd.ExecuteNonQuery()
+                        ShowInfo &= "生成一张凭证字号为" & Chr(34) & 凭证字号 & Chr(34) & "的转账凭证！" & vbCrLf
                         '更新最近一次转账时间：
                         C1FlexGrid1.Rows(i).Item("最近一次转账时间") = Now.ToString
-                        Cmd = New OleDbCommand("UPDATE 自动转账 SET 最近一次转账时间=#" & Now.ToString & "# WHERE 名称='" & SqlText(C1FlexGrid1.Rows(i).Item("自动转账凭证名称")) & "'", FrmLogin.SystemCon)
+                        Cmd = New OleDbCommand("UPDATE 自动转账 SET 最近一次转账时间=#" & Now.ToString & "# WHERE ID=" & C1FlexGrid1.Rows(i).Item("ID").ToString, FrmLogin.SystemCon)
                         Cmd.ExecuteNonQuery()
                         MsgBox(ShowInfo, MsgBoxStyle.Information)
                     End If

@@ -53,9 +53,9 @@ Partial Public Class Frm财务处理_记账凭证
 
                 End If
                 ' Grid amounts are held in cents, so quantity × price is scaled by 100 before
-                ' comparing. For example, 3 × 4.5 gives "1,350.00".
+                ' comparing. For example, 3 × 4.5 gives 1350, as the text "1350".
                 If C1FlexGrid1.Rows(i)("数量") > 0 Or C1FlexGrid1.Rows(i)("单价") > 0 Then
-                    If Not (C1FlexGrid1.Rows(i)("借方金额") = Format(C1FlexGrid1.Rows(i)("数量") * C1FlexGrid1.Rows(i)("单价") * 100, "N2") Or C1FlexGrid1.Rows(i)("贷方金额") = Format(C1FlexGrid1.Rows(i)("数量") * C1FlexGrid1.Rows(i)("单价") * 100, "N2")) Then
+                    If Not (Val(C1FlexGrid1.Rows(i)("借方金额")) = Math.Round(C1FlexGrid1.Rows(i)("数量") * C1FlexGrid1.Rows(i)("单价") * 100) Or Val(C1FlexGrid1.Rows(i)("贷方金额")) = Math.Round(C1FlexGrid1.Rows(i)("数量") * C1FlexGrid1.Rows(i)("单价") * 100)) Then
                         ' Answering Yes accepts the mismatch and checking goes on with the next
                         ' row.
                         If MsgBox("第""" & i + 1 & """行金额≠数量×单价，是否继续保存？", MsgBoxStyle.Information + MsgBoxStyle.YesNo) = MsgBoxResult.No Then

@@ -73,7 +73,8 @@ Partial Public Class Frm财务处理_记账凭证
                     Exit Sub
                 End If
             End If
-            If CheckRow() > 0 Then
+            Dim 行数 As Short = CheckRow()
+            If 行数 > 0 Then
                 辅助项目_LostFocus(sender, e)
                 If C1FlexGrid1.ColSel <> 1 Then
                     C1FlexGrid1.Focus()
@@ -94,7 +95,7 @@ Partial Public Class Frm财务处理_记账凭证
                 Dim No As Short = (CheckMax(Format(日期.Value, "yyyy.MM"), 凭证字.Text) + 1)
                 Dim Money1, Money2 As Double
                 Dim I As Short
-                For I = 0 To CheckRow() - 1
+                For I = 0 To 行数 - 1
                     If C1FlexGrid1.Item(I, 2) = "" Then
                         Money1 = 0
                     Else
@@ -128,6 +129,8 @@ Partial Public Class Frm财务处理_记账凭证
                     If Cmd.ExecuteScalar = True Then
                         凭证号.Value = No + 1
                         ClearData()
+                        Cmd = New OleDb.OleDbCommand("SELECT MAX(顺序号) FROM 记账凭证", FrmLogin.SystemCon)
+                        NoID = Cmd.ExecuteScalar + 1
                     End If
                 Else
                     MsgBox("保存成功！", vbInformation)

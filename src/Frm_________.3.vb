@@ -21,7 +21,7 @@ Public Class Frm固定资产_计提折旧
                     ' literal.
                     Cmd = New OleDb.OleDbCommand("SELECT TOP 1 IIF(IIF((SELECT COUNT(*) FROM 固定资产 WHERE " & _
                     "折旧方法='工作量法')=0,TRUE,FALSE)=0 AND IIF((SELECT COUNT(*) FROM 工作量 WHERE" & _
-                    " 会计期间=" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & ")=0,TRUE,FALSE)=-1,FALSE,True) FROM 工作量", FrmLogin.SystemCon)
+                    " 会计期间=" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & ")=0,TRUE,FALSE)=-1,FALSE,True) FROM 账套设置", FrmLogin.SystemCon)
                     If Cmd.ExecuteScalar = False Then
                         If MsgBox("本期未录入任何工作量，是否继续？", MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.No Then Exit Sub
                     End If
@@ -58,17 +58,19 @@ Public Class Frm固定资产_计提折旧
                     c = 0
                     Dim 折旧额 As Double
                     ' Takes the newest card per 资产编码 (latest 变动日期) whose 会计期间 is before the
-                    ' current one. Accumulated depreciation and used periods are rebuilt from
-                    ' 固定资产折旧 rows plus the opening figures, so deleting a period's rows fully
-                    ' undoes that period. For 工作量法 the 已使用期间数 column carries this period's
-                    ' workload rather than a period count.
-                    Cmd = New OleDb.OleDbCommand("SELECT C.ID AS ID, C.资产编码 AS 资产编码, 原值, (SELECT SUM(本期折旧额) FROM 固定资产折旧 AS Z1 WHERE Z1.资产编码=C.资产编码" & _
+                    ' current one, unless the asset was cleared. Accumulated depreciation and used
+                    ' periods are rebuilt from the card's opening figures plus the 固定资产折旧 rows of
+                    ' the periods after the card's own, so deleting a period's rows fully undoes that
+                    ' period. For 工作量法 the 已使用期间数 column carries the workload used before this
+                    ' period (opening figure plus the 工作量 rows since the card).
+                    Cmd = New OleDb.OleDbCommand("SELECT C.ID AS ID, C.资产编码 AS 资产编码, 原值, (SELECT SUM(本期折旧额) FROM 固定资产折旧 AS Z1 WHERE Z1.资产编码=C.资产编码 AND Z1.会计期间>C.会计期间" & _
                     ") AS 累计折旧1, IIF(累计折旧1 IS NULL,0,累计折旧1)+期初累计折旧 AS 累计折旧, 预计净残值, 减值准备, 预计使" & _
-                    "用期数, ((SELECT COUNT(本期折旧额) FROM 固定资产折旧 AS Z2 WHERE Z2.资产编码=C.资产编码)+期初已使用期间数) AS 已使用期" & _
+                    "用期数, ((SELECT COUNT(本期折旧额) FROM 固定资产折旧 AS Z2 WHERE Z2.资产编码=C.资产编码 AND Z2.会计期间>C.会计期间)+期初已使用期间数) AS 已使用期" & _
                     "间数1, (SELECT 本期工作量 FROM 工作量 WHERE 资产编码=C.资产编码 AND 会计期间=" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & ") AS 本期工作量1" & _
-                    ",IIF(本期工作量1 IS NULL,0,本期工作量1) AS 本期工作量,折旧方法,IIF(折旧方法='工作量法',本期工作量,已使用期间数1) AS 已使" & _
+                    ",IIF(本期工作量1 IS NULL,0,本期工作量1) AS 本期工作量,(SELECT SUM(本期工作量) FROM 工作量 AS Z3 WHERE Z3.资产编码=C.资产编码 AND Z3.会计期间>C.会计期间 AND Z3.会计期间<" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & ") AS 已用工作量1" & _
+                    ",折旧方法,IIF(折旧方法='工作量法',期初已使用期间数+IIF(已用工作量1 IS NULL,0,已用工作量1),已使用期间数1) AS 已使" & _
                     "用期间数 FROM 固定资产 AS C INNER JOIN (SELECT (SELECT TOP 1 ID FROM 固定资产 AS B WHERE B.资产编码=A.资产编" & _
-                    "码 ORDER BY 变动日期 DESC) AS ID FROM (SELECT DISTINCT 资产编码 FROM 固定资产) AS A) AS D ON C.ID=D.ID WHERE C.会计期间<" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", ""), FrmLogin.SystemCon)
+                    "码 ORDER BY 变动日期 DESC) AS ID FROM (SELECT DISTINCT 资产编码 FROM 固定资产) AS A) AS D ON C.ID=D.ID WHERE C.备注<>'清理' AND C.会计期间<" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", ""), FrmLogin.SystemCon)
                     Myreader = Cmd.ExecuteReader
                     Do While Myreader.Read
                         折旧额 = 0
@@ -76,6 +78,8 @@ Public Class Frm固定资产_计提折旧
                         ' counted. 预计使用期数 is in months, except for 工作量法 where it is the total
                         ' expected workload. 平均年限法 spreads the remaining base evenly: 原值 12000, 累计
                         ' 2000, 残值 400, 40 periods left gives 9600/40 = 240.
+                        ' A fully depreciated asset (nothing left of its life or workload) gets 0.
+                        If Myreader("预计使用期数") - Myreader("已使用期间数") > 0 Then
                         Select Case Myreader("折旧方法")
                             '折旧方法:1-平均年限法(直线法),2-工作量法,3年数总和法,4双倍余额递减法
                             Case "平均年限法"
@@ -84,10 +88,10 @@ Public Class Frm固定资产_计提折旧
                                 ' query above, which derives both from 固定资产折旧.
                                 Cmd = New OleDb.OleDbCommand("UPDATE 固定资产 SET 累计折旧=" & 折旧额 + Myreader("累计折旧") & ",已使用期间数=" & Myreader("已使用期间数") + 1 & " WHERE ID=" & Myreader("ID").ToString, FrmLogin.SystemCon)
                                 Cmd.ExecuteNonQuery()
-                            ' Remaining base times this period's share of total workload: 9600 ×
-                            ' 50/1000 = 480. No workload entered gives 0.
+                            ' Remaining base times this period's share of the remaining workload: 9600 ×
+                            ' 50/(1000-200) = 600. No workload entered gives 0.
                             Case "工作量法"
-                                折旧额 = (Myreader("原值") - Myreader("累计折旧") - Myreader("预计净残值") - Myreader("减值准备")) * (Myreader("本期工作量") / Myreader("预计使用期数"))
+                                折旧额 = (Myreader("原值") - Myreader("累计折旧") - Myreader("预计净残值") - Myreader("减值准备")) * (Myreader("本期工作量") / (Myreader("预计使用期数") - Myreader("已使用期间数")))
                                 Cmd = New OleDb.OleDbCommand("UPDATE 固定资产 SET 累计折旧=" & 折旧额 + Myreader("累计折旧") & ",已使用期间数=" & Myreader("已使用期间数") + Myreader("本期工作量") & " WHERE ID=" & Myreader("ID").ToString, FrmLogin.SystemCon)
                                 Cmd.ExecuteNonQuery()
                             ' Fraction is remaining years over the sum of years, split over 12
@@ -113,6 +117,7 @@ Public Class Frm固定资产_计提折旧
                                 Cmd = New OleDb.OleDbCommand("UPDATE 固定资产 SET 累计折旧=" & 折旧额 + Myreader("累计折旧") & ",已使用期间数=" & Myreader("已使用期间数") + 1 & " WHERE ID=" & Myreader("ID").ToString, FrmLogin.SystemCon)
                                 Cmd.ExecuteNonQuery()
                         End Select
+                        End If
                         Cmd = New OleDb.OleDbCommand("INSERT INTO 固定资产折旧(会计期间,资产编码,本期折旧额) VALUES (?,?,?)", FrmLogin.SystemCon)
                         Cmd.Parameters.AddWithValue("@会计期间", FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", ""))
                         Cmd.Parameters.AddWithValue("@资产编码", Myreader("资产编码").ToString)
@@ -209,8 +214,8 @@ Public Class Frm固定资产_计提折旧
                 Me.凭证字.Items.Add(Myreader("项目名称"))
             End While
             Myreader.Close()
-            ' If no item is exactly "付", FindStringExact returns -1 and nothing is selected.
-            Me.凭证字.SelectedIndex = Me.凭证字.FindStringExact("付")
+            ' Depreciation is posted as a 转账凭证. If no item is exactly "转", FindStringExact returns -1 and nothing is selected.
+            Me.凭证字.SelectedIndex = Me.凭证字.FindStringExact("转")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

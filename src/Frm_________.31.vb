@@ -30,6 +30,8 @@ Partial Public Class Frm财务处理_记账凭证
         Try
             凭证号.Value = CheckMax(Format(日期.Value, "yyyy.MM"), 凭证字.Text) + 1
             ClearData()
+            Cmd = New OleDb.OleDbCommand("SELECT MAX(顺序号) FROM 记账凭证", FrmLogin.SystemCon)
+            If Not IsDBNull(Cmd.ExecuteScalar) Then NoID = Cmd.ExecuteScalar + 1
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

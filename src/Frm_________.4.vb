@@ -26,7 +26,7 @@ Public Class Frm固定资产_附属设备
 
     Private Sub BtnUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnUp.Click
         Try
-            C1FlexGrid1.Rows.Item(C1FlexGrid1.RowSel).Move(C1FlexGrid1.RowSel - 1)
+            If C1FlexGrid1.RowSel > 1 Then C1FlexGrid1.Rows.Item(C1FlexGrid1.RowSel).Move(C1FlexGrid1.RowSel - 1)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -34,7 +34,7 @@ Public Class Frm固定资产_附属设备
 
     Private Sub BtnDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDown.Click
         Try
-            C1FlexGrid1.Rows.Item(C1FlexGrid1.RowSel).Move(C1FlexGrid1.RowSel + 1)
+            If C1FlexGrid1.RowSel > 0 And C1FlexGrid1.RowSel < C1FlexGrid1.Rows.Count - 1 Then C1FlexGrid1.Rows.Item(C1FlexGrid1.RowSel).Move(C1FlexGrid1.RowSel + 1)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

@@ -122,11 +122,12 @@ Partial Public Class Frm工资管理_人事档案
             Dim i As Int16
             Cmd = New OleDb.OleDbCommand("SELECT 列名,列宽,显示,数据类型 FROM 人事项目 ORDER BY 排序 ASC", FrmLogin.SystemCon)
             Myreader = Cmd.ExecuteReader
-            ' Column 0 is the fixed header column, so data columns start at 1. The n-th row of
-            ' 人事项目, in 排序 order, configures grid column n. That order must match the column order
-            ' of 人事档案.
+            ' Column 0 is the ID column, so 人事项目 columns start at 1. The n-th row of 人事项目, in 排序
+            ' order, configures grid column n: the grid column of that name is moved there first,
+            ' because 人事项目 can be reordered while 人事档案 keeps its columns in creation order.
             i = 1
             While Myreader.Read
+                C1FlexGrid1.Cols(Myreader.Item("列名")).Move(i)
                 C1FlexGrid1.Cols(i).Name = Myreader.Item("列名")
                 C1FlexGrid1.Cols(i).Caption = Myreader.Item("列名")
                 C1FlexGrid1.Cols(i).Width = Myreader.Item("列宽")
@@ -154,6 +155,8 @@ Partial Public Class Frm工资管理_人事档案
                 i = i + 1
             End While
             Myreader.Close()
+            C1FlexGrid1.Cols("ID").Visible = False
+            C1FlexGrid1.Cols("相片").Visible = False
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -207,8 +210,8 @@ Partial Public Class Frm工资管理_人事档案
 
     Private Sub 删除_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 删除.Click
         Try
-            ' More than one grid row means at least one data row exists besides the header.
-            If C1FlexGrid1.Rows.Count > 1 Then
+            ' Row 0 is the header; Row is -1 when no employee is selected.
+            If C1FlexGrid1.Row > 0 Then
                 If MsgBox("确定删除该员工及该员工所属的所有信息吗？", MsgBoxStyle.OkCancel + MsgBoxStyle.Information) = MsgBoxResult.Ok Then
                     Cmd = New OleDbCommand("SELECT 人事档案ID FROM 工资表 WHERE 人事档案ID=?", FrmLogin.SystemCon)
                     ' Grid row N holds view item N - 1 because of the header row.
@@ -219,6 +222,13 @@ Partial Public Class Frm工资管理_人事档案
                         If MsgBox("该员工已存在工资数据,是否继续？", MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.No Then Exit Sub
                     End If
                     Cmd = New OleDbCommand("DELETE * FROM 人事档案 WHERE ID=?", FrmLogin.SystemCon)
+                    Cmd.Parameters.AddWithValue("?", Dv1(C1FlexGrid1.Row - 1)("ID"))
+                    Cmd.ExecuteNonQuery()
+                    ' The employee's wage rows go with the record, as the prompt says.
+                    Cmd = New OleDbCommand("DELETE * FROM 工资表 WHERE 人事档案ID=?", FrmLogin.SystemCon)
+                    Cmd.Parameters.AddWithValue("?", Dv1(C1FlexGrid1.Row - 1)("ID"))
+                    Cmd.ExecuteNonQuery()
+                    Cmd = New OleDbCommand("DELETE * FROM 计件工资 WHERE 人事档案ID=?", FrmLogin.SystemCon)
                     Cmd.Parameters.AddWithValue("?", Dv1(C1FlexGrid1.Row - 1)("ID"))
                     Cmd.ExecuteNonQuery()
                     ' The row is removed from the view after the database delete, so the grid

@@ -187,9 +187,11 @@ Partial Public Class Frm固定资产_固定资产卡片
                         存放地点.Text = Myreader("存放地点")
                         原值.Text = Myreader("原值")
                         期初累计折旧.Text = Myreader("累计折旧")
+                        累计折旧.Text = Myreader("累计折旧")
                         预计净残值.Text = Myreader("预计净残值")
                         预计使用期数.Text = Myreader("预计使用期数")
                         期初已使用期间数.Text = Myreader("已使用期间数")
+                        已使用期间数.Text = Myreader("已使用期间数")
                         开始使用日期.Text = CDate(Myreader("开始使用日期")).ToLongDateString
                         固定资产科目.value = Myreader("固定资产科目")
                         固定资产科目.Text = Myreader("固定资产科目全称")
@@ -208,6 +210,10 @@ Partial Public Class Frm固定资产_固定资产卡片
                     End While
                     Myreader.Close()
             End Select
+            ' 审核 is offered for an unaudited card opened by 修改; an audited card reached by the
+            ' navigation below cannot be saved, as 修改 refuses it in the list.
+            审核.Enabled = (Me.Text.Substring(0, 2) = "修改" And 审核人.Text = "")
+            保存.Enabled = Not (Me.Text.Substring(0, 2) = "修改" And 审核人.Text <> "")
             第一张卡片.Enabled = False
             上一张卡片.Enabled = False
             下一张卡片.Enabled = False
@@ -240,7 +246,7 @@ Partial Public Class Frm固定资产_固定资产卡片
                 Lbl已使用期数.Text = "已使用工作量："
             Else
                 Lbl预计使用期数.Text = "预计使用期数："
-                Lbl已使用期数.Text = "已使用期数："
+                Lbl已使用期数.Text = "已使用期间数："
             End If
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -220,6 +220,7 @@ Partial Public Class Frm固定资产_固定资产卡片
     End Sub
     Private Sub 审核_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 审核.Click
         Try
+            If FrmMain.CheckLimit("固定资产审核") Then Exit Sub
             Select Case True
                 ' Approval is allowed only for a card with no approver yet, and only by an
                 ' operator other than the preparer. An already approved card is left unchanged.

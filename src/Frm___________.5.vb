@@ -63,5 +63,10 @@ Partial Public Class Frm固定资产_固定资产卡片
 
     Private Sub 新增_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 新增.Click
         取消.PerformClick()
+        ' A card opened for 修改, 复制 or 变动 becomes a new card, so 保存 inserts it.
+        Me.Text = "新增固定资产卡片"
+        资产编码.Enabled = True
+        Frm固定资产卡片_Load(sender, e)
+        制单人.Text = FrmMdi.操作员.Text
     End Sub
 End Class

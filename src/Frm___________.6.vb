@@ -8,8 +8,9 @@ Partial Public Class Frm固定资产_固定资产管理
     Private Sub FieldSet()
         Try
             ' Loads the stored column settings for this window, matched on the form caption, so
-            ' each caption keeps its own layout. Only visible settings are read, in 排序 order.
-            Cmd = New OleDb.OleDbCommand("SELECT 列名,列宽,显示,数据类型 FROM 列属性 WHERE 所属窗体=? AND 显示=True ORDER BY 排序 ASC", My.Forms.FrmLogin.SystemCon)
+            ' each caption keeps its own layout. All settings are read, in 排序 order; a column not
+            ' shown is hidden in place.
+            Cmd = New OleDb.OleDbCommand("SELECT 列名,列宽,显示,数据类型 FROM 列属性 WHERE 所属窗体=? ORDER BY 排序 ASC", My.Forms.FrmLogin.SystemCon)
             Cmd.Parameters.AddWithValue("所属窗体", Me.Text)
             Myreader = Cmd.ExecuteReader
             ' Starts at 1 because grid column 0 is the fixed row-header column. Settings are
@@ -20,6 +21,7 @@ Partial Public Class Frm固定资产_固定资产管理
                 C1FlexGrid1.Cols.Item(i).Name = Myreader.Item("列名")
                 C1FlexGrid1.Cols.Item(i).Caption = Myreader.Item("列名")
                 C1FlexGrid1.Cols.Item(i).Width = Myreader.Item("列宽")
+                C1FlexGrid1.Cols.Item(i).Visible = Myreader.Item("显示")
                 C1FlexGrid1.Cols.Item(i).TextAlignFixed = TextAlignEnum.CenterCenter
                 ' A data type not listed here leaves the column's type and alignment as bound.
                 Select Case Myreader.Item("数据类型")
@@ -66,7 +68,8 @@ Partial Public Class Frm固定资产_固定资产管理
 
     ''' <summary>
     ''' The form caption picks the mode. "固定资产增加" lists additions from the current period on. Any
-    ''' other caption lists changes in the current period plus additions from earlier periods, and
+    ''' other caption lists changes in the current period plus each asset's latest card from earlier
+    ''' periods (unless it was cleared), and
     ''' it opens a filter dialog first.
     ''' </summary>
     Private Sub Frm固定资产管理_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
@@ -94,7 +97,7 @@ Partial Public Class Frm固定资产_固定资产管理
                 复制.Visible = False
                 MyTable = New DataTable("固定资产")
                 Adp = New OleDb.OleDbDataAdapter
-                Adp.SelectCommand = New OleDb.OleDbCommand("SELECT ID,会计期间,备注,资产编码,资产名称,变动日期,资产类别,变动方式,经济用途,计量单位,数量,存放地点,原值,累计折旧,预计净残值,预计使用期数,已使用期间数,开始使用日期,(SELECT 科目全称 FROM 会计科目 WHERE 科目代码=固定资产科目) AS 固定资产科目,(SELECT 科目全称 FROM 会计科目 WHERE 科目代码=累计折旧科目) AS 累计折旧科目,折旧方法,工作量单位,减值准备,(SELECT 科目全称 FROM 会计科目 WHERE 科目代码=折旧费用科目) AS 折旧费用科目,(原值-累计折旧) AS 净值,(净值-减值准备) AS 净额,(SELECT 项目全称 FROM 部门 WHERE 项目代码=使用部门) AS 使用部门,使用状态,制单人,审核人 FROM [固定资产] WHERE (备注='新增' AND 会计期间<" & My.Forms.FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & ") OR (备注<>'新增' AND 会计期间=" & My.Forms.FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & ")", My.Forms.FrmLogin.SystemCon)
+                Adp.SelectCommand = New OleDb.OleDbCommand("SELECT ID,会计期间,备注,资产编码,资产名称,变动日期,资产类别,变动方式,经济用途,计量单位,数量,存放地点,原值,累计折旧,预计净残值,预计使用期数,已使用期间数,开始使用日期,(SELECT 科目全称 FROM 会计科目 WHERE 科目代码=固定资产科目) AS 固定资产科目,(SELECT 科目全称 FROM 会计科目 WHERE 科目代码=累计折旧科目) AS 累计折旧科目,折旧方法,工作量单位,减值准备,(SELECT 科目全称 FROM 会计科目 WHERE 科目代码=折旧费用科目) AS 折旧费用科目,(原值-累计折旧) AS 净值,(净值-减值准备) AS 净额,(SELECT 项目全称 FROM 部门 WHERE 项目代码=使用部门) AS 使用部门,使用状态,制单人,审核人 FROM [固定资产] WHERE (会计期间<" & My.Forms.FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & " AND 备注<>'清理' AND ID IN (SELECT (SELECT TOP 1 ID FROM 固定资产 AS B WHERE B.资产编码=A.资产编码 AND B.会计期间<" & My.Forms.FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & " ORDER BY 变动日期 DESC) FROM (SELECT DISTINCT 资产编码 FROM 固定资产) AS A)) OR (备注<>'新增' AND 会计期间=" & My.Forms.FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & ")", My.Forms.FrmLogin.SystemCon)
                 Adp.Fill(MyTable)
                 Dv1.Table = MyTable
 
@@ -109,9 +112,9 @@ Partial Public Class Frm固定资产_固定资产管理
                     FieldSet()
                     For i As Short = 1 To C1FlexGrid1.Rows.Count - 1
                         ' This tint is also the marker that 修改 checks to refuse editing
-                        ' earlier-period additions. Changing the colour here, in AddFlex and in 修改
+                        ' earlier-period cards. Changing the colour here, in AddFlex and in 修改
                         ' must go together.
-                        If C1FlexGrid1.Rows(i).Item("备注") = "新增" Then C1FlexGrid1.Rows(i).StyleNew.BackColor = Color.FromArgb(255, 255, 218)
+                        If C1FlexGrid1.Rows(i).Item("会计期间") < Val(My.Forms.FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "")) Then C1FlexGrid1.Rows(i).StyleNew.BackColor = Color.FromArgb(255, 255, 218)
                     Next
                 End If
             End If
@@ -220,7 +223,7 @@ Partial Public Class Frm固定资产_固定资产管理
         Else
             MyTable = New DataTable("固定资产")
             Adp = New OleDb.OleDbDataAdapter
-            Adp.SelectCommand = New OleDb.OleDbCommand("SELECT ID,会计期间,备注,资产编码,资产名称,变动日期,资产类别,变动方式,经济用途,计量单位,数量,存放地点,原值,累计折旧,预计净残值,预计使用期数,已使用期间数,开始使用日期,(SELECT 科目全称 FROM 会计科目 WHERE 科目代码=固定资产科目) AS 固定资产科目,(SELECT 科目全称 FROM 会计科目 WHERE 科目代码=累计折旧科目) AS 累计折旧科目,折旧方法,工作量单位,减值准备,(SELECT 科目全称 FROM 会计科目 WHERE 科目代码=折旧费用科目) AS 折旧费用科目,(原值-累计折旧) AS 净值,(净值-减值准备) AS 净额,(SELECT 项目全称 FROM 部门 WHERE 项目代码=使用部门) AS 使用部门,使用状态,制单人,审核人 FROM [固定资产] WHERE (备注='新增' AND 会计期间<" & My.Forms.FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & ") OR (备注<>'新增' AND 会计期间=" & My.Forms.FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & ")", My.Forms.FrmLogin.SystemCon)
+            Adp.SelectCommand = New OleDb.OleDbCommand("SELECT ID,会计期间,备注,资产编码,资产名称,变动日期,资产类别,变动方式,经济用途,计量单位,数量,存放地点,原值,累计折旧,预计净残值,预计使用期数,已使用期间数,开始使用日期,(SELECT 科目全称 FROM 会计科目 WHERE 科目代码=固定资产科目) AS 固定资产科目,(SELECT 科目全称 FROM 会计科目 WHERE 科目代码=累计折旧科目) AS 累计折旧科目,折旧方法,工作量单位,减值准备,(SELECT 科目全称 FROM 会计科目 WHERE 科目代码=折旧费用科目) AS 折旧费用科目,(原值-累计折旧) AS 净值,(净值-减值准备) AS 净额,(SELECT 项目全称 FROM 部门 WHERE 项目代码=使用部门) AS 使用部门,使用状态,制单人,审核人 FROM [固定资产] WHERE (会计期间<" & My.Forms.FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & " AND 备注<>'清理' AND ID IN (SELECT (SELECT TOP 1 ID FROM 固定资产 AS B WHERE B.资产编码=A.资产编码 AND B.会计期间<" & My.Forms.FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & " ORDER BY 变动日期 DESC) FROM (SELECT DISTINCT 资产编码 FROM 固定资产) AS A)) OR (备注<>'新增' AND 会计期间=" & My.Forms.FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "") & ")", My.Forms.FrmLogin.SystemCon)
             Adp.Fill(MyTable)
             Dv1.Table = MyTable
 
@@ -229,7 +232,7 @@ Partial Public Class Frm固定资产_固定资产管理
 
             FieldSet()
             For i As Short = 1 To C1FlexGrid1.Rows.Count - 1
-                If C1FlexGrid1.Rows(i).Item("备注") = "新增" Then C1FlexGrid1.Rows(i).StyleNew.BackColor = Color.FromArgb(255, 255, 218)
+                If C1FlexGrid1.Rows(i).Item("会计期间") < Val(My.Forms.FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "")) Then C1FlexGrid1.Rows(i).StyleNew.BackColor = Color.FromArgb(255, 255, 218)
             Next
         End If
     End Sub

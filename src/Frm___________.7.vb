@@ -22,12 +22,12 @@ Partial Public Class Frm固定资产_固定资产管理
                 Frm.资产编码.Value = Dv1(C1FlexGrid1.RowSel - 1)("资产编码")
                 Frm.资产名称.Value = Dv1(C1FlexGrid1.RowSel - 1)("资产名称")
                 If Frm.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    ' Adds a copy of the selected asset as a '清理' entry, with 原值 and 累计折旧 set to
-                    ' 0. Its period is the change date formatted as yyyy.MM.
+                    ' Adds a copy of the selected asset as a '清理' entry, with 原值 and both 累计折旧
+                    ' set to 0. Its period is the change date formatted as yyyy.MM.
                     Cmd = New OleDbCommand("INSERT INTO 固定资产 SELECT " & Format(CDate(Frm.变动日期.Value), "yyyy.MM") & _
                         " AS 会计期间,'清理' AS 备注,资产编码,资产名称,#" & CDate(Frm.变动日期.Value).ToShortDateString & _
                         "# AS 变动日期,资产类别," & _
-                        "? AS 变动方式,经济用途,计量单位,数量,存放地点,0 AS 原值,期初累计折旧,0 AS 累计折旧,预计净残值," & _
+                        "? AS 变动方式,经济用途,计量单位,数量,存放地点,0 AS 原值,0 AS 期初累计折旧,0 AS 累计折旧,预计净残值," & _
                         "预计使用期数,期初已使用期间数,已使用期间数,开始使用日期,固定资产科目,累计折旧科目,折旧方法,工作量单位," & _
                         "减值准备,折旧费用科目,使用部门,使用状态,? AS 制单人,审核人 " & _
                         "FROM 固定资产 WHERE ID=" & Dv1(C1FlexGrid1.RowSel - 1)("ID").ToString, FrmLogin.SystemCon)

@@ -1,0 +1,259 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Frm财务处理_明细账过滤
+    Inherits C1.Win.C1Ribbon.C1RibbonForm
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.BtnCancel = New C1.Win.C1Input.C1Button
+        Me.BtnOK = New C1.Win.C1Input.C1Button
+        Me.包括未过账凭证 = New System.Windows.Forms.CheckBox
+        Me.科目级别 = New System.Windows.Forms.NumericUpDown
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.终止科目 = New C1.Win.C1Input.C1DropDownControl
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.起始科目 = New C1.Win.C1Input.C1DropDownControl
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.起始期间 = New System.Windows.Forms.DateTimePicker
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.终止期间 = New System.Windows.Forms.DateTimePicker
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.凭证字 = New System.Windows.Forms.ComboBox
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.摘要 = New System.Windows.Forms.TextBox
+        CType(Me.科目级别, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.终止科目, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.起始科目, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'BtnCancel
+        '
+        Me.BtnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.BtnCancel.Location = New System.Drawing.Point(279, 210)
+        Me.BtnCancel.Name = "BtnCancel"
+        Me.BtnCancel.Size = New System.Drawing.Size(75, 23)
+        Me.BtnCancel.TabIndex = 12
+        Me.BtnCancel.Text = "取消"
+        Me.BtnCancel.UseVisualStyleBackColor = True
+        Me.BtnCancel.VisualStyleBaseStyle = C1.Win.C1Input.VisualStyle.Office2007Blue
+        '
+        'BtnOK
+        '
+        Me.BtnOK.Location = New System.Drawing.Point(198, 210)
+        Me.BtnOK.Name = "BtnOK"
+        Me.BtnOK.Size = New System.Drawing.Size(75, 23)
+        Me.BtnOK.TabIndex = 11
+        Me.BtnOK.Text = "确定"
+        Me.BtnOK.UseVisualStyleBackColor = True
+        Me.BtnOK.VisualStyleBaseStyle = C1.Win.C1Input.VisualStyle.Office2007Blue
+        '
+        '包括未过账凭证
+        '
+        Me.包括未过账凭证.AutoSize = True
+        Me.包括未过账凭证.Location = New System.Drawing.Point(239, 97)
+        Me.包括未过账凭证.Name = "包括未过账凭证"
+        Me.包括未过账凭证.Size = New System.Drawing.Size(108, 16)
+        Me.包括未过账凭证.TabIndex = 7
+        Me.包括未过账凭证.Text = "包括未过账凭证"
+        Me.包括未过账凭证.UseVisualStyleBackColor = True
+        '
+        '科目级别
+        '
+        Me.科目级别.Location = New System.Drawing.Point(99, 95)
+        Me.科目级别.Maximum = New Decimal(New Integer() {6, 0, 0, 0})
+        Me.科目级别.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.科目级别.Name = "科目级别"
+        Me.科目级别.Size = New System.Drawing.Size(109, 21)
+        Me.科目级别.TabIndex = 6
+        Me.科目级别.Value = New Decimal(New Integer() {1, 0, 0, 0})
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Location = New System.Drawing.Point(33, 99)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(65, 12)
+        Me.Label5.TabIndex = 13
+        Me.Label5.Text = "科目级别："
+        '
+        '终止科目
+        '
+        Me.终止科目.Location = New System.Drawing.Point(239, 58)
+        Me.终止科目.Name = "终止科目"
+        Me.终止科目.Size = New System.Drawing.Size(113, 21)
+        Me.终止科目.TabIndex = 5
+        Me.终止科目.Tag = Nothing
+        Me.终止科目.VisibleButtons = C1.Win.C1Input.DropDownControlButtonFlags.Modal
+        Me.终止科目.VisualStyle = C1.Win.C1Input.VisualStyle.System
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(216, 62)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(17, 12)
+        Me.Label4.TabIndex = 14
+        Me.Label4.Text = "至"
+        '
+        '起始科目
+        '
+        Me.起始科目.Location = New System.Drawing.Point(99, 58)
+        Me.起始科目.Name = "起始科目"
+        Me.起始科目.Size = New System.Drawing.Size(113, 21)
+        Me.起始科目.TabIndex = 4
+        Me.起始科目.Tag = Nothing
+        Me.起始科目.VisibleButtons = C1.Win.C1Input.DropDownControlButtonFlags.Modal
+        Me.起始科目.VisualStyle = C1.Win.C1Input.VisualStyle.System
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(33, 62)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(65, 12)
+        Me.Label3.TabIndex = 15
+        Me.Label3.Text = "科目代码："
+        '
+        '起始期间
+        '
+        Me.起始期间.CustomFormat = "yyyy年MM月"
+        Me.起始期间.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.起始期间.Location = New System.Drawing.Point(99, 21)
+        Me.起始期间.Name = "起始期间"
+        Me.起始期间.ShowUpDown = True
+        Me.起始期间.Size = New System.Drawing.Size(113, 21)
+        Me.起始期间.TabIndex = 2
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(216, 25)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(17, 12)
+        Me.Label2.TabIndex = 16
+        Me.Label2.Text = "至"
+        '
+        '终止期间
+        '
+        Me.终止期间.CustomFormat = "yyyy年MM月"
+        Me.终止期间.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.终止期间.Location = New System.Drawing.Point(239, 21)
+        Me.终止期间.Name = "终止期间"
+        Me.终止期间.ShowUpDown = True
+        Me.终止期间.Size = New System.Drawing.Size(113, 21)
+        Me.终止期间.TabIndex = 3
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(33, 25)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(65, 12)
+        Me.Label1.TabIndex = 17
+        Me.Label1.Text = "会计期间："
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Location = New System.Drawing.Point(33, 136)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(65, 12)
+        Me.Label6.TabIndex = 18
+        Me.Label6.Text = "凭 证 字："
+        '
+        '凭证字
+        '
+        Me.凭证字.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.凭证字.Location = New System.Drawing.Point(99, 132)
+        Me.凭证字.Name = "凭证字"
+        Me.凭证字.Size = New System.Drawing.Size(109, 20)
+        Me.凭证字.TabIndex = 8
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Location = New System.Drawing.Point(33, 171)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(65, 12)
+        Me.Label7.TabIndex = 19
+        Me.Label7.Text = "摘要包含："
+        '
+        '摘要
+        '
+        Me.摘要.Location = New System.Drawing.Point(99, 167)
+        Me.摘要.Name = "摘要"
+        Me.摘要.Size = New System.Drawing.Size(253, 21)
+        Me.摘要.TabIndex = 9
+        '
+        'Frm财务处理_明细账过滤
+        '
+        Me.AcceptButton = Me.BtnOK
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(234, Byte), Integer), CType(CType(241, Byte), Integer), CType(CType(250, Byte), Integer))
+        Me.CancelButton = Me.BtnCancel
+        Me.ClientSize = New System.Drawing.Size(386, 250)
+        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.凭证字)
+        Me.Controls.Add(Me.Label7)
+        Me.Controls.Add(Me.摘要)
+        Me.Controls.Add(Me.起始期间)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.终止期间)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.BtnCancel)
+        Me.Controls.Add(Me.BtnOK)
+        Me.Controls.Add(Me.包括未过账凭证)
+        Me.Controls.Add(Me.科目级别)
+        Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.终止科目)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.起始科目)
+        Me.Controls.Add(Me.Label3)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "Frm明细账过滤"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Frm明细账过滤"
+        CType(Me.科目级别, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.终止科目, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.起始科目, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents BtnCancel As C1.Win.C1Input.C1Button
+    Friend WithEvents BtnOK As C1.Win.C1Input.C1Button
+    Friend WithEvents 包括未过账凭证 As System.Windows.Forms.CheckBox
+    Friend WithEvents 科目级别 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents 终止科目 As C1.Win.C1Input.C1DropDownControl
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents 起始科目 As C1.Win.C1Input.C1DropDownControl
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents 起始期间 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents 终止期间 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents 凭证字 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents 摘要 As System.Windows.Forms.TextBox
+End Class

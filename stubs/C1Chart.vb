@@ -1,0 +1,2 @@
+Namespace C1.Win.C1Chart
+End Namespace
