@@ -96,9 +96,9 @@ Partial Public Class FrmLogin
             End If
             If Not SystemCon Is Nothing Then SystemCon.Close()
             SystemCon = Con
+            FrmMdi.操作员.Text = 用户名称.Text
             Addlogin(DBPath)
             FrmMdi.Text = "jalbelor - " & DBPath
-            FrmMdi.操作员.Text = 用户名称.Text
             Cmd = New OleDbCommand("SELECT 单位名称 FROM 账套设置", SystemCon)
             FrmMdi.单位名称.Text = Cmd.ExecuteScalar.ToString
             Me.Hide()

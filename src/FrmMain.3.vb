@@ -254,10 +254,10 @@ Partial Public Class FrmMain
                         If Not IsDBNull(Cmd.ExecuteScalar()) Then OpenFileDialog.InitialDirectory = Cmd.ExecuteScalar
                         If OpenFileDialog.ShowDialog = Windows.Forms.DialogResult.OK And OpenFileDialog.FileName.Length > 0 Then
                             C1zipini.Open(OpenFileDialog.FileName)
-                            ' The folder is normalized to end in exactly one backslash, so the
+                            ' The folder is normalized to end in exactly one separator (\ on Windows), so the
                             ' prefix test below cannot accept a sibling such as C:\Data2 when the
                             ' archive is in C:\Data.
-                            Dim RestoreDir As String = Path.GetFullPath(Path.GetDirectoryName(OpenFileDialog.FileName)).TrimEnd("\"c) & "\"
+                            Dim RestoreDir As String = Path.GetFullPath(Path.GetDirectoryName(OpenFileDialog.FileName)).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
                             ' Only the first entry is restored. An entry name that is rooted or
                             ' climbs with ..\ resolves outside RestoreDir and is rejected below.
                             Dim DBPath As String = Path.GetFullPath(Path.Combine(RestoreDir, C1zipini.Entries(0).FileName))

@@ -266,6 +266,7 @@ Partial Public Class FrmMain
                         Else
                             MyTpge2.Links.Add(TopicLink)
                         End If
+                        RemoveHandler 报表.LinkClick, AddressOf LinkLbl_LinkClick
                         AddHandler 报表.LinkClick, AddressOf LinkLbl_LinkClick
                     End While
                     Myreader.Close()

@@ -22,9 +22,9 @@ Partial Public Class Frm固定资产账表
 
     Private Sub BackColorRow(ByVal s As String)
         Try
-            ' Starts at 1 to skip the header row. Any exception, such as an empty cell, ends
+            ' Starts after the header rows (one or two). Any exception, such as an empty cell, ends
             ' shading for the remaining rows.
-            For I As Short = 1 To C1FlexGrid1.Rows.Count - 1
+            For I As Short = C1FlexGrid1.Rows.Fixed To C1FlexGrid1.Rows.Count - 1
                 ' s names the column that holds the row label; the labels must match exactly,
                 ' including the two spaces.
                 Select Case C1FlexGrid1.Rows(I)(s).ToString

@@ -271,12 +271,43 @@ Partial Public Class Frm固定资产账表
                     C1FlexGrid1.AllowMerging = AllowMergingEnum.RestrictAll
 
                     ' This report keeps one header row, so only row 0 gets the group caption.
-                    C1FlexGrid1.Rows(0)("汇总项目") = Frm固定资产变动情况表.汇总项目.Text
+                    C1FlexGrid1.Rows(0)("汇总项目") = Frm固定资产_折旧费用分配表.汇总项目.Text
                     C1FlexGrid1.Cols("汇总项目").AllowMerging = True
 
                     BackColorRow("费用科目代码")
 
                 Case "固定资产明细账"
+                    ' 余额 runs down the lines from 期初余额; 本期合计 sums the lines of its month and 本年累计
+                    ' those of its year up to that month.
+                    Dim 余额() As Double = {0, 0, 0}
+                    Dim 组() As String = {"原值", "累计折旧", "减值准备"}
+                    For Each R As DataRow In FilterTable.Rows
+                        If R("N") = 0 Then
+                            For k As Integer = 0 To 2
+                                余额(k) = IIf(IsDBNull(R(组(k) & "余额")), 0, R(组(k) & "余额"))
+                            Next
+                        ElseIf R("N") = 1 Then
+                            For k As Integer = 0 To 2
+                                ' 原值 is a debit balance, 累计折旧 and 减值准备 are credit balances.
+                                余额(k) += IIf(k = 0, 1, -1) * (IIf(IsDBNull(R(组(k) & "借方")), 0, R(组(k) & "借方")) - IIf(IsDBNull(R(组(k) & "贷方")), 0, R(组(k) & "贷方")))
+                            Next
+                        Else
+                            Dim 止 As Date = CDate(R("日期"))
+                            Dim 起 As Date = IIf(R("N") = 2, DateSerial(止.Year, 止.Month, 1), DateSerial(止.Year, 1, 1))
+                            For Each 列 As String In New String() {"原值借方", "原值贷方", "累计折旧借方", "累计折旧贷方", "减值准备借方", "减值准备贷方"}
+                                Dim 合计 As Double = 0
+                                For Each D As DataRow In FilterTable.Rows
+                                    If D("N") = 1 AndAlso Not IsDBNull(D("日期")) AndAlso Not IsDBNull(D(列)) AndAlso CDate(D("日期")).Date >= 起 AndAlso CDate(D("日期")).Date <= 止 Then 合计 += D(列)
+                                Next
+                                R(列) = 合计
+                            Next
+                        End If
+                        For k As Integer = 0 To 2
+                            R(组(k) & "余额") = 余额(k)
+                        Next
+                        R("净值") = 余额(0) - 余额(1)
+                        R("净额") = 余额(0) - 余额(1) - 余额(2)
+                    Next
                     C1FlexGrid1.DataSource = FilterTable
 
                     FieldSet()
@@ -344,6 +375,21 @@ Partial Public Class Frm固定资产账表
                     BackColorRow("摘要")
 
                 Case "固定资产折旧明细表"
+                    ' The N=1 row after each group is its 小计; a group with no asset in the report is
+                    ' dropped.
+                    For i As Int16 = FilterTable.Rows.Count - 1 To 0 Step -1
+                        If FilterTable.Rows(i)("N") = 1 Then
+                            Dim 条件 As String = "N=0 AND 汇总项目='" & FilterTable.Rows(i)("汇总项目").ToString & "'"
+                            If FilterTable.Select(条件).Length = 0 Then
+                                FilterTable.Rows.RemoveAt(i)
+                            Else
+                                FilterTable.Rows(i)("资产编码") = "小  计"
+                                For Each 列 As String In New String() {"原值期初余额", "原值借方", "原值贷方", "原值期末余额", "累计折旧期初余额", "累计折旧借方", "累计折旧贷方", "累计折旧期末余额", "期初净值", "期末净值", "减值准备期初余额", "减值准备借方", "减值准备贷方", "减值准备期末余额", "期初净额", "期末净额"}
+                                    FilterTable.Rows(i)(列) = FilterTable.Compute("SUM(" & 列 & ")", 条件)
+                                Next
+                            End If
+                        End If
+                    Next
                     C1FlexGrid1.DataSource = FilterTable
 
                     FieldSet()

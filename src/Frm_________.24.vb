@@ -90,19 +90,19 @@ Public Class Frm财务处理_自动转账
                 Case "JF" '借方发生额
                     Cmd = New OleDbCommand("SELECT SUM(借方金额) FROM 记账凭证 WHERE 科目代码 IN (SELECT 科目代码 FROM 会计科目 WHERE (科目代码 BETWEEN '" & N & _
                     "' AND '" & F & "' OR 科目代码 LIKE '" & F & "%')) " & C & " AND 作废标志=FALSE AND (会计期间 BETWEEN " & Year & "." & 月1 & " AND " & Year & "." & 月2 & ")", FrmLogin.SystemCon)
-                    ACCT = Cmd.ExecuteScalar
+                    ACCT = Val(Cmd.ExecuteScalar.ToString) '没有发生额时 SUM 为 NULL，取 0
                 Case "DF" '贷方发生额
                     Cmd = New OleDbCommand("SELECT SUM(贷方金额) FROM 记账凭证 WHERE 科目代码 IN (SELECT 科目代码 FROM 会计科目 WHERE (科目代码 BETWEEN '" & N & _
                     "' AND '" & F & "' OR 科目代码 LIKE '" & F & "%')) " & C & " AND 作废标志=FALSE AND (会计期间 BETWEEN " & Year & "." & 月1 & " AND " & Year & "." & 月2 & ")", FrmLogin.SystemCon)
-                    ACCT = Cmd.ExecuteScalar
+                    ACCT = Val(Cmd.ExecuteScalar.ToString) '没有发生额时 SUM 为 NULL，取 0
                 Case "JL" '借方累计发生额
                     Cmd = New OleDbCommand("SELECT SUM(借方金额) FROM 记账凭证 WHERE 科目代码 IN (SELECT 科目代码 FROM 会计科目 WHERE (科目代码 BETWEEN '" & N & _
                     "' AND '" & F & "' OR 科目代码 LIKE '" & F & "%')) " & C & " AND 作废标志=FALSE AND (会计期间 BETWEEN " & Year & ".01 AND " & Year & "." & 月2 & ")", FrmLogin.SystemCon)
-                    ACCT = Cmd.ExecuteScalar
+                    ACCT = Val(Cmd.ExecuteScalar.ToString) '没有发生额时 SUM 为 NULL，取 0
                 Case "DL" '贷方累计发生额
                     Cmd = New OleDbCommand("SELECT SUM(贷方金额) FROM 记账凭证 WHERE 科目代码 IN (SELECT 科目代码 FROM 会计科目 WHERE (科目代码 BETWEEN '" & N & _
                     "' AND '" & F & "' OR 科目代码 LIKE '" & F & "%')) " & C & " AND 作废标志=FALSE AND (会计期间 BETWEEN " & Year & ".01 AND " & Year & "." & 月2 & ")", FrmLogin.SystemCon)
-                    ACCT = Cmd.ExecuteScalar
+                    ACCT = Val(Cmd.ExecuteScalar.ToString) '没有发生额时 SUM 为 NULL，取 0
                 Case "SY" '本期发生净额
                     Cmd = New OleDbCommand("SELECT SUM(IIF(借贷方向='贷',-1,1)*IIF(金额 IS NULL,0,金额)) FROM " & _
                     "(SELECT 借贷方向,(SELECT SUM(借方金额)-SUM(贷方金额) FROM 记账凭证 WHERE 记账凭证.科目代码=会计科目.科目代码 " & C & _

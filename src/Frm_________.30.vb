@@ -38,14 +38,14 @@ Partial Public Class Frm财务处理_记账凭证
                                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 20, _
                                                 e.MarginBounds.Width, 30), CenterAlign)
                 e.Graphics.DrawLine(LinePen, _
-                                    e.MarginBounds.Width / 2 - 90 + e.PageSettings.Margins.Left, _
+                                    CSng(e.MarginBounds.Width / 2 - 90 + e.PageSettings.Margins.Left), _
                                     e.PageSettings.Margins.Top + I * Me.ItemHeight + 46, _
-                                    e.MarginBounds.Width / 2 + 90 + e.PageSettings.Margins.Left, _
+                                    CSng(e.MarginBounds.Width / 2 + 90 + e.PageSettings.Margins.Left), _
                                     e.PageSettings.Margins.Top + I * Me.ItemHeight + 46)
                 e.Graphics.DrawLine(LinePen, _
-                                    e.MarginBounds.Width / 2 - 90 + e.PageSettings.Margins.Left, _
+                                    CSng(e.MarginBounds.Width / 2 - 90 + e.PageSettings.Margins.Left), _
                                     e.PageSettings.Margins.Top + I * Me.ItemHeight + 48, _
-                                    e.MarginBounds.Width / 2 + 90 + e.PageSettings.Margins.Left, _
+                                    CSng(e.MarginBounds.Width / 2 + 90 + e.PageSettings.Margins.Left), _
                                     e.PageSettings.Margins.Top + I * Me.ItemHeight + 48)
                 ' Prints 作  废 beside the title only while Lblzh is visible, otherwise an empty
                 ' string.
@@ -170,7 +170,7 @@ Partial Public Class Frm财务处理_记账凭证
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + (tms + 1) * hg, _
                                 df, hg), RightAlign)
                 Else
-                    e.Graphics.DrawLine(SpaceLine, e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + (tms + 1.5) * hg, e.PageSettings.Margins.Left + e.MarginBounds.Width, e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + (tms + 1.5) * hg)   '表格
+                    e.Graphics.DrawLine(SpaceLine, e.PageSettings.Margins.Left, CSng(e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + (tms + 1.5) * hg), e.PageSettings.Margins.Left + e.MarginBounds.Width, CSng(e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + (tms + 1.5) * hg))   '表格
                 End If
 
                 ' The five sign-off labels each take a fifth of the margin width, starting at 0,

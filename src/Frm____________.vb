@@ -1,6 +1,19 @@
 Public Class Frm固定资产_折旧费用分配表
 
     ''' <summary>
+    ''' Mono destroys a modal dialog's handles when it closes, and a DateTimePicker without a handle
+    ''' gives an empty Text, while the report reads the periods' Text after the dialog: the handles
+    ''' are made again before returning.
+    ''' </summary>
+    Public Shadows Function ShowDialog() As DialogResult
+        ShowDialog = MyBase.ShowDialog()
+        For Each 期间控件 As DateTimePicker In New DateTimePicker() {起始期间, 截止期间}
+            Dim 句柄 As IntPtr = 期间控件.Handle
+        Next
+    End Function
+
+
+    ''' <summary>
     ''' Any Text change resets both months to day 1 of the current period, and the grouping to its
     ''' first item.
     ''' </summary>

@@ -57,6 +57,8 @@ Public Class Frm初始化_初始数据
 
     Private Sub BtnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSave.Click
         Try
+            ' 正在编辑的单元格先结束编辑，录入的数才进到表里
+            C1FlexGrid1.FinishEditing(False)
             For Each Row As DataRow In MyTable.Rows
                 Cmd = New OleDbCommand("UPDATE 会计科目 SET 期初余额=?,累计借方=?,累计贷方=?,期初数量余额=? WHERE 科目代码=?", FrmLogin.SystemCon)
                 For Each Col As String In New String() {"期初余额", "累计借方", "累计贷方", "期初数量余额"}

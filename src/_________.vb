@@ -91,7 +91,7 @@ Public Class Frm固定资产_资产类别
             ' "GD" with 10 digits gives "GD00000000". A prefix as long as the count or longer
             ' leaves the preview blank.
             If 卡片编码位数.Value - Len(卡片编码前缀.Text) > 0 Then
-                卡片编码示例.Text = 卡片编码前缀.Text & StrDup(卡片编码位数.Value - Len(卡片编码前缀.Text), "0")
+                卡片编码示例.Text = 卡片编码前缀.Text & StrDup(CInt(卡片编码位数.Value) - Len(卡片编码前缀.Text), "0")
             Else
                 卡片编码示例.Text = ""
             End If

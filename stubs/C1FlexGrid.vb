@@ -972,7 +972,9 @@ Namespace C1.Win.C1FlexGrid
             If row < 0 OrElse col < 0 OrElse row >= _rows.Count OrElse col >= _cols.Count Then Return single_
             For i As Integer = 0 To _merged.Count - 1
                 Dim m As CellRange = _merged(i)
-                If m.Contains(row, col) Then Return New CellRange(Me, m.TopRow, m.LeftCol, m.BottomRow, m.RightCol)
+                ' A range reaching past the grid (职员信息 merges rows 0-7 for its photo whatever the row count)
+                ' covers only the cells that exist.
+                If m.Contains(row, col) Then Return New CellRange(Me, m.TopRow, m.LeftCol, Math.Min(m.BottomRow, _rows.Count - 1), Math.Min(m.RightCol, _cols.Count - 1))
             Next
             Dim mode As AllowMergingEnum = _allowMerging
             If mode = AllowMergingEnum.None OrElse mode = AllowMergingEnum.Custom Then Return single_

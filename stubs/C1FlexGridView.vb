@@ -1265,7 +1265,10 @@ Namespace C1.Win.C1FlexGrid
             End If
             If highlighted Then st.ForeColor = _styles.Highlight.ForeColor
             Dim img As Image = _rows.ItemAt(r).GetImage(_cols.ItemAt(c))
-            If img IsNot Nothing Then DrawImage(g, img, rect, If(st._hasImageAlign, st.ImageAlign, ImageAlignEnum.LeftCenter))
+            If img IsNot Nothing Then
+                Dim align As ImageAlignEnum = If(GetDataDisplay(r, c) = "", ImageAlignEnum.CenterCenter, ImageAlignEnum.LeftCenter)
+                DrawImage(g, img, rect, If(st._hasImageAlign, st.ImageAlign, align))
+            End If
             If Not fixedCell AndAlso st.DataType Is GetType(Boolean) Then
                 Dim box As New Rectangle(rect.X + (rect.Width - 13) \ 2, rect.Y + (rect.Height - 13) \ 2, 13, 13)
                 ControlPaint.DrawCheckBox(g, box, If(ToBool(GetCellValue(r, c)), ButtonState.Checked Or ButtonState.Flat, ButtonState.Flat))

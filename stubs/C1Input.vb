@@ -743,8 +743,7 @@ Namespace C1.Win.C1Input
         End Function
 
         ''' <summary>True while the drop-down is shown.</summary>
-        <Browsable(False)>
-        Public ReadOnly Property DroppedDown As Boolean
+        Friend ReadOnly Property DroppedDown As Boolean
             Get
                 Return _host IsNot Nothing AndAlso _host.Visible
             End Get
@@ -764,6 +763,10 @@ Namespace C1.Win.C1Input
         Friend Overridable Sub OnDropDownOpening()
         End Sub
 
+        ''' <summary>Called once the drop-down shows; the drop-down is then fitted to its content again.</summary>
+        Friend Overridable Sub OnDropDownShown()
+        End Sub
+
         Public Sub OpenDropDown()
             If DroppedDown OrElse _closing Then Return
             Dim content As Control = GetDropDownContent()
@@ -777,6 +780,9 @@ Namespace C1.Win.C1Input
             Finally
                 SuppressFocusRelay = False
             End Try
+            OnDropDownShown()
+            If DroppedDown Then _host.ClientSize = content.Size
+
 
         End Sub
 
@@ -1197,15 +1203,23 @@ Namespace C1.Win.C1Input
         End Function
 
         Friend Overrides Sub OnDropDownOpening()
-            Dim size As Size = _month.SingleMonthSize
-            _month.Size = size
             If _calendar.Font IsNot Nothing Then _month.Font = _calendar.Font
             _month.BoldedDates = _calendar.BoldedDates
             _month.AnnuallyBoldedDates = _calendar.AnnuallyBoldedDates
             _month.MonthlyBoldedDates = _calendar.MonthlyBoldedDates
             _month.ShowToday = False
+            _month.Size = _month.SingleMonthSize
             Dim current As Date = If(TypeOf Value Is Date, CDate(Value), Date.Today)
             _month.SetDate(current)
+            LayoutCalendar()
+        End Sub
+
+        ''' <summary>The calendar may take another height once shown: the buttons and the drop-down follow it.</summary>
+        Friend Overrides Sub OnDropDownShown()
+            LayoutCalendar()
+        End Sub
+
+        Private Sub LayoutCalendar()
             Dim buttonTop As Integer = _month.Height + 2
             Dim x As Integer = 2
             _today.Text = _calendar.TodayText.Replace("&", "")

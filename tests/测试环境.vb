@@ -31,13 +31,28 @@ Public Module 界面
     Public Sub 运行(ByVal 动作 As Action)
         启动()
         Dim 错误 As Exception = Nothing
-        宿主.Invoke(New MethodInvoker(Sub()
-                                         Try
-                                             动作()
-                                         Catch ex As Exception
-                                             错误 = ex
-                                         End Try
-                                     End Sub))
+        Dim 完成 As New ManualResetEvent(False)
+        宿主.BeginInvoke(New MethodInvoker(Sub()
+                                              Try
+                                                  动作()
+                                              Catch ex As Exception
+                                                  错误 = ex
+                                              Finally
+                                                  完成.Set()
+                                              End Try
+                                          End Sub))
+        If Not 完成.WaitOne(120000) Then
+            '一个没有应答的对话框挡住了测试：把它们都关掉，测试记为失败
+            Dim 窗口 As String = ""
+            Do
+                宿主.BeginInvoke(New MethodInvoker(Sub()
+                                                      For Each F As Form In Application.OpenForms.Cast(Of Form).ToList
+                                                          If F.Modal Then 窗口 &= F.GetType.Name & " " : F.DialogResult = DialogResult.Cancel
+                                                      Next
+                                                  End Sub))
+            Loop Until 完成.WaitOne(1000)
+            Throw New TimeoutException("测试超时，未应答的窗口：" & 窗口)
+        End If
         If 错误 IsNot Nothing Then Throw New TargetInvocationException(错误.Message, 错误)
     End Sub
 
@@ -49,7 +64,7 @@ Public Module 界面
     ''' <summary>下一个文件对话框填入文件名并确认。</summary>
     Public Sub 文件对话框(ByVal 文件名 As String)
         对话框处理.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
-            Function(f) f.GetType.FullName = "System.Windows.Forms.FileDialog+FileDialogForm" OrElse f.AcceptButton IsNot Nothing AndAlso f.GetType.Namespace = "System.Windows.Forms" AndAlso f.GetType.DeclaringType IsNot Nothing AndAlso GetType(FileDialog).IsAssignableFrom(f.GetType.DeclaringType),
+            Function(f) f.GetType.FullName = "System.Windows.Forms.CommonDialog+DialogForm",
             Sub(f)
                 For Each C As Control In 全部控件(f)
                     If TypeOf C Is ComboBox AndAlso C.Name = "" AndAlso CType(C, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then C.Text = 文件名
@@ -96,9 +111,10 @@ Public Module 界面
             End If
             For i = 0 To 对话框处理.Count - 1
                 If 对话框处理(i).Key(F) Then
-                    Dim 处理 = 对话框处理(i).Value
+                    Dim 处理 = 对话框处理(i).Value, 窗 = F
                     对话框处理.RemoveAt(i)
-                    处理(F)
+                    '处理中可能再弹出对话框，故放到定时器之外执行
+                    宿主.BeginInvoke(New MethodInvoker(Sub() 处理(窗)))
                     Exit For
                 End If
             Next
