@@ -50,6 +50,8 @@ Partial Public Class FrmMain
                         If Cmd.ExecuteScalar > 0 Then
                             ' The default form instance is reused, so a second click brings back
                             ' the same window instead of opening another.
+                            ' The window builds its report only when first shown, so another report gets a new window.
+                            If Frm财务处理_账簿.Visible And Frm财务处理_账簿.Text <> "会计分录序时簿" Then Frm财务处理_账簿.Close()
                             Frm财务处理_账簿.MdiParent = FrmMdi
                             Frm财务处理_账簿.Text = "会计分录序时簿"
                             Frm财务处理_账簿.Show()

@@ -33,8 +33,10 @@ Partial Public Class FrmMain
                         ' 记账凭证 table, a warning is shown instead.
                         Cmd = New OleDbCommand("SELECT COUNT(ID) FROM 记账凭证", FrmLogin.SystemCon)
                         If Cmd.ExecuteScalar > 0 Then
-                            ' This is the form's default instance, so all nine ledger reports
-                            ' share one window. The most recent click sets its title.
+                            ' This is the form's default instance, so the nine ledger reports
+                            ' share one window, one report at a time.
+                            ' The window builds its report only when first shown, so another report gets a new window.
+                            If Frm财务处理_账簿.Visible And Frm财务处理_账簿.Text <> e.Link.Text Then Frm财务处理_账簿.Close()
                             Frm财务处理_账簿.MdiParent = FrmMdi
                             Frm财务处理_账簿.Text = e.Link.Text
                             Frm财务处理_账簿.Show()

@@ -245,7 +245,8 @@ Public Class Frm工资管理_职员信息
                             ' One UPDATE is run per field. The value is also written into Dv1 so
                             ' the 人事档案 list shows it without a requery.
                             Cmd = New OleDb.OleDbCommand("UPDATE 人事档案 SET " & Me.C1FlexGrid1.Item(i, j * 2).ToString.TrimEnd(New Char() {"："}) & "=? WHERE ID=" & Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.Row - 1)("ID").ToString, FrmLogin.SystemCon)
-                            Cmd.Parameters.AddWithValue("?", 单元格参数值(Me.C1FlexGrid1.Item(i, j * 2 + 1).ToString))
+                            ' & "" rather than .ToString: an empty value cell holds Nothing.
+                            Cmd.Parameters.AddWithValue("?", 单元格参数值(Me.C1FlexGrid1.Item(i, j * 2 + 1) & ""))
                             Cmd.ExecuteNonQuery()
                             Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.Row - 1)(Me.C1FlexGrid1.Item(i, j * 2).ToString.TrimEnd(New Char() {"："})) = Me.C1FlexGrid1.Item(i, j * 2 + 1)
                         End If

@@ -173,8 +173,8 @@ Partial Class Frm工资管理_工资录入
         '
         Me.C1CommandDock1.AutoSize = False
         Me.C1CommandDock1.BackColor = System.Drawing.SystemColors.Control
-        Me.C1CommandDock1.Controls.Add(Me.Panel1)
         Me.C1CommandDock1.Controls.Add(Me.C1ToolBar1)
+        Me.C1CommandDock1.Controls.Add(Me.Panel1)
         Me.C1CommandDock1.Dock = System.Windows.Forms.DockStyle.Top
         Me.C1CommandDock1.Id = 1
         Me.C1CommandDock1.Location = New System.Drawing.Point(0, 0)

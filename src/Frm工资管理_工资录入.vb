@@ -252,6 +252,7 @@ Public Class Frm工资管理_工资录入
             If Me.Text = "计件工资" Then
                 For Each R As DataRow In MyTable.Rows
                     If R.RowState = DataRowState.Modified Then
+                        计价(R)
                         Cmd = New OleDbCommand("UPDATE 计件工资 SET 产品=?,工序=?,数量=?,废品数量=? WHERE ID=?", FrmLogin.SystemCon)
                         Cmd.Parameters.AddWithValue("@产品", R("产品") & "")
                         Cmd.Parameters.AddWithValue("@工序", R("工序") & "")

@@ -90,7 +90,6 @@ Partial Class Frm工资管理_工资报表
         'C1CommandLink1
         '
         Me.C1CommandLink1.Command = Me.过滤
-        Me.C1CommandLink1.Delimiter = True
         '
         'C1CommandLink2
         '
@@ -123,8 +122,8 @@ Partial Class Frm工资管理_工资报表
         '
         Me.C1CommandDock1.AutoSize = False
         Me.C1CommandDock1.BackColor = System.Drawing.SystemColors.Control
-        Me.C1CommandDock1.Controls.Add(Me.Panel1)
         Me.C1CommandDock1.Controls.Add(Me.C1ToolBar1)
+        Me.C1CommandDock1.Controls.Add(Me.Panel1)
         Me.C1CommandDock1.Dock = System.Windows.Forms.DockStyle.Top
         Me.C1CommandDock1.Id = 1
         Me.C1CommandDock1.Location = New System.Drawing.Point(0, 0)
