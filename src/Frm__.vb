@@ -127,7 +127,7 @@ Partial Public Class Frm财务处理_账簿
                                 If IsDBNull(MyTable.Rows(I - 2).Item("余额")) Then
                                     MyTable.Rows(I - 1).Item("余额") = 0
                                 Else
-                                    MyTable.Rows(I - 1).Item("余额") = MyTable.Rows(I - 2).Item("余额") * MyTable.Rows(I - 2).Item("借贷方向").ToString.Replace("借", "1").Replace("贷", "－1").Replace("平", "0")
+                                    MyTable.Rows(I - 1).Item("余额") = MyTable.Rows(I - 2).Item("余额") * MyTable.Rows(I - 2).Item("借贷方向").ToString.Replace("借", "1").Replace("贷", "-1").Replace("平", "0")
                                 End If
                                 DS = MyTable.Rows(I - 1).Item("余额")
                             End If
@@ -206,7 +206,7 @@ Partial Public Class Frm财务处理_账簿
                         MyTable.TableName = "多栏式明细账"
                         Dim MyDa As New Data.OleDb.OleDbDataAdapter
                         MyDa.SelectCommand = New OleDb.OleDbCommand("SELECT 日期1 AS 日期,凭证字号,摘要,IIF(借方金额1<>0,借方金额1,NULL)" & _
-                                                                    " AS 借方金额,IIF(贷方金额1<>0,贷方金额1,NULL) AS 贷方金额,借贷方向,IIF(余额1<>NULL,FORMAT(余额1,'#,##0.00'),NULL) AS 余额" & 发生额 & _
+                                                                    " AS 借方金额,IIF(贷方金额1<>0,贷方金额1,NULL) AS 贷方金额,借贷方向,IIF(余额1 IS NOT NULL,FORMAT(余额1,'#,##0.00'),NULL) AS 余额" & 发生额 & _
                             " FROM (SELECT 0 AS ID,DateSerial(YEAR('" & Frm多栏式明细账.起始期间.Value.ToShortDateString & "'),MONTH('" & Frm多栏式明细账.起始期间.Value.ToShortDateString & _
                                                                      "'),1) AS 日期1,'' AS 凭证字号,IIF(MONTH(日期1)='1','年初余额','期初余额') AS 摘要,0 AS 借方金额1,0 AS 贷方金额1,SWITCH(SUM(余额2.期初)>0,'借',SUM(余额2.期初)<0,'贷',SUM(余额2.期初)=0,'平') AS 借贷方向,IIF(借贷方向='平',NULL,ABS(SUM(余额2.期初))) AS 余额1 FROM (SELECT 会计科目.科目代码, 会计科目.科目名称, 科目级别, (IIF(凭证期初金额 IS NULL,0,凭证期初金额)+IIF(借贷方向='借',IIF(期初余额 IS NULL,0,期初余额),IIF(期初余额 IS NULL,0,期初余额)*-1)) AS 期初 FROM (SELECT 科目代码, (SUM(借方金额)-SUM(贷方金额)) AS 凭证期初金额 FROM 记账凭证 WHERE 会计期间<" & _
                                                                      Frm多栏式明细账.起始期间.Text.Replace("年", ".").Replace("月", "") & " AND 作废标志=FALSE " & Frm多栏式明细账.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & _
@@ -246,7 +246,7 @@ Partial Public Class Frm财务处理_账簿
                                                            "' AND 凭证号=" & MyTable.Rows(I).Item("凭证字号").ToString.Substring(MyTable.Rows(I).Item("凭证字号").ToString.IndexOf("-") + 3, Len(MyTable.Rows(I).Item("凭证字号").ToString) - MyTable.Rows(I).Item("凭证字号").ToString.IndexOf("-") - 3) & _
                                                            " AND 摘要='" & EscapeQuotes(MyTable.Rows(I).Item("摘要").ToString) & "' AND 借方金额=" & MyTable.Rows(I).Item("借方金额").ToString, FrmLogin.SystemCon)
                                     Dim Str As Integer = Frm多栏式明细账.C1FlexGrid1.FindRow(Cmd.ExecuteScalar, 1, 2, True, True, True)
-                                    MyTable.Rows(I).Item(Frm多栏式明细账.C1FlexGrid1.Rows.Item(Str).Item("栏目名称")) = Format((MyTable.Rows(I).Item("借方金额") * Frm多栏式明细账.C1FlexGrid1.Rows.Item(Str).Item("方向").ToString.Replace("借", "1").Replace("贷", "－1")), "N2")
+                                    MyTable.Rows(I).Item(Frm多栏式明细账.C1FlexGrid1.Rows.Item(Str).Item("栏目名称")) = Format((MyTable.Rows(I).Item("借方金额") * Frm多栏式明细账.C1FlexGrid1.Rows.Item(Str).Item("方向").ToString.Replace("借", "1").Replace("贷", "-1")), "N2")
                                 End If
                                 If Not IsDBNull(MyTable.Rows(I).Item("贷方金额")) Then
                                     Cmd = New OleDbCommand("SELECT 科目代码 FROM 记账凭证 WHERE 日期=#" & _
@@ -516,7 +516,7 @@ Partial Public Class Frm财务处理_账簿
                         Dim MyDa As New Data.OleDb.OleDbDataAdapter
                         '=======================================================
                         MyDa.SelectCommand = New OleDbCommand( _
-                            "SELECT 科目代码, 科目名称1 AS 科目名称,期初借方 AS 期初余额借方,期初贷方 AS 期初余额贷方,IIF(本期借方金额1=0,NULL,本期借方金额1) AS 本期发生借方,IIF(本期贷方金额1=0,NULL,本期贷方金额1) AS 本期发生贷方,IIF(本年借方金额1=0,NULL,本年借方金额1)+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & Frm总账过滤.起始期间.Value.Year.ToString & "',(SELECT SUM(累计借方) FROM 会计科目 AS B WHERE B.科目代码 LIKE 余额1.科目代码+'%'),0) AS 本年累计借方,IIF(本年贷方金额1=0,NULL,本年贷方金额1)+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & Frm总账过滤.起始期间.Value.Year.ToString & "',(SELECT SUM(累计贷方) FROM 会计科目 AS B WHERE B.科目代码 LIKE 余额1.科目代码+'%'),0) AS 本年累计贷方, 期末借方 AS 期末余额借方, 期末贷方 AS 期末余额贷方" & _
+                            "SELECT 科目代码, 科目名称1 AS 科目名称,期初借方 AS 期初余额借方,期初贷方 AS 期初余额贷方,IIF(本期借方金额1=0,NULL,本期借方金额1) AS 本期发生借方,IIF(本期贷方金额1=0,NULL,本期贷方金额1) AS 本期发生贷方,IIF(本年借方金额1 IS NULL,0,本年借方金额1)+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & Frm总账过滤.起始期间.Value.Year.ToString & "',(SELECT SUM(累计借方) FROM 会计科目 AS B WHERE B.科目代码 LIKE 余额1.科目代码+'%'),0) AS 本年累计借方,IIF(本年贷方金额1 IS NULL,0,本年贷方金额1)+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & Frm总账过滤.起始期间.Value.Year.ToString & "',(SELECT SUM(累计贷方) FROM 会计科目 AS B WHERE B.科目代码 LIKE 余额1.科目代码+'%'),0) AS 本年累计贷方, 期末借方 AS 期末余额借方, 期末贷方 AS 期末余额贷方" & _
                                 " FROM (SELECT 余额1.科目代码, STRING((余额1.科目级别-1)*2,' ')+余额1.科目名称 AS 科目名称1, 余额1.科目级别, SWITCH(SUM(余额2.期初)>0,SUM(余额2.期初)) AS 期初借方, " & _
                                 "SWITCH(SUM(余额2.期初)<0,ABS(SUM(余额2.期初))) AS 期初贷方, SUM(余额2.本期借方金额) AS 本期借方金额1, " & _
                                 "SUM(余额2.本期贷方金额) AS 本期贷方金额1, SUM(余额2.本年借方金额) AS 本年借方金额1, " & _
@@ -558,8 +558,8 @@ Partial Public Class Frm财务处理_账簿
                                                                                "SELECT '' AS 科目代码, '合计' AS 科目名称,SUM(期初借方),SUM(期初贷方),SUM(本期借方金额),SUM(本期贷方金额),SUM(本年借方金额),SUM(本年贷方金额), SUM(期末借方), SUM(期末贷方)" & _
                                                                             "FROM (SELECT 余额1.科目代码, 余额1.科目名称, 余额1.科目级别, SWITCH(SUM(余额2.期初)>0,SUM(余额2.期初)) AS 期初借方, " & _
                                 "SWITCH(SUM(余额2.期初)<0,ABS(SUM(余额2.期初))) AS 期初贷方, SUM(余额2.本期借方金额) AS 本期借方金额, " & _
-                                "SUM(余额2.本期贷方金额) AS 本期贷方金额, SUM(余额2.本年借方金额)+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & Frm总账过滤.起始期间.Value.Year.ToString & "',(SELECT SUM(累计借方) FROM 会计科目 AS B WHERE B.科目代码 LIKE 余额1.科目代码+'%'),0) AS 本年借方金额, " & _
-                                "SUM(余额2.本年贷方金额)+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & Frm总账过滤.起始期间.Value.Year.ToString & "',(SELECT SUM(累计贷方) FROM 会计科目 AS B WHERE B.科目代码 LIKE 余额1.科目代码+'%'),0) AS 本年贷方金额, " & _
+                                "SUM(余额2.本期贷方金额) AS 本期贷方金额, IIF(SUM(余额2.本年借方金额) IS NULL,0,SUM(余额2.本年借方金额))+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & Frm总账过滤.起始期间.Value.Year.ToString & "',(SELECT SUM(累计借方) FROM 会计科目 AS B WHERE B.科目代码 LIKE 余额1.科目代码+'%'),0) AS 本年借方金额, " & _
+                                "IIF(SUM(余额2.本年贷方金额) IS NULL,0,SUM(余额2.本年贷方金额))+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & Frm总账过滤.起始期间.Value.Year.ToString & "',(SELECT SUM(累计贷方) FROM 会计科目 AS B WHERE B.科目代码 LIKE 余额1.科目代码+'%'),0) AS 本年贷方金额, " & _
                                 "SWITCH(SUM(余额2.期末)>0,SUM(余额2.期末)) AS 期末借方, " & _
                                 "SWITCH(SUM(余额2.期末)<0,ABS(SUM(余额2.期末))) AS 期末贷方" & _
                                 " FROM (SELECT 会计科目.科目代码, 会计科目.科目名称, 科目级别, (IIF(凭证期初金额 IS NULL,0,凭证期初金额)+IIF(借贷方向='借',IIF(期初余额 IS NULL,0,期初余额),IIF(期初余额 IS NULL,0,期初余额)*-1)) AS 期初, 本期借方金额, 本期贷方金额, 本年借方金额, 本年贷方金额, (IIF(本期借方金额 IS NULL,0,本期借方金额)-IIF(本期贷方金额 IS NULL,0,本期贷方金额)+期初) AS 期末" & _

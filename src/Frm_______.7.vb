@@ -25,7 +25,7 @@ Partial Public Class Frm财务处理_账簿
                     ",IIF(借方金额1<>0,借方金额1,NULL) AS 借方金额" & _
                     ",IIF(贷方金额1<>0,贷方金额1,NULL) AS 贷方金额" & _
                     ",借贷方向" & _
-                    ",IIF(余额1<>NULL,FORMAT(余额1,'#,##0.00'),NULL) AS 余额 " & _
+                    ",IIF(余额1 IS NOT NULL,FORMAT(余额1,'#,##0.00'),NULL) AS 余额 " & _
                     "FROM (" & _
                     "SELECT 0 AS ID" & _
                     ",DateSerial(YEAR('" & CDate(BeginDate).ToShortDateString & "'),MONTH('" & CDate(BeginDate).ToShortDateString & "'),1) AS 日期1" & _
@@ -196,7 +196,7 @@ Partial Public Class Frm财务处理_账簿
                     ",IIF(余额数量=0,NULL,FORMAT(余额数量,(SELECT 数量格式 FROM 账套设置))) AS 余额数量" & _
                     ",IIF(余额单价=0,NULL,FORMAT(余额单价,(SELECT 单价格式 FROM 账套设置))) AS 余额单价" & _
                     ",借贷方向" & _
-                    ",IIF(余额1<>NULL,FORMAT(余额1,'#,##0.00'),NULL) AS 余额金额 " & _
+                    ",IIF(余额1 IS NOT NULL,FORMAT(余额1,'#,##0.00'),NULL) AS 余额金额 " & _
                     "FROM (" & _
                     "SELECT 0 AS ID" & _
                     ",DateSerial(YEAR('" & Frm明细账过滤.起始期间.Value.ToShortDateString & "'),MONTH('" & Frm明细账过滤.起始期间.Value.ToShortDateString & "'),1) AS 日期1" & _
@@ -384,11 +384,11 @@ Partial Public Class Frm财务处理_账簿
                                     MyTable.Rows(t)("余额单价") = Format(Math.Abs(MyTable.Rows(t)("余额金额") / MyTable.Rows(t)("余额数量")), "n2")
                                 Case Not IsDBNull(MyTable.Rows(t)("借方金额")) And IsDBNull(MyTable.Rows(t - 1)("余额金额"))
                                     MyTable.Rows(t)("余额金额") = MyTable.Rows(t)("借方金额")
-                                    MyTable.Rows(t)("余额数量") = Math.Abs(MyTable.Rows(t)("借方数量"))
+                                    MyTable.Rows(t)("余额数量") = Math.Abs(CDbl(MyTable.Rows(t)("借方数量")))
                                     MyTable.Rows(t)("余额单价") = Format(Math.Abs(MyTable.Rows(t)("余额金额") / MyTable.Rows(t)("余额数量")), "n2")
                                 Case Not IsDBNull(MyTable.Rows(t)("贷方金额")) And IsDBNull(MyTable.Rows(t - 1)("余额金额"))
                                     MyTable.Rows(t)("余额金额") = (MyTable.Rows(t)("贷方金额")) * -1
-                                    MyTable.Rows(t)("余额数量") = Math.Abs((MyTable.Rows(t)("贷方数量")) * -1)
+                                    MyTable.Rows(t)("余额数量") = Math.Abs(CDbl(MyTable.Rows(t)("贷方数量")) * -1)
                                     MyTable.Rows(t)("余额单价") = Format(Math.Abs(MyTable.Rows(t)("余额金额") / MyTable.Rows(t)("余额数量")), "n2")
                             End Select
                             Select Case MyTable.Rows(t)("余额金额")

@@ -36,7 +36,7 @@ Public Class Frm财务处理_凭证汇总
     Private Sub Frm凭证汇总_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.TextChanged
         Try
             ' 终止期间 is the later of the last voucher period and the current period.
-            Cmd = New OleDbCommand("SELECT MAX(会计科目.科目级别) AS 最大级别,MAX(记账凭证.会计期间) AS 终止期间1,MAX(账套设置.启用期间) AS 起始期间,MAX(账套设置.财务处理当前期间) AS 当前期间,IIF(终止期间1>FORMAT(当前期间,'yyyy.MM'),终止期间1,当前期间) AS 终止期间 FROM 会计科目,记账凭证,账套设置", FrmLogin.SystemCon)
+            Cmd = New OleDbCommand("SELECT MAX(会计科目.科目级别) AS 最大级别,MAX(记账凭证.会计期间) AS 终止期间1,MAX(账套设置.启用期间) AS 起始期间,MAX(账套设置.财务处理当前期间) AS 当前期间,IIF(终止期间1>FORMAT(当前期间,'yyyy.MM'),LEFT(FORMAT(终止期间1,'0000.00'),4)+'年'+RIGHT(FORMAT(终止期间1,'0000.00'),2)+'月',当前期间) AS 终止期间 FROM 会计科目,记账凭证,账套设置", FrmLogin.SystemCon)
             Myreader = Cmd.ExecuteReader
             While Myreader.Read
                 科目级别.Maximum = Myreader("最大级别")
@@ -50,6 +50,10 @@ Public Class Frm财务处理_凭证汇总
             Myreader.Close()
             范围.SelectedIndex = 0
 
+            ' Keeps the designer's "<全部>" (index 0); the list is read again each time Text changes.
+            While 凭证字.Items.Count > 1
+                凭证字.Items.RemoveAt(1)
+            End While
             Cmd = New OleDbCommand("SELECT 项目名称 FROM 凭证字 ORDER BY 排序 ASC", FrmLogin.SystemCon)
             Myreader = Cmd.ExecuteReader
             While Myreader.Read

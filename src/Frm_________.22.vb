@@ -38,7 +38,7 @@ Public Class Frm财务处理_科目日报
         Try
             ' One aggregate row; the end period is the later of the last voucher period and the
             ' current period, compared as 'yyyy.MM' text.
-            Cmd = New OleDbCommand("SELECT MAX(会计科目.科目级别) AS 最大级别,MAX(记账凭证.会计期间) AS 终止期间1,MAX(账套设置.启用期间) AS 起始期间,MAX(账套设置.财务处理当前期间) AS 当前期间,IIF(终止期间1>FORMAT(当前期间,'yyyy.MM'),终止期间1,当前期间) AS 终止期间 FROM 会计科目,记账凭证,账套设置", FrmLogin.SystemCon)
+            Cmd = New OleDbCommand("SELECT MAX(会计科目.科目级别) AS 最大级别,MAX(记账凭证.会计期间) AS 终止期间1,MAX(账套设置.启用期间) AS 起始期间,MAX(账套设置.财务处理当前期间) AS 当前期间,IIF(终止期间1>FORMAT(当前期间,'yyyy.MM'),LEFT(FORMAT(终止期间1,'0000.00'),4)+'年'+RIGHT(FORMAT(终止期间1,'0000.00'),2)+'月',当前期间) AS 终止期间 FROM 会计科目,记账凭证,账套设置", FrmLogin.SystemCon)
             Myreader = Cmd.ExecuteReader
             ' Day 0 of the next month is the end month's last day, e.g. month 2 becomes day 0 of
             ' month 3.

@@ -23,7 +23,7 @@ Partial Class Frm财务处理_试算平衡
         Me.包括未过账凭证 = New System.Windows.Forms.CheckBox
         Me.科目级别 = New System.Windows.Forms.NumericUpDown
         Me.Label5 = New System.Windows.Forms.Label
-        Me.期间 = New System.Windows.Forms.DateTimePicker
+        Me.期间 = New 期间选择框
         Me.Label1 = New System.Windows.Forms.Label
         Me.BtnCancel = New C1.Win.C1Input.C1Button
         Me.BtnOK = New C1.Win.C1Input.C1Button
@@ -127,7 +127,7 @@ Partial Class Frm财务处理_试算平衡
     Friend WithEvents 包括未过账凭证 As System.Windows.Forms.CheckBox
     Friend WithEvents 科目级别 As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label5 As System.Windows.Forms.Label
-    Friend WithEvents 期间 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents 期间 As 期间选择框
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents BtnCancel As C1.Win.C1Input.C1Button
     Friend WithEvents BtnOK As C1.Win.C1Input.C1Button

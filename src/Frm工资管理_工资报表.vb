@@ -377,6 +377,9 @@ Public Class Frm工资管理_工资报表
         Try
             Dim 窗体 As New Frm列属性
             窗体.Text = Me.Text
+            '列名和数据类型来自工资项目，这里只改列宽、显示和顺序
+            窗体.C1FlexGrid1.Cols(0).AllowEditing = False
+            窗体.C1FlexGrid1.Cols(3).AllowEditing = False
             If 窗体.ShowDialog = DialogResult.OK Then 生成()
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -27,9 +27,9 @@ Partial Class Frm财务处理_多栏式明细账
         Me.BtnAuto = New C1.Win.C1Input.C1Button
         Me.C1FlexGrid1 = New C1.Win.C1FlexGrid.C1FlexGrid
         Me.Label3 = New System.Windows.Forms.Label
-        Me.起始期间 = New System.Windows.Forms.DateTimePicker
+        Me.起始期间 = New 期间选择框
         Me.Label4 = New System.Windows.Forms.Label
-        Me.终止期间 = New System.Windows.Forms.DateTimePicker
+        Me.终止期间 = New 期间选择框
         Me.包括未过账凭证 = New System.Windows.Forms.CheckBox
         Me.BtnOK = New C1.Win.C1Input.C1Button
         Me.BtnCancel = New C1.Win.C1Input.C1Button
@@ -233,9 +233,9 @@ Partial Class Frm财务处理_多栏式明细账
     Friend WithEvents BtnAuto As C1.Win.C1Input.C1Button
     Friend WithEvents C1FlexGrid1 As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents 起始期间 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents 起始期间 As 期间选择框
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents 终止期间 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents 终止期间 As 期间选择框
     Friend WithEvents 包括未过账凭证 As System.Windows.Forms.CheckBox
     Friend WithEvents BtnOK As C1.Win.C1Input.C1Button
     Friend WithEvents BtnCancel As C1.Win.C1Input.C1Button

@@ -28,9 +28,9 @@ Partial Class Frm财务处理_明细账过滤
         Me.Label4 = New System.Windows.Forms.Label
         Me.起始科目 = New C1.Win.C1Input.C1DropDownControl
         Me.Label3 = New System.Windows.Forms.Label
-        Me.起始期间 = New System.Windows.Forms.DateTimePicker
+        Me.起始期间 = New 期间选择框
         Me.Label2 = New System.Windows.Forms.Label
-        Me.终止期间 = New System.Windows.Forms.DateTimePicker
+        Me.终止期间 = New 期间选择框
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label6 = New System.Windows.Forms.Label
         Me.凭证字 = New System.Windows.Forms.ComboBox
@@ -248,9 +248,9 @@ Partial Class Frm财务处理_明细账过滤
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents 起始科目 As C1.Win.C1Input.C1DropDownControl
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents 起始期间 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents 起始期间 As 期间选择框
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents 终止期间 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents 终止期间 As 期间选择框
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents 凭证字 As System.Windows.Forms.ComboBox
