@@ -727,8 +727,11 @@ Namespace C1.Win.C1Input
         End Property
 
         Private Function CreateDropDownForm(ByVal className As String) As DropDownForm
+            ' The callers build the name from Application.ProductName, which is the host process's product when the
+            ' program's forms run inside another process (the test runner): the program's assembly name is tried too.
+            Dim ownName As String = "jalbelor" & className.Substring(Math.Max(0, className.LastIndexOf("."c)))
             For Each asm As Reflection.Assembly In AppDomain.CurrentDomain.GetAssemblies()
-                Dim t As Type = asm.GetType(className, False)
+                Dim t As Type = If(asm.GetType(className, False), asm.GetType(ownName, False))
                 If t IsNot Nothing AndAlso GetType(DropDownForm).IsAssignableFrom(t) Then
                     Dim form As DropDownForm = DirectCast(Activator.CreateInstance(t), DropDownForm)
                     form.SetOwnerControl(Me)
