@@ -218,9 +218,9 @@ Public Class 人事Tests
                                           f.BtnOK.PerformClick()
                                       End Sub)
                     窗体.Frm工资管理_人事档案.导入.PerformClick()
-                    '导入在报告窗口的定时器里进行，做完时启用报告的关闭按钮
+                    '导入在报告窗口的定时器里进行，做完时停下定时器（报告窗口可能是前一个导入留下的）
                     Dim 限 = Now.AddSeconds(20)
-                    Do Until 窗体.Frm公共_报告.BtnCancel.Enabled Or Now > 限
+                    Do While 窗体.Frm公共_报告.Timer1.Enabled And Now < 限
                         Application.DoEvents()
                     Loop
                     Assert.Equal(2L, CLng(查("SELECT COUNT(*) FROM 人事档案")))
