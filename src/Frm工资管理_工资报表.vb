@@ -20,17 +20,6 @@ Public Class Frm工资管理_工资报表
     Dim Frm过滤 As New Frm公共_过滤
     Dim 面值() As Double = {100, 50, 20, 10, 5, 1, 0.5, 0.1, 0.01}
     Dim 面值名() As String = {"100元", "50元", "20元", "10元", "5元", "1元", "5角", "1角", "1分"}
-    '打印
-    Dim LeftAlign As New StringFormat
-    Dim RightAlign As New StringFormat
-    Dim CenterAlign As New StringFormat
-    Dim PageNo As Integer
-    Dim ColBegin As Integer
-    Dim RowBegin As Integer
-    Dim NewPage As Boolean
-    Dim LinePen As New Pen(Color.Black, 0.25F)
-    Dim Frm打印预览 As Frm打印预览
-    Dim Pd As PrintDocument
 
     Private Sub Frm工资报表_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         刷新月份()
@@ -402,166 +391,12 @@ Public Class Frm工资管理_工资报表
         Me.Close()
     End Sub
 
-    '#################打印、预览、导出（同 人事档案 的按页打印网格）
+    '#################打印、预览、导出
     Private Sub 预览_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 打印.Click, 预览.Click
-        Try
-            Frm打印预览 = New Frm打印预览
-            LeftAlign.Alignment = StringAlignment.Near : LeftAlign.LineAlignment = StringAlignment.Center : LeftAlign.FormatFlags = StringFormatFlags.LineLimit
-            RightAlign.Alignment = StringAlignment.Far : RightAlign.LineAlignment = StringAlignment.Center : RightAlign.FormatFlags = StringFormatFlags.LineLimit
-            CenterAlign.Alignment = StringAlignment.Center : CenterAlign.LineAlignment = StringAlignment.Center : CenterAlign.FormatFlags = StringFormatFlags.LineLimit
-            PageNo = 1 : ColBegin = 0 : RowBegin = 0 : NewPage = False
-            Pd = New PrintDocument
-            Cmd = New OleDbCommand("SELECT 横向,打印机,上,下,左,右,纸张,页宽,页高 FROM 页面设置 WHERE 所属窗体=?", FrmLogin.SystemCon)
-            Cmd.Parameters.AddWithValue("@所属窗体", Me.Text)
-            Myreader = Cmd.ExecuteReader
-            While Myreader.Read
-                Pd.DefaultPageSettings.Landscape = Myreader("横向")
-                Dim pdc As New PrintDocument
-                pdc.PrinterSettings.PrinterName = Myreader("打印机")
-                If pdc.PrinterSettings.IsValid = True Then Pd.DefaultPageSettings.PrinterSettings.PrinterName = Myreader("打印机")
-                Pd.DefaultPageSettings.PaperSize = New PaperSize(Myreader("纸张"), Myreader("页宽") * 3.937, Myreader("页高") * 3.937)
-                Pd.DefaultPageSettings.Margins = New Margins(Myreader("左") * 3.937, Myreader("右") * 3.937, Myreader("上") * 3.937, Myreader("下") * 3.937)
-            End While
-            Myreader.Close()
-            AddHandler Pd.PrintPage, AddressOf Pd_PrintPage
-            Select Case e.CallerLink.Command.Name
-                Case "预览"
-                    Frm打印预览.PrintPreviewControl1.Document = Pd
-                    If Frm打印预览.ShowDialog = Windows.Forms.DialogResult.OK Then
-                        PageNo = 1 : ColBegin = 0 : RowBegin = 0
-                        Dim PrintDialog1 As New PrintDialog
-                        PrintDialog1.Document = Pd
-                        PrintDialog1.AllowSomePages = True
-                        PrintDialog1.PrinterSettings.MinimumPage = 1
-                        PrintDialog1.PrinterSettings.MaximumPage = Frm打印预览.PageCount.Text
-                        PrintDialog1.PrinterSettings.FromPage = PrintDialog1.PrinterSettings.MinimumPage
-                        PrintDialog1.PrinterSettings.ToPage = PrintDialog1.PrinterSettings.MaximumPage
-                        If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then Pd.Print()
-                    End If
-                Case "打印"
-                    Dim Dig As New PrintDialog
-                    Dig.Document = Pd
-                    If Dig.ShowDialog = Windows.Forms.DialogResult.OK Then Pd.Print()
-            End Select
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-    End Sub
-
-    '每次打一页：放不下的列转到下一页（同样的行），列打完后转到下面的行；表头行每页重复
-    Private Sub Pd_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
-        Try
-            Dim Lines, Width As Integer
-            Dim RowSize As Integer = C1FlexGrid1.Rows.DefaultSize
-            If e.PageSettings.PrinterSettings.PrintRange = PrintRange.SomePages And e.PageSettings.PrinterSettings.FromPage > PageNo Then
-                For p As Integer = PageNo To e.PageSettings.PrinterSettings.FromPage - 1
-                    Lines = Math.Min(C1FlexGrid1.Rows.Count - RowBegin, CInt(Int((e.MarginBounds.Height - 140) / RowSize)))
-                    Width = 0
-                    For Column As Integer = ColBegin To C1FlexGrid1.Cols.Count - 1
-                        If C1FlexGrid1.Cols(Column).Visible And C1FlexGrid1.Cols(Column).WidthDisplay > 0 Then
-                            If Width + C1FlexGrid1.Cols(Column).WidthDisplay / 0.96 <= e.MarginBounds.Width Then
-                                Width += C1FlexGrid1.Cols(Column).WidthDisplay / 0.96
-                            Else
-                                ColBegin = Column
-                                Exit For
-                            End If
-                        End If
-                        If Column = C1FlexGrid1.Cols.Count - 1 And RowBegin + Lines < C1FlexGrid1.Rows.Count - 1 Then
-                            ColBegin = 0
-                            RowBegin += Lines - 1
-                        End If
-                    Next
-                    PageNo += 1
-                Next
-            End If
-            e.Graphics.DrawString(Me.Text, New Font("黑体", 18, FontStyle.Bold), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top, e.MarginBounds.Width, 30), CenterAlign)
-            e.Graphics.DrawString("单位名称：" & FrmMdi.单位名称.Text & "    月份：" & Cmb月份.Text, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 50, e.MarginBounds.Width, 20), LeftAlign)
-            e.Graphics.DrawString("第 " & PageNo.ToString & " 页", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 50, e.MarginBounds.Width, 20), RightAlign)
-            Lines = Math.Min(C1FlexGrid1.Rows.Count - RowBegin, CInt(Int((e.MarginBounds.Height - 140) / RowSize)))
-            Width = 0
-            For Column As Integer = ColBegin To C1FlexGrid1.Cols.Count - 1
-                If C1FlexGrid1.Cols(Column).Visible And C1FlexGrid1.Cols(Column).WidthDisplay > 0 Then
-                    Dim W As Integer = CInt(C1FlexGrid1.Cols(Column).WidthDisplay / 0.96)
-                    If Width + W <= e.MarginBounds.Width Then
-                        Dim Rect As New Rectangle(Width + e.PageSettings.Margins.Left + 2, e.PageSettings.Margins.Top + 70, W, RowSize)
-                        e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(0, Column), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, Rect, CenterAlign)
-                        e.Graphics.DrawRectangle(LinePen, Rect)
-                        For Row As Integer = 1 To Lines - 1
-                            Rect = New Rectangle(Width + e.PageSettings.Margins.Left + 2, Row * RowSize + e.PageSettings.Margins.Top + 70, W, RowSize)
-                            Select Case C1FlexGrid1.GetCellStyleDisplay(Row + RowBegin, Column).TextAlign
-                                Case TextAlignEnum.RightCenter
-                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(Row + RowBegin, Column), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, Rect, RightAlign)
-                                Case TextAlignEnum.CenterCenter
-                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(Row + RowBegin, Column), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, Rect, CenterAlign)
-                                Case Else
-                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(Row + RowBegin, Column), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, Rect, LeftAlign)
-                            End Select
-                            e.Graphics.DrawRectangle(LinePen, Rect)
-                        Next
-                        Width += W
-                    Else
-                        ColBegin = Column
-                        NewPage = True
-                        Exit For
-                    End If
-                End If
-                If Column = C1FlexGrid1.Cols.Count - 1 And RowBegin + Lines < C1FlexGrid1.Rows.Count - 1 Then
-                    ColBegin = 0
-                    RowBegin += Lines - 1
-                    NewPage = True
-                End If
-            Next
-            e.Graphics.DrawString("打印日期：" & Date.Today.ToShortDateString, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Lines * RowSize + 70, e.MarginBounds.Width, 30), LeftAlign)
-            e.Graphics.DrawString("操作员：" & FrmMdi.操作员.Text, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Lines * RowSize + 70, e.MarginBounds.Width, 30), CenterAlign)
-            Select Case True
-                Case NewPage = False
-                    Frm打印预览.PageCount.Text = PageNo
-                    e.HasMorePages = False
-                Case e.PageSettings.PrinterSettings.PrintRange = PrintRange.SomePages And e.PageSettings.PrinterSettings.ToPage <= PageNo
-                    Frm打印预览.PageCount.Text = PageNo
-                    e.HasMorePages = False
-                Case Else
-                    NewPage = False
-                    e.HasMorePages = True
-                    PageNo += 1
-            End Select
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+        Call New 工资网格打印(Me, C1FlexGrid1, Cmb月份).打印(e.CallerLink.Command.Name)
     End Sub
 
     Private Sub 导出_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 导出.Click
-        Try
-            Dim SaveFile As New SaveFileDialog
-            SaveFile.Filter = "Microsoft Excel(*.xls)|*.xls|文本文件 (*.txt)|*.txt"
-            SaveFile.AddExtension = True
-            SaveFile.FileName = Me.Text
-            If SaveFile.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Select Case SaveFile.FilterIndex
-                    Case 1
-                        Dim xlBook As New C1.C1Excel.C1XLBook
-                        Dim xlSheet As C1.C1Excel.XLSheet = xlBook.Sheets(0)
-                        xlSheet.Name = Me.Text
-                        '隐藏的列不导出
-                        Dim X As Integer = 0
-                        For C As Integer = 0 To C1FlexGrid1.Cols.Count - 1
-                            If C1FlexGrid1.Cols(C).Visible Then
-                                xlSheet(0, X).Value = C1FlexGrid1.Cols(C).Caption
-                                xlSheet.Columns(X).Width = C1.C1Excel.C1XLBook.PixelsToTwips(C1FlexGrid1.Cols(C).Width)
-                                For R As Integer = 1 To C1FlexGrid1.Rows.Count - 1
-                                    xlSheet(R, X).Value = C1FlexGrid1(R, C)
-                                Next
-                                X += 1
-                            End If
-                        Next
-                        xlBook.Save(SaveFile.FileName)
-                    Case 2
-                        C1FlexGrid1.SaveGrid(SaveFile.FileName, C1.Win.C1FlexGrid.FileFormatEnum.TextTab, C1.Win.C1FlexGrid.FileFlags.IncludeFixedCells, System.Text.Encoding.Unicode)
-                End Select
-                MsgBox("导出" & """" & SaveFile.FileName & """" & "成功！", MsgBoxStyle.Information)
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+        Call New 工资网格打印(Me, C1FlexGrid1, Cmb月份).导出()
     End Sub
 End Class
