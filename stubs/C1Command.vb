@@ -236,50 +236,64 @@ Namespace C1.Win.C1Command
         End Property
     End Class
 
-    ''' <summary>The links of a menu or toolbar, in the order they are shown.</summary>
-    Public Class C1CommandLinks
-        Inherits Collection(Of C1CommandLink)
+    ''' <summary>
+    ''' A collection that raises ListChanged when items are added, removed or replaced, or when one of them raises
+    ''' the event that Watch hooks.
+    ''' </summary>
+    Public MustInherit Class ListedItems(Of T)
+        Inherits Collection(Of T)
 
-        ''' <summary>Raised when links are added or removed, or a link shows another command.</summary>
         Friend Event ListChanged As EventHandler
 
-        Public Sub AddRange(ByVal links As C1CommandLink())
-            For Each link As C1CommandLink In links
-                Items.Add(link)
-                AddHandler link.CommandChanged, AddressOf OnListChanged
-            Next
-            OnListChanged(Me, EventArgs.Empty)
-        End Sub
+        ''' <summary>Hooks (or unhooks) OnListChanged to the item's change event.</summary>
+        Friend MustOverride Sub Watch(ByVal item As T, ByVal watching As Boolean)
 
-        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As C1CommandLink)
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As T)
             MyBase.InsertItem(index, item)
-            AddHandler item.CommandChanged, AddressOf OnListChanged
+            Watch(item, True)
             OnListChanged(Me, EventArgs.Empty)
         End Sub
 
         Protected Overrides Sub RemoveItem(ByVal index As Integer)
-            RemoveHandler Items(index).CommandChanged, AddressOf OnListChanged
+            Watch(Items(index), False)
             MyBase.RemoveItem(index)
             OnListChanged(Me, EventArgs.Empty)
         End Sub
 
-        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As C1CommandLink)
-            RemoveHandler Items(index).CommandChanged, AddressOf OnListChanged
+        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As T)
+            Watch(Items(index), False)
             MyBase.SetItem(index, item)
-            AddHandler item.CommandChanged, AddressOf OnListChanged
+            Watch(item, True)
             OnListChanged(Me, EventArgs.Empty)
         End Sub
 
         Protected Overrides Sub ClearItems()
-            For Each link As C1CommandLink In Items
-                RemoveHandler link.CommandChanged, AddressOf OnListChanged
+            For Each item As T In Items
+                Watch(item, False)
             Next
             MyBase.ClearItems()
             OnListChanged(Me, EventArgs.Empty)
         End Sub
 
-        Private Sub OnListChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Protected Friend Sub OnListChanged(ByVal sender As Object, ByVal e As EventArgs)
             RaiseEvent ListChanged(Me, EventArgs.Empty)
+        End Sub
+    End Class
+
+    ''' <summary>The links of a menu or toolbar, in the order they are shown; a link showing another command changes the list.</summary>
+    Public Class C1CommandLinks
+        Inherits ListedItems(Of C1CommandLink)
+
+        Public Sub AddRange(ByVal links As C1CommandLink())
+            For Each link As C1CommandLink In links
+                Items.Add(link)
+                Watch(link, True)
+            Next
+            OnListChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Friend Overrides Sub Watch(ByVal item As C1CommandLink, ByVal watching As Boolean)
+            If watching Then AddHandler item.CommandChanged, AddressOf OnListChanged Else RemoveHandler item.CommandChanged, AddressOf OnListChanged
         End Sub
     End Class
 
@@ -665,39 +679,10 @@ Namespace C1.Win.C1Command
     End Class
 
     Public Class C1TopicLinks
-        Inherits Collection(Of C1TopicLink)
+        Inherits ListedItems(Of C1TopicLink)
 
-        Friend Event ListChanged As EventHandler
-
-        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As C1TopicLink)
-            MyBase.InsertItem(index, item)
-            AddHandler item.LinkChanged, AddressOf OnLinkChanged
-            OnLinkChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Protected Overrides Sub RemoveItem(ByVal index As Integer)
-            RemoveHandler Items(index).LinkChanged, AddressOf OnLinkChanged
-            MyBase.RemoveItem(index)
-            OnLinkChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As C1TopicLink)
-            RemoveHandler Items(index).LinkChanged, AddressOf OnLinkChanged
-            MyBase.SetItem(index, item)
-            AddHandler item.LinkChanged, AddressOf OnLinkChanged
-            OnLinkChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            For Each link As C1TopicLink In Items
-                RemoveHandler link.LinkChanged, AddressOf OnLinkChanged
-            Next
-            MyBase.ClearItems()
-            OnLinkChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Private Sub OnLinkChanged(ByVal sender As Object, ByVal e As EventArgs)
-            RaiseEvent ListChanged(Me, EventArgs.Empty)
+        Friend Overrides Sub Watch(ByVal item As C1TopicLink, ByVal watching As Boolean)
+            If watching Then AddHandler item.LinkChanged, AddressOf OnListChanged Else RemoveHandler item.LinkChanged, AddressOf OnListChanged
         End Sub
     End Class
 
@@ -736,39 +721,10 @@ Namespace C1.Win.C1Command
     End Class
 
     Public Class C1TopicPages
-        Inherits Collection(Of C1TopicPage)
+        Inherits ListedItems(Of C1TopicPage)
 
-        Friend Event ListChanged As EventHandler
-
-        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As C1TopicPage)
-            MyBase.InsertItem(index, item)
-            AddHandler item.PageChanged, AddressOf OnPageChanged
-            OnPageChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Protected Overrides Sub RemoveItem(ByVal index As Integer)
-            RemoveHandler Items(index).PageChanged, AddressOf OnPageChanged
-            MyBase.RemoveItem(index)
-            OnPageChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As C1TopicPage)
-            RemoveHandler Items(index).PageChanged, AddressOf OnPageChanged
-            MyBase.SetItem(index, item)
-            AddHandler item.PageChanged, AddressOf OnPageChanged
-            OnPageChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            For Each page As C1TopicPage In Items
-                RemoveHandler page.PageChanged, AddressOf OnPageChanged
-            Next
-            MyBase.ClearItems()
-            OnPageChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Private Sub OnPageChanged(ByVal sender As Object, ByVal e As EventArgs)
-            RaiseEvent ListChanged(Me, EventArgs.Empty)
+        Friend Overrides Sub Watch(ByVal item As C1TopicPage, ByVal watching As Boolean)
+            If watching Then AddHandler item.PageChanged, AddressOf OnListChanged Else RemoveHandler item.PageChanged, AddressOf OnListChanged
         End Sub
     End Class
 

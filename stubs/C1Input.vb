@@ -728,16 +728,23 @@ Namespace C1.Win.C1Input
 
         Private Function CreateDropDownForm(ByVal className As String) As DropDownForm
             ' The callers build the name from Application.ProductName, which is the host process's product when the
-            ' program's forms run inside another process (the test runner): the program's assembly name is tried too.
-            Dim ownName As String = "jalbelor" & className.Substring(Math.Max(0, className.LastIndexOf("."c)))
+            ' program's forms run inside another process (the test runner): then a drop-down form of the same class
+            ' name is looked for in the assemblies built against this one.
+            Dim simpleName As String = className.Substring(className.LastIndexOf("."c) + 1)
+            Dim t As Type = Nothing
             For Each asm As Reflection.Assembly In AppDomain.CurrentDomain.GetAssemblies()
-                Dim t As Type = If(asm.GetType(className, False), asm.GetType(ownName, False))
-                If t IsNot Nothing AndAlso GetType(DropDownForm).IsAssignableFrom(t) Then
-                    Dim form As DropDownForm = DirectCast(Activator.CreateInstance(t), DropDownForm)
-                    form.SetOwnerControl(Me)
-                    Return form
+                If t Is Nothing Then t = asm.GetType(className, False)
+            Next
+            For Each asm As Reflection.Assembly In AppDomain.CurrentDomain.GetAssemblies()
+                If t Is Nothing AndAlso asm.GetReferencedAssemblies().Any(Function(n) n.Name = GetType(DropDownForm).Assembly.GetName().Name) Then
+                    t = asm.GetTypes().FirstOrDefault(Function(c) c.Name = simpleName AndAlso GetType(DropDownForm).IsAssignableFrom(c))
                 End If
             Next
+            If t IsNot Nothing AndAlso GetType(DropDownForm).IsAssignableFrom(t) Then
+                Dim form As DropDownForm = DirectCast(Activator.CreateInstance(t), DropDownForm)
+                form.SetOwnerControl(Me)
+                Return form
+            End If
             Throw New ArgumentException("找不到下拉窗体类 " & className & "。")
         End Function
 

@@ -131,6 +131,25 @@ Public Class 固定资产Tests
     End Sub
 
     <Fact>
+    Public Sub 卡片预览_每张卡片一页()
+        界面.运行(Sub()
+                    准备()
+                    卡片("BG0001", 6000, "平均年限法", 60)
+                    卡片("BG0002", 3000, "平均年限法", 60)
+                    点击("固定资产增加")
+                    管理.C1FlexGrid1.Row = 1
+                    Dim 页数 As String = ""
+                    出现后(Of Frm打印预览)(Sub(f)
+                                          页数 = f.PageCount.Text
+                                          f.DialogResult = DialogResult.Cancel
+                                      End Sub)
+                    管理.卡片预览.PerformClick()
+                    Assert.Equal("2", 页数)
+                    Assert.Empty(界面.消息)
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub 复制卡片_取下一个编码()
         界面.运行(Sub()
                     准备()
