@@ -166,47 +166,42 @@ Namespace C1.Win.C1FlexGrid
         End Sub
 
         Friend Function GetStored(c As Column) As Object
-            Dim v As Object = Nothing
-            If _cells IsNot Nothing AndAlso _cells.TryGetValue(c, v) Then Return v
-            Return Nothing
+            Return Lookup(_cells, c)
         End Function
 
         Friend Sub SetStored(c As Column, value As Object)
-            If value Is Nothing Then
-                If _cells IsNot Nothing Then _cells.Remove(c)
-            Else
-                If _cells Is Nothing Then _cells = New Dictionary(Of Column, Object)
-                _cells(c) = value
-            End If
+            Store(_cells, c, value)
         End Sub
 
         Friend Function GetCellStyle(c As Column) As CellStyle
-            Dim s As CellStyle = Nothing
-            If _cellStyles IsNot Nothing AndAlso _cellStyles.TryGetValue(c, s) Then Return s
-            Return Nothing
+            Return Lookup(_cellStyles, c)
         End Function
 
         Friend Sub SetCellStyle(c As Column, s As CellStyle)
-            If s Is Nothing Then
-                If _cellStyles IsNot Nothing Then _cellStyles.Remove(c)
-            Else
-                If _cellStyles Is Nothing Then _cellStyles = New Dictionary(Of Column, CellStyle)
-                _cellStyles(c) = s
-            End If
+            Store(_cellStyles, c, s)
         End Sub
 
         Friend Function GetImage(c As Column) As Image
-            Dim img As Image = Nothing
-            If _images IsNot Nothing AndAlso _images.TryGetValue(c, img) Then Return img
-            Return Nothing
+            Return Lookup(_images, c)
         End Function
 
         Friend Sub SetImage(c As Column, img As Image)
-            If img Is Nothing Then
-                If _images IsNot Nothing Then _images.Remove(c)
+            Store(_images, c, img)
+        End Sub
+
+        ''' <summary>A column's entry in one of the row's per-cell tables (a table is made only when a cell needs it).</summary>
+        Private Shared Function Lookup(Of T As Class)(d As Dictionary(Of Column, T), c As Column) As T
+            Dim v As T = Nothing
+            If d IsNot Nothing AndAlso d.TryGetValue(c, v) Then Return v
+            Return Nothing
+        End Function
+
+        Private Shared Sub Store(Of T As Class)(ByRef d As Dictionary(Of Column, T), c As Column, value As T)
+            If value Is Nothing Then
+                If d IsNot Nothing Then d.Remove(c)
             Else
-                If _images Is Nothing Then _images = New Dictionary(Of Column, Image)
-                _images(c) = img
+                If d Is Nothing Then d = New Dictionary(Of Column, T)
+                d(c) = value
             End If
         End Sub
 
