@@ -4,11 +4,6 @@ Imports System.Reflection
 Public Class 凭证Tests
     Inherits 账套测试
 
-    Private Sub 点击(ByVal 名称 As String)
-        Dim L As Control = 窗体.FrmMain.Controls.Find(名称, True)(0)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(L, New Object() {EventArgs.Empty})
-    End Sub
-
     '财务处理当前期间 2024年03月，三个科目
     Private Sub 准备()
         查("UPDATE 账套设置 SET 启用账套=-1,启用期间='2024年01月',财务处理当前期间='2024年03月'")

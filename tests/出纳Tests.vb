@@ -4,11 +4,6 @@ Imports System.Reflection
 Public Class 出纳Tests
     Inherits 账套测试
 
-    Private Sub 点击(ByVal 名称 As String)
-        Dim L As Control = 窗体.FrmMain.Controls.Find(名称, True)(0)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(L, New Object() {EventArgs.Empty})
-    End Sub
-
     Private Sub 链接(ByVal 名称 As String)
         For Each 页 As C1.Win.C1Command.C1TopicPage In 窗体.FrmMain.出纳管理.Pages
             For Each L As C1.Win.C1Command.C1TopicLink In 页.Links
@@ -35,26 +30,6 @@ Public Class 出纳Tests
         查("INSERT INTO 账户管理(账户代码,账户名称,账户类别,科目代码,期初余额) VALUES ('XJ','库存现金','现金','1001',500)")
         查("INSERT INTO 账户管理(账户代码,账户名称,账户类别,科目代码,期初余额,对账单期初余额) VALUES ('YH','工商银行','银行存款','1002',10000,10000)")
         窗体.FrmMain.MySelItem.Row = 4
-    End Sub
-
-    '对话框处理中再弹出的对话框或消息框：排到消息循环里执行，应答器才能应答它
-    Private Sub 稍后(ByVal f As Form, ByVal 动作 As Action)
-        f.BeginInvoke(New MethodInvoker(Sub() 动作()))
-    End Sub
-
-    'InputBox 是一个以标题为 Text 的普通 Form：填入文字并确定
-    Private Sub 输入框(ByVal 标题 As String, ByVal 文字 As String)
-        Dim T As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler T.Tick, Sub()
-                               For Each F As Form In Application.OpenForms.Cast(Of Form).ToList
-                                   If F.Visible AndAlso F.GetType Is GetType(Form) AndAlso F.Text = 标题 Then
-                                       T.Stop()
-                                       F.Controls.OfType(Of TextBox).First.Text = 文字
-                                       F.AcceptButton.PerformClick()
-                                   End If
-                               Next
-                           End Sub
-        T.Start()
     End Sub
 
     Private Sub 日记账(ByVal 表 As String, ByVal 账户 As String, ByVal 日期 As Date, ByVal 借方 As Double, ByVal 贷方 As Double)

@@ -2,16 +2,9 @@ Imports System.IO
 Imports System.Reflection
 Imports NPOI.HSSF.UserModel
 
-''' <summary>固定资产一栏的作业：卡片的增加、复制、修改、变动、清理、审核，工作量、计提折旧、结账、导入和基础资料。</summary>
-Public Class 固定资产Tests
-    Inherits 账套测试
-
-    Private Sub 点击(ByVal 名称 As String)
-        Dim L As Control = 窗体.FrmMain.Controls.Find(名称, True)(0)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(L, New Object() {EventArgs.Empty})
-    End Sub
-
-    Private Sub 链接(ByVal 名称 As String)
+''' <summary>固定资产两组测试共用：点固定资产导航栏的链接，结账，计提折旧。</summary>
+Friend Module 固定资产测试工具
+    Sub 链接(ByVal 名称 As String)
         For Each 页 As C1.Win.C1Command.C1TopicPage In 窗体.FrmMain.固定资产.Pages
             For Each L As C1.Win.C1Command.C1TopicLink In 页.Links
                 If L.Text = 名称 Then GetType(C1.Win.C1Command.C1TopicBar).GetMethod("OnLinkClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(窗体.FrmMain.固定资产, New Object() {New C1.Win.C1Command.C1TopicBarClickEventArgs(L)})
@@ -19,23 +12,28 @@ Public Class 固定资产Tests
         Next
     End Sub
 
-    Private Sub 选取(ByVal 控件 As Object)
-        GetType(C1.Win.C1Input.C1DropDownControl).GetMethod("OnModalButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(控件, New Object() {EventArgs.Empty})
+    Sub 结账()
+        界面.当出现(Of Frm固定资产_结账)(Sub(f) f.BtnOK.PerformClick())
+        点击("固定资产结账")
     End Sub
 
-    'InputBox 是一个以标题为 Text 的普通 Form：填入文字并确定
-    Private Sub 输入框(ByVal 标题 As String, ByVal 文字 As String)
-        Dim T As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler T.Tick, Sub()
-                               For Each F As Form In Application.OpenForms.Cast(Of Form).ToList
-                                   If F.Visible AndAlso F.GetType Is GetType(Form) AndAlso F.Text = 标题 Then
-                                       T.Stop()
-                                       F.Controls.OfType(Of TextBox).First.Text = 文字
-                                       F.AcceptButton.PerformClick()
-                                   End If
-                               Next
-                           End Sub
-        T.Start()
+    Sub 计提折旧()
+        界面.当出现(Of Frm固定资产_计提折旧)(Sub(f)
+                                                              f.BtnNext.PerformClick()
+                                                              f.BtnNext.PerformClick()
+                                                              f.BtnNext.PerformClick()
+                                                              f.Close()
+                                                          End Sub)
+        点击("计提折旧")
+    End Sub
+End Module
+
+''' <summary>固定资产一栏的作业：卡片的增加、复制、修改、变动、清理、审核，工作量、计提折旧、结账、导入和基础资料。</summary>
+Public Class 固定资产Tests
+    Inherits 账套测试
+
+    Private Sub 选取(ByVal 控件 As Object)
+        GetType(C1.Win.C1Input.C1DropDownControl).GetMethod("OnModalButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(控件, New Object() {EventArgs.Empty})
     End Sub
 
     Private ReadOnly Property 管理 As Frm固定资产_固定资产管理
@@ -63,21 +61,6 @@ Public Class 固定资产Tests
         查("INSERT INTO 固定资产(会计期间,备注,资产编码,资产名称,变动日期,资产类别,变动方式,经济用途,计量单位,数量,存放地点,原值,预计使用期数,开始使用日期,固定资产科目,累计折旧科目,折旧方法,工作量单位,折旧费用科目,使用部门,使用状态,制单人) " &
           "VALUES (2024.03,'新增',?,?,?,'办公设备','购入','经济用途甲','台',1,'存放地点甲',?,?,?,'1601','1602',?,'小时','6602','01','使用状态甲','系统管理员')",
           编码, 编码 & "名", New Date(2024, 3, 31), 原值, 期数, New Date(2024, 3, 31), 方法)
-    End Sub
-
-    Private Sub 结账()
-        界面.当出现(Of Frm固定资产_结账)(Sub(f) f.BtnOK.PerformClick())
-        点击("固定资产结账")
-    End Sub
-
-    Private Sub 计提折旧()
-        界面.当出现(Of Frm固定资产_计提折旧)(Sub(f)
-                                                              f.BtnNext.PerformClick()
-                                                              f.BtnNext.PerformClick()
-                                                              f.BtnNext.PerformClick()
-                                                              f.Close()
-                                                          End Sub)
-        点击("计提折旧")
     End Sub
 
     Private Sub 打开变动()

@@ -7,19 +7,6 @@ Imports System.Reflection
 Public Class 固定资产账表Tests
     Inherits 账套测试
 
-    Private Sub 点击(ByVal 名称 As String)
-        Dim L As Control = 窗体.FrmMain.Controls.Find(名称, True)(0)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(L, New Object() {EventArgs.Empty})
-    End Sub
-
-    Private Sub 链接(ByVal 名称 As String)
-        For Each 页 As C1.Win.C1Command.C1TopicPage In 窗体.FrmMain.固定资产.Pages
-            For Each L As C1.Win.C1Command.C1TopicLink In 页.Links
-                If L.Text = 名称 Then GetType(C1.Win.C1Command.C1TopicBar).GetMethod("OnLinkClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(窗体.FrmMain.固定资产, New Object() {New C1.Win.C1Command.C1TopicBarClickEventArgs(L)})
-            Next
-        Next
-    End Sub
-
     Private Sub 卡片(ByVal 编码 As String, ByVal 类别 As String, ByVal 原值 As Double, ByVal 期数 As Double, Optional ByVal 期初已使用 As Double = 0)
         查("INSERT INTO 固定资产(会计期间,备注,资产编码,资产名称,变动日期,资产类别,变动方式,经济用途,计量单位,数量,存放地点,原值,预计使用期数,期初已使用期间数,已使用期间数,开始使用日期,固定资产科目,累计折旧科目,折旧方法,折旧费用科目,使用部门,使用状态,制单人) " &
           "VALUES (2024.03,'新增',?,?,?,?,'购入','生产用','台',1,'仓库',?,?,?,?,?,'1601','1602','平均年限法','6602','01','在用','系统管理员')",
@@ -31,21 +18,6 @@ Public Class 固定资产账表Tests
         查("INSERT INTO 固定资产(会计期间,备注,资产编码,资产名称,变动日期,资产类别,变动方式,经济用途,计量单位,数量,存放地点,原值,期初累计折旧,累计折旧,预计使用期数,期初已使用期间数,已使用期间数,开始使用日期,固定资产科目,累计折旧科目,折旧方法,折旧费用科目,使用部门,使用状态,制单人) " &
           "SELECT 2024.04,?,资产编码,资产名称,?,资产类别,?,经济用途,计量单位,数量,存放地点,?,?,?,预计使用期数,?,?,开始使用日期,固定资产科目,累计折旧科目,折旧方法,折旧费用科目,使用部门,使用状态,制单人 FROM 固定资产 WHERE 资产编码=? AND 备注='新增'",
           备注, New Date(2024, 4, 30), 方式, 原值, 累计, 累计, 已使用, 已使用, 编码)
-    End Sub
-
-    Private Sub 结账()
-        界面.当出现(Of Frm固定资产_结账)(Sub(f) f.BtnOK.PerformClick())
-        点击("固定资产结账")
-    End Sub
-
-    Private Sub 计提折旧()
-        界面.当出现(Of Frm固定资产_计提折旧)(Sub(f)
-                                                              f.BtnNext.PerformClick()
-                                                              f.BtnNext.PerformClick()
-                                                              f.BtnNext.PerformClick()
-                                                              f.Close()
-                                                          End Sub)
-        点击("计提折旧")
     End Sub
 
     Private Sub 准备()

@@ -4,26 +4,6 @@ Imports System.Reflection
 Public Class 报表Tests
     Inherits 账套测试
 
-    Private Sub 点击(ByVal 名称 As String)
-        Dim L As Control = 窗体.FrmMain.Controls.Find(名称, True)(0)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(L, New Object() {EventArgs.Empty})
-    End Sub
-
-    'InputBox 是一个以标题为 Text 的普通 Form：填入文字并确定
-    Private Sub 输入框(ByVal 标题 As String, ByVal 文字 As String)
-        Dim T As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler T.Tick, Sub()
-                               For Each F As Form In Application.OpenForms.Cast(Of Form).ToList
-                                   If F.Visible AndAlso F.GetType Is GetType(Form) AndAlso F.Text = 标题 Then
-                                       T.Stop()
-                                       F.Controls.OfType(Of TextBox).First.Text = 文字
-                                       F.AcceptButton.PerformClick()
-                                   End If
-                               Next
-                           End Sub
-        T.Start()
-    End Sub
-
     '进入导航的报表一栏（先离开，主题栏才重填），点主题栏上的报表链接
     Private Sub 打开(ByVal 名称 As String)
         窗体.FrmMain.MySelItem.Row = 0

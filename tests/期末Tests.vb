@@ -4,16 +4,6 @@ Imports System.Reflection
 Public Class 期末Tests
     Inherits 账套测试
 
-    Private Sub 点击(ByVal 名称 As String)
-        Dim L As Control = 窗体.FrmMain.Controls.Find(名称, True)(0)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(L, New Object() {EventArgs.Empty})
-    End Sub
-
-    '对话框处理中再弹出的对话框或消息框：排到消息循环里执行，应答器才能应答它
-    Private Sub 稍后(ByVal f As Form, ByVal 动作 As Action)
-        f.BeginInvoke(New MethodInvoker(Sub() 动作()))
-    End Sub
-
     '财务处理当前期间 2024年03月，四个科目，本年利润科目 4103
     Private Sub 准备()
         查("UPDATE 账套设置 SET 启用账套=-1,启用期间='2024年01月',财务处理当前期间='2024年03月',本年利润科目='4103'")

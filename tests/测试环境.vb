@@ -73,6 +73,32 @@ Public Module 界面
             End Sub))
     End Sub
 
+    '点 FrmMain 上的功能标签（按控件名）
+    Public Sub 点击(ByVal 名称 As String)
+        Dim L As Control = 窗体.FrmMain.Controls.Find(名称, True)(0)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(L, New Object() {EventArgs.Empty})
+    End Sub
+
+    '对话框处理中再弹出的对话框或消息框：排到消息循环里执行，应答器才能应答它
+    Public Sub 稍后(ByVal f As Form, ByVal 动作 As Action)
+        f.BeginInvoke(New MethodInvoker(Sub() 动作()))
+    End Sub
+
+    'InputBox 是一个以标题为 Text 的普通 Form：填入文字并确定
+    Public Sub 输入框(ByVal 标题 As String, ByVal 文字 As String)
+        Dim T As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler T.Tick, Sub()
+                               For Each F As Form In Application.OpenForms.Cast(Of Form).ToList
+                                   If F.Visible AndAlso F.GetType Is GetType(Form) AndAlso F.Text = 标题 Then
+                                       T.Stop()
+                                       F.Controls.OfType(Of TextBox).First.Text = 文字
+                                       F.AcceptButton.PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        T.Start()
+    End Sub
+
     Private Function 全部控件(ByVal 父 As Control) As IEnumerable(Of Control)
         Dim 结果 As New List(Of Control)
         For Each C As Control In 父.Controls

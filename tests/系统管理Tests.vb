@@ -6,17 +6,6 @@ Public Class 系统管理Tests
     Inherits 账套测试
 
     '点主界面上的链接标签
-    Private Sub 点击(ByVal 名称 As String)
-        Dim L As Control = 窗体.FrmMain.Controls.Find(名称, True)(0)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(L, New Object() {EventArgs.Empty})
-    End Sub
-
-    '对话框处理在应答定时器的 Tick 里运行，而 Mono 的定时器在 Tick 返回前不再触发：
-    '会再弹出消息框或对话框的操作排到窗体的消息队列里，Tick 返回后再做
-    Private Sub 随后(ByVal F As Form, ByVal 动作 As Action)
-        F.BeginInvoke(New MethodInvoker(Sub() 动作()))
-    End Sub
-
     Private Function 新文件(ByVal 文件名 As String) As String
         Dim 目录 As String = Path.Combine(Path.GetDirectoryName(账套路径), Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(目录)
@@ -32,7 +21,7 @@ Public Class 系统管理Tests
                                                       f.单位名称.Text = "新单位"
                                                       f.启用期间.Value = New Date(2024, 3, 1)
                                                       f.级长2.Value = 3
-                                                      随后(f, Sub() f.BtnOK.PerformClick())
+                                                      稍后(f, Sub() f.BtnOK.PerformClick())
                                                   End Sub)
                     窗体.FrmMain.MySelItem.Row = 6
                     点击("新建账套")
@@ -55,7 +44,7 @@ Public Class 系统管理Tests
                                                       q.TreeView1.Nodes.Find("账套备份", True)(0).ImageIndex = 1
                                                       q.BtnOK.PerformClick()
                                                   End Sub)
-                    界面.当出现(Of Frm系统管理_用户管理)(Sub(f) 随后(f, Sub()
+                    界面.当出现(Of Frm系统管理_用户管理)(Sub(f) 稍后(f, Sub()
                                                                        f.BtnAdd.PerformClick()
                                                                        f.Btn授权.PerformClick()
                                                                        f.BtnClose.PerformClick()
@@ -70,7 +59,7 @@ Public Class 系统管理Tests
     <Fact>
     Public Sub 用户管理_不能删除系统管理员()
         界面.运行(Sub()
-                    界面.当出现(Of Frm系统管理_用户管理)(Sub(f) 随后(f, Sub()
+                    界面.当出现(Of Frm系统管理_用户管理)(Sub(f) 稍后(f, Sub()
                                                                        f.用户列表.SelectedItem = "系统管理员"
                                                                        f.BtnDel.PerformClick()
                                                                        f.BtnClose.PerformClick()
@@ -90,7 +79,7 @@ Public Class 系统管理Tests
                                                             z.Txtname.Text = 密码
                                                             z.Txt新密码.Text = "abc"
                                                             z.Txt确认密码.Text = "abc"
-                                                            随后(z, Sub()
+                                                            稍后(z, Sub()
                                                                       z.BtnOK.PerformClick()
                                                                       If z.DialogResult <> DialogResult.OK Then z.BtnCancel.PerformClick()
                                                                   End Sub)
@@ -150,10 +139,10 @@ Public Class 系统管理Tests
                         界面.当出现(Of Frm财务处理_科目明细)(Sub(m)
                                                           m.科目代码.Text = 代码(0)
                                                           m.科目名称.Text = 代码(1)
-                                                          随后(m, Sub() m.BtnOK.PerformClick())
+                                                          稍后(m, Sub() m.BtnOK.PerformClick())
                                                       End Sub)
                     Next
-                    界面.当出现(Of Frm财务处理_会计科目)(Sub(f) 随后(f, Sub()
+                    界面.当出现(Of Frm财务处理_会计科目)(Sub(f) 稍后(f, Sub()
                                                                        f.BtnAdd.PerformClick()
                                                                        f.BtnAdd.PerformClick()
                                                                        f.BtnOK.PerformClick()
@@ -184,7 +173,7 @@ Public Class 系统管理Tests
         界面.运行(Sub()
                     查("INSERT INTO 会计科目(科目代码,科目名称,科目全称,类别,借贷方向,期初余额) VALUES ('1001','库存现金','库存现金','资产','借',100)")
                     查("INSERT INTO 会计科目(科目代码,科目名称,科目全称,类别,借贷方向,期初余额) VALUES ('4001','实收资本','实收资本','权益','贷',80)")
-                    界面.当出现(Of Frm初始化_启用账套)(Sub(f) 随后(f, Sub()
+                    界面.当出现(Of Frm初始化_启用账套)(Sub(f) 稍后(f, Sub()
                                                                      f.BtnOK.PerformClick()
                                                                      f.BtnCancel.PerformClick()
                                                                  End Sub))
@@ -192,7 +181,7 @@ Public Class 系统管理Tests
                     Assert.Equal({"试算结果不平衡，不能结束初始化工作！"}, 界面.消息)
                     Assert.Equal(False, 查("SELECT 启用账套 FROM 账套设置"))
                     查("UPDATE 会计科目 SET 期初余额=100 WHERE 科目代码='4001'")
-                    界面.当出现(Of Frm初始化_启用账套)(Sub(f) 随后(f, Sub() f.BtnOK.PerformClick()))
+                    界面.当出现(Of Frm初始化_启用账套)(Sub(f) 稍后(f, Sub() f.BtnOK.PerformClick()))
                     界面.文件对话框(新文件("启用前.AIB"))
                     点击("启用账套")
                     Assert.Equal(True, 查("SELECT 启用账套 FROM 账套设置"))
