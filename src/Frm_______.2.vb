@@ -339,4 +339,15 @@ Public Class Frm公共_树型资料
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
+    ''' <summary>
+    ''' Mono's ShowDialog destroys the handle when the dialog closes, and a TreeView without a handle
+    ''' answers only the node selected before its handle was made. The callers read
+    ''' TreeView1.SelectedNode after the dialog has closed, so the selection is handed back to it.
+    ''' </summary>
+    Protected Overrides Sub DestroyHandle()
+        Dim 选中 As TreeNode = TreeView1.SelectedNode
+        MyBase.DestroyHandle()
+        TreeView1.SelectedNode = 选中
+    End Sub
+
 End Class

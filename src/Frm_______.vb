@@ -124,11 +124,11 @@ Public Class Frm公共_基础资料
     Private Sub btnup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnUp.Click
         Try
             ' intI is saved before Insert and RemoveAt, because the selection moves while the list
-            ' is being changed.
+            ' is being changed (on Windows it follows the original; Mono's ListBox keeps the index).
             Dim intI, intk As Short
             intI = ListBox1.SelectedIndex
             ListBox1.Items.Insert(ListBox1.SelectedIndex - 1, ListBox1.SelectedItem)
-            ListBox1.Items.RemoveAt(ListBox1.SelectedIndex)
+            ListBox1.Items.RemoveAt(intI + 1)
             ListBox1.SelectedIndex = intI - 1
             ' Every row's 排序 is rewritten to 0..n-1, matched by name. This only works while names
             ' are unique, which the add and rename checks keep.

@@ -439,6 +439,46 @@ Public Class 固定资产Tests
     End Sub
 
     <Fact>
+    Public Sub 基础资料_上移保存新次序()
+        界面.运行(Sub()
+                    准备()
+                    查("INSERT INTO 使用状态(项目名称,排序) VALUES ('使用状态乙',2)")
+                    Dim 列表 As String = ""
+                    界面.当出现(Of Frm公共_基础资料)(Sub(f)
+                                                      f.ListBox1.SelectedIndex = 1
+                                                      f.BtnUp.PerformClick()
+                                                      列表 = String.Join(",", f.ListBox1.Items.Cast(Of Object).Select(Function(I) f.ListBox1.GetItemText(I)))
+                                                      f.Close()
+                                                  End Sub)
+                    链接("使用状态")
+                    Assert.Equal("使用状态乙,使用状态甲", 列表)
+                    Assert.Equal("使用状态乙", 查("SELECT 项目名称 FROM 使用状态 WHERE 排序=0"))
+                    Assert.Equal("使用状态甲", 查("SELECT 项目名称 FROM 使用状态 WHERE 排序=1"))
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub 卡片使用部门_从部门树选取()
+        界面.运行(Sub()
+                    准备()
+                    点击("固定资产增加")
+                    Dim 部门 As String = ""
+                    界面.当出现(Of Frm固定资产_固定资产卡片)(Sub(f)
+                                                                         界面.当出现(Of Frm公共_树型资料)(Sub(t)
+                                                                                                        t.TreeView1.SelectedNode = t.TreeView1.Nodes(0)
+                                                                                                        t.BtnOK.PerformClick()
+                                                                                                    End Sub)
+                                                                         选取(f.使用部门)
+                                                                         部门 = f.使用部门.Text & "|" & f.使用部门.Value
+                                                                         f.Close()
+                                                                     End Sub)
+                    管理.新增.PerformClick()
+                    Assert.Equal("办公室|01", 部门)
+                    Assert.Empty(界面.消息)
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub 变动方式_新增下级与删除()
         界面.运行(Sub()
                     准备()
