@@ -94,7 +94,7 @@ Partial Public Class Frm财务处理_账簿
                                             Frm总账过滤.科目级别.Value.ToString & " AND (科目代码 Between '" & EscapeQuotes(Frm总账过滤.起始科目.Text) & "' AND '" & EscapeQuotes(Frm总账过滤.终止科目.Text) & "' OR 科目代码 LIKE '" & EscapeQuotes(Frm总账过滤.终止科目.Text) & "%')"
                         Loop
                         Myreader.Close()
-                        行定义 = 行定义 & " GROUP BY 科目代码,科目名称,借贷方向 ORDER BY 科目代码, 科目名称 DESC,期间,摘要 DESC)"
+                        行定义 = 行定义 & IIf(行定义.EndsWith("ORDER BY 科目代码"), ")", " GROUP BY 科目代码,科目名称,借贷方向 ORDER BY 科目代码, 科目名称 DESC,期间,摘要 DESC)")
                         MyTable = New Data.DataTable
                         MyTable.TableName = "总分类账"
                         Dim MyDa As New Data.OleDb.OleDbDataAdapter
