@@ -123,12 +123,12 @@ Partial Public Class Frm财务处理_账簿
                     " UNION SELECT 3 AS ID,DateSerial(YEAR('" & CDate(BeginDate).ToShortDateString & "'),MONTH('" & CDate(BeginDate).ToShortDateString & "')+1,1-1) AS 日期1" & _
                     ", '' AS 凭证字号" & _
                     ", '本年累计' AS 摘要" & _
-                    ", SUM(借方金额) AS 借方" & _
-                    ", SUM(贷方金额) AS 贷方" & _
+                    ", IIF(SUM(借方金额) IS NULL,0,SUM(借方金额))+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & CDate(BeginDate).Year.ToString & "',(SELECT SUM(累计借方) FROM 会计科目 AS B WHERE B.科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%'),0) AS 借方" & _
+                    ", IIF(SUM(贷方金额) IS NULL,0,SUM(贷方金额))+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & CDate(BeginDate).Year.ToString & "',(SELECT SUM(累计贷方) FROM 会计科目 AS B WHERE B.科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%'),0) AS 贷方" & _
                     ", '' AS 借贷方向" & _
                     ", 0 AS 余额 " & _
                     "FROM 记账凭证 " & _
-                    "WHERE 科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%' AND 会计期间<=" & BeginDate.Replace("年", ".").Replace("月", "") & _
+                    "WHERE 科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%' AND 会计期间 BETWEEN " & CDate(BeginDate).Year.ToString & ".01 AND " & BeginDate.Replace("年", ".").Replace("月", "") & _
                     "  AND 作废标志=FALSE  " & KmCheck.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & Frm明细账过滤.SQLresult & _
                     " ORDER BY 日期1,ID,凭证字号, 借方金额1, 贷方金额1" & ")", _
                     FrmLogin.SystemCon)
@@ -343,7 +343,7 @@ Partial Public Class Frm财务处理_账簿
                     ", '' AS 借贷方向" & _
                     ", 0 AS 余额 " & _
                     "FROM 记账凭证 " & _
-                    "WHERE 科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%' AND 会计期间<=" & Frm明细账过滤.起始期间.Text.Replace("年", ".").Replace("月", "") & _
+                    "WHERE 科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%' AND 会计期间 BETWEEN " & Frm明细账过滤.起始期间.Value.Year.ToString & ".01 AND " & Frm明细账过滤.起始期间.Text.Replace("年", ".").Replace("月", "") & _
                     "  AND 作废标志=FALSE AND 数量>0  " & Frm明细账过滤.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & Frm明细账过滤.SQLresult & _
                     " ORDER BY 日期1,ID,凭证字号,借方金额1,贷方金额1)", _
                     FrmLogin.SystemCon)
