@@ -10,6 +10,8 @@ Partial Public Class FrmMain
 
         Try
             Cmd = New OleDbCommand("SELECT 启用账套 FROM 账套设置", FrmLogin.SystemCon)
+            '先不选行：下面选行时总会触发 RowColChange，重读账套的当前期间
+            MySelItem.Row = -1
             ' Once the ledger set is activated, every panel is enabled but the chart of accounts
             ' and opening data are locked. Before activation, only Panel6 and those two remain
             ' usable.

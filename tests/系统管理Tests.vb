@@ -188,4 +188,19 @@ Public Class 系统管理Tests
                     Assert.True(窗体.FrmMain.Panel1.Enabled)
                 End Sub)
     End Sub
+
+    <Fact>
+    Public Sub 打开账套_状态栏取新账套的期间与单位()
+        界面.运行(Sub()
+                    Dim 另一账套 As String = 新文件("乙.AIS")
+                    查("UPDATE 账套设置 SET 单位名称=?,启用期间=?", "乙公司", "2025年06月")
+                    File.Copy(账套路径, 另一账套)
+                    查("UPDATE 账套设置 SET 单位名称=?,启用期间=?", "甲公司", "2026年12月")
+                    窗体.FrmMain.打开账套.PerformClick()
+                    窗体.FrmLogin.C1DropDownControl1.Value = 另一账套
+                    窗体.FrmLogin.确定.PerformClick()
+                    Assert.Equal("乙公司", 窗体.FrmMdi.单位名称.Text)
+                    Assert.Equal("2025年06月", 窗体.FrmMdi.当前期间.Text)
+                End Sub)
+    End Sub
 End Class
