@@ -24,15 +24,21 @@ Partial Public Class FrmLogin
         End Try
     End Sub
 
-    '登记账套：记入 Login.ini（下次登录时选中），已登录时改开此账套
+    '登记账套：记入 Login.ini（下次登录时选中）；已登录时改开此账套（打开账套、新建账套、账套恢复）：
+    '关闭原账套的窗口，重读单位名称，重新载入主界面（期间与各栏状态）
     Public Sub Addlogin(ByVal DBPath As String)
         Try
             C1DropDownControl1.Value = DBPath
             File.WriteAllText(Directory.GetCurrentDirectory & "\Login.ini", DBPath)
             If FrmMdi.Visible Then
+                For Each F As Form In FrmMdi.MdiChildren
+                    If Not F Is FrmMain Then F.Close()
+                Next
                 If Not SystemCon Is Nothing Then SystemCon.Close()
                 SystemCon = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;jet oledb:database password='DB_PASSWORD_PLACEHOLDER';Data Source=" & DBPath)
                 SystemCon.Open()
+                FrmMdi.单位名称.Text = New OleDbCommand("SELECT 单位名称 FROM 账套设置", SystemCon).ExecuteScalar.ToString
+                FrmMain.FrmMain_Load(Me, EventArgs.Empty)
             End If
             读用户(DBPath)
         Catch ex As Exception
@@ -102,13 +108,8 @@ Partial Public Class FrmLogin
             Cmd = New OleDbCommand("SELECT 单位名称 FROM 账套设置", SystemCon)
             FrmMdi.单位名称.Text = Cmd.ExecuteScalar.ToString
             Me.Hide()
-            If FrmMdi.Visible Then
-                '打开另一个账套：关闭原账套的窗口，重新载入主界面
-                For Each F As Form In FrmMdi.MdiChildren
-                    If Not F Is FrmMain Then F.Close()
-                Next
-                FrmMain.FrmMain_Load(sender, e)
-            Else
+            '打开另一个账套时，Addlogin 已关闭原账套的窗口、重新载入主界面
+            If Not FrmMdi.Visible Then
                 FrmMain.MdiParent = FrmMdi
                 FrmMdi.Show()
                 FrmMain.Show()

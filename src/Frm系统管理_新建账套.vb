@@ -43,10 +43,7 @@ Public Class Frm系统管理_新建账套
             If File.Exists(CreatName) Then File.Delete(CreatName)
             账套.创建账套(CreatName)
 
-            ' 关闭原账套的窗口，改开新账套（Addlogin 重连 SystemCon 并记入 Login.ini）
-            For Each F As Form In FrmMdi.MdiChildren
-                If Not F Is FrmMain Then F.Close()
-            Next
+            ' 改开新账套（Addlogin 关闭原账套的窗口，重连 SystemCon 并记入 Login.ini）
             FrmLogin.Addlogin(CreatName)
             If FrmLogin.SystemCon.DataSource <> CreatName Then Exit Sub
             FrmMdi.Text = "jalbelor - " & CreatName

@@ -203,4 +203,19 @@ Public Class 系统管理Tests
                     Assert.Equal("2025年06月", 窗体.FrmMdi.当前期间.Text)
                 End Sub)
     End Sub
+
+    <Fact>
+    Public Sub 账套恢复_状态栏取恢复账套的期间与单位()
+        界面.运行(Sub()
+                    Dim 备份 As String = 新文件("备份.AIB")
+                    查("UPDATE 账套设置 SET 单位名称=?,启用期间=?", "乙公司", "2025年06月")
+                    界面.文件对话框(备份)
+                    点击("账套备份")
+                    查("UPDATE 账套设置 SET 单位名称=?,启用期间=?", "甲公司", "2026年12月")
+                    界面.文件对话框(备份)
+                    点击("账套恢复")
+                    Assert.Equal("乙公司", 窗体.FrmMdi.单位名称.Text)
+                    Assert.Equal("2025年06月", 窗体.FrmMdi.当前期间.Text)
+                End Sub)
+    End Sub
 End Class
