@@ -184,7 +184,7 @@ Partial Public Class Frm固定资产_固定资产卡片
                         Exit For
                     End If
                 Next
-                Pd.DefaultPageSettings.Margins = New Margins(Myreader.Item("左") * 10, Myreader.Item("右") * 10, Myreader.Item("上") * 10, Myreader.Item("下") * 10)
+                Pd.DefaultPageSettings.Margins = New Margins(Myreader.Item("左") * 3.937, Myreader.Item("右") * 3.937, Myreader.Item("上") * 3.937, Myreader.Item("下") * 3.937)
             Loop
             Myreader.Close()
             If PSD.ShowDialog() = Windows.Forms.DialogResult.OK Then

@@ -82,7 +82,7 @@ Partial Public Class Frm固定资产_固定资产管理
                         Exit For
                     End If
                 Next
-                Pd.DefaultPageSettings.Margins = New Printing.Margins(Myreader("左") * 10, Myreader("右") * 10, Myreader("上") * 10, Myreader("下") * 10)
+                Pd.DefaultPageSettings.Margins = New Printing.Margins(Myreader("左") * 3.937, Myreader("右") * 3.937, Myreader("上") * 3.937, Myreader("下") * 3.937)
             End While
             Myreader.Close()
             If Dilog.ShowDialog = DialogResult.OK Then

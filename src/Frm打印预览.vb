@@ -1,7 +1,9 @@
 ' The print preview of every window: the caller puts its PrintDocument into
 ' PrintPreviewControl1.Document; the document's last PrintPage writes the number of pages into
 ' PageCount, which the caller reads back as the highest page to print. 打印 returns OK (the caller
-' goes on to its print dialog), 关闭 returns Cancel.
+' goes on to its print dialog), 关闭 returns Cancel. Mono's control leaves its preview PrintController
+' on the document; closing gives the document a standard one back, so that the caller's Print()
+' goes to the printer.
 Partial Public Class Frm打印预览
     Inherits C1.Win.C1Ribbon.C1RibbonForm
 
@@ -11,6 +13,14 @@ Partial Public Class Frm打印预览
             PrintPreviewControl1.Refresh()
             显示比例.SelectedIndex = 0
             页码.Text = (PrintPreviewControl1.StartPage + 1).ToString
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub Frm打印预览_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        Try
+            If PrintPreviewControl1.Document IsNot Nothing Then PrintPreviewControl1.Document.PrintController = New Printing.StandardPrintController
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

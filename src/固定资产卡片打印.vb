@@ -52,7 +52,7 @@ Friend Class 固定资产卡片打印
                         Exit For
                     End If
                 Next
-                Pd.DefaultPageSettings.Margins = New Printing.Margins(Myreader("左") * 10, Myreader("右") * 10, Myreader("上") * 10, Myreader("下") * 10)
+                Pd.DefaultPageSettings.Margins = New Printing.Margins(Myreader("左") * 3.937, Myreader("右") * 3.937, Myreader("上") * 3.937, Myreader("下") * 3.937)
             End While
             Myreader.Close()
             If Dilog.ShowDialog = DialogResult.OK Then

@@ -202,4 +202,30 @@ Public Class 凭证Tests
                     Assert.Equal("2", 页数)
                 End Sub)
     End Sub
+    'CUPS 里最近一个打印任务的编号（PDF-12 取 12），没有任务时为 0
+    Private Function 最近打印任务() As Integer
+        Dim P = Process.Start(New ProcessStartInfo("lpstat", "-W all -o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim 输出 = P.StandardOutput.ReadToEnd
+        P.WaitForExit()
+        Return 输出.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(行) CInt(行.Split(" "c)(0).Split("-"c).Last)).DefaultIfEmpty(0).Max
+    End Function
+
+    <Fact>
+    Public Sub 凭证预览后打印_送到打印机()
+        界面.运行(Sub()
+                    准备()
+                    Dim 之前 = 最近打印任务()
+                    当出现(Of Frm财务处理_记账凭证)(Sub(f)
+                                                        分录(f, 0, "1001  库存现金", "12345", "")
+                                                        分录(f, 1, "6001  主营业务收入", "", "12345")
+                                                        f.保存.PerformClick()
+                                                        当出现(Of Frm打印预览)(Sub(p) p.BtnPrint.PerformClick())
+                                                        界面.对话框确定()
+                                                        f.预览.PerformClick()
+                                                        f.Close()
+                                                    End Sub)
+                    点击("凭证录入")
+                    Assert.True(最近打印任务() > 之前)
+                End Sub)
+    End Sub
 End Class

@@ -512,4 +512,18 @@ Public Class 固定资产Tests
                     链接("折旧方法")
                 End Sub)
     End Sub
+    <Fact>
+    Public Sub 页面设置两次确定_页边距不变()
+        界面.运行(Sub()
+                    准备()
+                    点击("固定资产增加")
+                    查("INSERT INTO 页面设置(所属窗体,横向,打印机,上,下,左,右,页宽,页高,纸张) VALUES (?,0,'PDF',25,15,25,15,210,297,'A4')", 管理.Text)
+                    For i = 1 To 2
+                        界面.对话框确定()
+                        管理.页面设置.PerformClick()
+                    Next
+                    Assert.Equal("25 15 25 15", String.Join(" ", 查("SELECT 上 & ' ' & 下 & ' ' & 左 & ' ' & 右 FROM 页面设置 WHERE 所属窗体=?", 管理.Text)))
+                    Assert.Empty(界面.消息)
+                End Sub)
+    End Sub
 End Class

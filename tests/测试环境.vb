@@ -73,6 +73,12 @@ Public Module 界面
             End Sub))
     End Sub
 
+    ''' <summary>下一个打印或页面设置对话框照原样确定。</summary>
+    Public Sub 对话框确定()
+        对话框处理.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
+            Function(f) f.GetType.FullName = "System.Windows.Forms.CommonDialog+DialogForm", Sub(f) f.AcceptButton.PerformClick()))
+    End Sub
+
     '点 FrmMain 上的功能标签（按控件名）
     Public Sub 点击(ByVal 名称 As String)
         Dim L As Control = 窗体.FrmMain.Controls.Find(名称, True)(0)
