@@ -64,44 +64,7 @@ Partial Public Class Frm固定资产_固定资产管理
 
     '页面设置：列表打印和预览所用的页面设置，按窗体标题保存，预览时读出
     Private Sub 页面设置_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 页面设置.Click
-        Try
-            Dim Dilog As New PageSetupDialog
-            Dim Pd As New Printing.PrintDocument
-            Dilog.Document = Pd
-            Cmd = New OleDbCommand("SELECT 横向,打印机,上,下,左,右,纸张 FROM 页面设置 WHERE 所属窗体=?", FrmLogin.SystemCon)
-            Cmd.Parameters.AddWithValue("@所属窗体", Me.Text)
-            Myreader = Cmd.ExecuteReader
-            While Myreader.Read
-                Pd.DefaultPageSettings.Landscape = CBool(Myreader("横向"))
-                Dim PPd As New Printing.PrintDocument
-                PPd.PrinterSettings.PrinterName = Myreader("打印机")
-                If PPd.PrinterSettings.IsValid = True Then Pd.PrinterSettings.PrinterName = CStr(Myreader("打印机"))
-                For I As Int16 = 0 To Pd.PrinterSettings.PaperSizes.Count - 1
-                    If Pd.PrinterSettings.PaperSizes(I).PaperName = Myreader("纸张") Then
-                        Pd.DefaultPageSettings.PaperSize = Pd.PrinterSettings.PaperSizes(I)
-                        Exit For
-                    End If
-                Next
-                Pd.DefaultPageSettings.Margins = New Printing.Margins(Myreader("左") * 3.937, Myreader("右") * 3.937, Myreader("上") * 3.937, Myreader("下") * 3.937)
-            End While
-            Myreader.Close()
-            If Dilog.ShowDialog = DialogResult.OK Then
-                Cmd = New OleDbCommand("SELECT 所属窗体 FROM 页面设置 WHERE 所属窗体=?", FrmLogin.SystemCon)
-                Cmd.Parameters.AddWithValue("@所属窗体", Me.Text)
-                If IsNothing(Cmd.ExecuteScalar) = False Then
-                    Cmd = New OleDbCommand("UPDATE 页面设置 SET 横向=?,打印机=?,上=?,下=?,左=?,右=?,页宽=?,页高=?,纸张=? WHERE 所属窗体=?", FrmLogin.SystemCon)
-                Else
-                    Cmd = New OleDbCommand("INSERT INTO 页面设置(横向,打印机,上,下,左,右,页宽,页高,纸张,所属窗体) VALUES (?,?,?,?,?,?,?,?,?,?)", FrmLogin.SystemCon)
-                End If
-                ' Stored in millimetres, as the card's page setup does.
-                For Each 参数值 As Object In New Object() {Pd.DefaultPageSettings.Landscape, Dilog.PrinterSettings.PrinterName, CInt(Pd.DefaultPageSettings.Margins.Top / 3.937), CInt(Pd.DefaultPageSettings.Margins.Bottom / 3.937), CInt(Pd.DefaultPageSettings.Margins.Left / 3.937), CInt(Pd.DefaultPageSettings.Margins.Right / 3.937), CInt(Pd.DefaultPageSettings.PaperSize.Width / 3.937), CInt(Pd.DefaultPageSettings.PaperSize.Height / 3.937), Pd.DefaultPageSettings.PaperSize.PaperName, Me.Text}
-                    Cmd.Parameters.AddWithValue("?", 参数值)
-                Next
-                Cmd.ExecuteNonQuery()
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+        窗口打印.页面设置(Me.Text)
     End Sub
 
     Private Sub 冻结列_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 冻结列.Click

@@ -77,50 +77,7 @@ Partial Public Class Frm工资管理_人事档案
     End Sub
 
     Private Sub 页面设置_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 页面设置.Click
-        Try
-            Dim Dilog As New PageSetupDialog
-            Dim Pd As New PrintDocument
-            Dilog.Document = Pd
-            Cmd = New OleDbCommand("SELECT 横向,打印机,上,下,左,右,纸张 FROM 页面设置 WHERE 所属窗体=?", FrmLogin.SystemCon)
-            Cmd.Parameters.AddWithValue("@所属窗体", Me.Text)
-            Myreader = Cmd.ExecuteReader
-            While Myreader.Read
-                Pd.DefaultPageSettings.Landscape = CBool(Myreader("横向"))
-                Dim PPd As New PrintDocument
-                PPd.PrinterSettings.PrinterName = Myreader("打印机")
-                If PPd.PrinterSettings.IsValid = True Then Pd.PrinterSettings.PrinterName = CStr(Myreader("打印机"))
-                For I As Int16 = 0 To Pd.PrinterSettings.PaperSizes.Count - 1
-                    If Pd.PrinterSettings.PaperSizes(I).PaperName = Myreader("纸张") Then
-                        Pd.DefaultPageSettings.PaperSize = Pd.PrinterSettings.PaperSizes(I)
-                        Exit For
-                    End If
-                Next
-                Pd.DefaultPageSettings.Margins = New Margins(Myreader("左") * 3.937, Myreader("右") * 3.937, Myreader("上") * 3.937, Myreader("下") * 3.937)
-            End While
-            Myreader.Close()
-            If Dilog.ShowDialog = DialogResult.OK Then
-                Cmd = New OleDbCommand("SELECT 所属窗体 FROM 页面设置 WHERE 所属窗体=?", FrmLogin.SystemCon)
-                Cmd.Parameters.AddWithValue("@所属窗体", Me.Text)
-                If IsNothing(Cmd.ExecuteScalar) = False Then
-                    Cmd = New OleDbCommand("UPDATE 页面设置 SET 横向=?,打印机=?,上=?,下=?,左=?,右=?,页宽=?,页高=?,纸张=? WHERE 所属窗体=?", FrmLogin.SystemCon)
-                Else
-                    Cmd = New OleDbCommand("INSERT INTO 页面设置(横向,打印机,上,下,左,右,页宽,页高,纸张,所属窗体) VALUES (?,?,?,?,?,?,?,?,?,?)", FrmLogin.SystemCon)
-                End If
-                Cmd.Parameters.AddWithValue("@横向", Pd.DefaultPageSettings.Landscape)
-                Cmd.Parameters.AddWithValue("@打印机", Dilog.PrinterSettings.PrinterName)
-                Cmd.Parameters.AddWithValue("@上", CInt(Pd.DefaultPageSettings.Margins.Top / 3.937))
-                Cmd.Parameters.AddWithValue("@下", CInt(Pd.DefaultPageSettings.Margins.Bottom / 3.937))
-                Cmd.Parameters.AddWithValue("@左", CInt(Pd.DefaultPageSettings.Margins.Left / 3.937))
-                Cmd.Parameters.AddWithValue("@右", CInt(Pd.DefaultPageSettings.Margins.Right / 3.937))
-                Cmd.Parameters.AddWithValue("@页宽", CInt(Pd.DefaultPageSettings.PaperSize.Width / 3.937))
-                Cmd.Parameters.AddWithValue("@页高", CInt(Pd.DefaultPageSettings.PaperSize.Height / 3.937))
-                Cmd.Parameters.AddWithValue("@纸张", Pd.DefaultPageSettings.PaperSize.PaperName)
-                Cmd.Parameters.AddWithValue("@所属窗体", Me.Text)
-                Cmd.ExecuteNonQuery()
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+        窗口打印.页面设置(Me.Text)
     End Sub
 
     '打印和打印预览共用，按命令名区分
@@ -130,40 +87,12 @@ Partial Public Class Frm工资管理_人事档案
             LeftAlign.Alignment = StringAlignment.Near : LeftAlign.LineAlignment = StringAlignment.Center : LeftAlign.FormatFlags = StringFormatFlags.LineLimit
             RightAlign.Alignment = StringAlignment.Far : RightAlign.LineAlignment = StringAlignment.Center : RightAlign.FormatFlags = StringFormatFlags.LineLimit
             CenterAlign.Alignment = StringAlignment.Center : CenterAlign.LineAlignment = StringAlignment.Center : CenterAlign.FormatFlags = StringFormatFlags.LineLimit
-            PageNo = 1 : ColBegin = 0 : RowBegin = 0 : NewPage = False
-            Pd = New PrintDocument
-            Cmd = New OleDbCommand("SELECT 横向,打印机,上,下,左,右,纸张,页宽,页高 FROM 页面设置 WHERE 所属窗体=?", FrmLogin.SystemCon)
-            Cmd.Parameters.AddWithValue("@所属窗体", Me.Text)
-            Myreader = Cmd.ExecuteReader
-            While Myreader.Read
-                Pd.DefaultPageSettings.Landscape = Myreader("横向")
-                Dim pdc As New PrintDocument
-                pdc.PrinterSettings.PrinterName = Myreader("打印机")
-                If pdc.PrinterSettings.IsValid = True Then Pd.DefaultPageSettings.PrinterSettings.PrinterName = Myreader("打印机")
-                Pd.DefaultPageSettings.PaperSize = New PaperSize(Myreader("纸张"), Myreader("页宽") * 3.937, Myreader("页高") * 3.937)
-                Pd.DefaultPageSettings.Margins = New Margins(Myreader("左") * 3.937, Myreader("右") * 3.937, Myreader("上") * 3.937, Myreader("下") * 3.937)
-            End While
-            Myreader.Close()
+            Pd = 窗口打印.打印文档(Me.Text)
+            AddHandler Pd.BeginPrint, Sub()
+                                          PageNo = 1 : ColBegin = 0 : RowBegin = 0 : NewPage = False
+                                      End Sub
             AddHandler Pd.PrintPage, AddressOf Pd_PrintPage
-            Select Case e.CallerLink.Command.Name
-                Case "打印预览"
-                    Frm打印预览.PrintPreviewControl1.Document = Pd
-                    If Frm打印预览.ShowDialog = Windows.Forms.DialogResult.OK Then
-                        PageNo = 1 : ColBegin = 0 : RowBegin = 0
-                        Dim PrintDialog1 As New PrintDialog
-                        PrintDialog1.Document = Pd
-                        PrintDialog1.AllowSomePages = True
-                        PrintDialog1.PrinterSettings.MinimumPage = 1
-                        PrintDialog1.PrinterSettings.MaximumPage = Frm打印预览.PageCount.Text
-                        PrintDialog1.PrinterSettings.FromPage = PrintDialog1.PrinterSettings.MinimumPage
-                        PrintDialog1.PrinterSettings.ToPage = PrintDialog1.PrinterSettings.MaximumPage
-                        If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then Pd.Print()
-                    End If
-                Case "打印"
-                    Dim Dig As New PrintDialog
-                    Dig.Document = Pd
-                    If Dig.ShowDialog = Windows.Forms.DialogResult.OK Then Pd.Print()
-            End Select
+            窗口打印.输出(Pd, Frm打印预览, e.CallerLink.Command.Name = "打印预览")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

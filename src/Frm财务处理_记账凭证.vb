@@ -88,46 +88,7 @@ Partial Public Class Frm财务处理_记账凭证
 
     ' The 页面设置 row of this window (所属窗体 = Me.Text), in millimetres as 预览 reads it.
     Private Sub 页面设置_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 页面设置.Click
-        Try
-            Dim PSD As New PageSetupDialog
-            Dim PdSet As New PrintDocument
-            PSD.Document = PdSet
-            Cmd = New OleDbCommand("SELECT 横向,打印机,上,下,左,右,纸张 FROM 页面设置 WHERE 所属窗体=?", FrmLogin.SystemCon)
-            Cmd.Parameters.AddWithValue("?", Me.Text)
-            Myreader = Cmd.ExecuteReader
-            Do While Myreader.Read
-                PdSet.DefaultPageSettings.Landscape = Myreader("横向")
-                Dim P As New PrintDocument
-                P.PrinterSettings.PrinterName = Myreader("打印机")
-                If P.PrinterSettings.IsValid Then PdSet.PrinterSettings.PrinterName = Myreader("打印机")
-                For Each Size As PaperSize In PdSet.PrinterSettings.PaperSizes
-                    If Size.PaperName = Myreader("纸张") Then PdSet.DefaultPageSettings.PaperSize = Size
-                Next
-                PdSet.DefaultPageSettings.Margins = New Margins(CInt(Myreader("左") * 3.937), CInt(Myreader("右") * 3.937), CInt(Myreader("上") * 3.937), CInt(Myreader("下") * 3.937))
-            Loop
-            Myreader.Close()
-            If PSD.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Cmd = New OleDbCommand("DELETE * FROM 页面设置 WHERE 所属窗体=?", FrmLogin.SystemCon)
-                Cmd.Parameters.AddWithValue("?", Me.Text)
-                Cmd.ExecuteNonQuery()
-                With PdSet.DefaultPageSettings
-                    Cmd = New OleDbCommand("INSERT INTO 页面设置(所属窗体,横向,打印机,上,下,左,右,页宽,页高,纸张) VALUES (?,?,?,?,?,?,?,?,?,?)", FrmLogin.SystemCon)
-                    Cmd.Parameters.AddWithValue("?", Me.Text)
-                    Cmd.Parameters.AddWithValue("?", .Landscape)
-                    Cmd.Parameters.AddWithValue("?", PdSet.PrinterSettings.PrinterName)
-                    Cmd.Parameters.AddWithValue("?", CInt(.Margins.Top / 3.937))
-                    Cmd.Parameters.AddWithValue("?", CInt(.Margins.Bottom / 3.937))
-                    Cmd.Parameters.AddWithValue("?", CInt(.Margins.Left / 3.937))
-                    Cmd.Parameters.AddWithValue("?", CInt(.Margins.Right / 3.937))
-                    Cmd.Parameters.AddWithValue("?", CInt(.PaperSize.Width / 3.937))
-                    Cmd.Parameters.AddWithValue("?", CInt(.PaperSize.Height / 3.937))
-                    Cmd.Parameters.AddWithValue("?", .PaperSize.PaperName)
-                End With
-                Cmd.ExecuteNonQuery()
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+        窗口打印.页面设置(Me.Text)
     End Sub
 
     Private Sub 关闭_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 关闭.Click

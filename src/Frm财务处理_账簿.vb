@@ -10,19 +10,7 @@ Partial Public Class Frm财务处理_账簿
 
     ' A document with the 页面设置 row of 所属窗体, in millimetres as 记账凭证's 预览 reads it.
     Private Function 打印文档(ByVal 所属窗体 As String) As PrintDocument
-        Dim 文档 As New PrintDocument
-        Cmd = New OleDbCommand("SELECT 横向,打印机,上,下,左,右,纸张,页宽,页高 FROM 页面设置 WHERE 所属窗体=?", FrmLogin.SystemCon)
-        Cmd.Parameters.AddWithValue("?", 所属窗体)
-        Myreader = Cmd.ExecuteReader
-        While Myreader.Read
-            文档.DefaultPageSettings.Landscape = Myreader("横向")
-            Dim P As New PrintDocument
-            P.PrinterSettings.PrinterName = Myreader("打印机")
-            If P.PrinterSettings.IsValid Then 文档.PrinterSettings.PrinterName = Myreader("打印机")
-            文档.DefaultPageSettings.PaperSize = New PaperSize(Myreader("纸张"), CInt(Myreader("页宽") * 3.937), CInt(Myreader("页高") * 3.937))
-            文档.DefaultPageSettings.Margins = New Margins(CInt(Myreader("左") * 3.937), CInt(Myreader("右") * 3.937), CInt(Myreader("上") * 3.937), CInt(Myreader("下") * 3.937))
-        End While
-        Myreader.Close()
+        Dim 文档 As PrintDocument = 窗口打印.打印文档(所属窗体)
         LeftAlign.Alignment = StringAlignment.Near
         LeftAlign.LineAlignment = StringAlignment.Center
         LeftAlign.FormatFlags = StringFormatFlags.LineLimit
@@ -40,20 +28,7 @@ Partial Public Class Frm财务处理_账簿
     ' Shows the preview first when asked; 打印 in the preview (or no preview) goes on to the print dialog.
     Private Sub 输出(ByVal 文档 As PrintDocument, ByVal 预览 As Boolean)
         Frm打印预览 = New Frm打印预览
-        Frm打印预览.PrintPreviewControl1.Document = 文档
-        If 预览 Then
-            If Frm打印预览.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
-        End If
-        Dim print As New PrintDialog
-        print.Document = 文档
-        If 预览 Then
-            print.AllowSomePages = True
-            print.PrinterSettings.MinimumPage = 1
-            print.PrinterSettings.MaximumPage = Frm打印预览.PageCount.Text
-            print.PrinterSettings.FromPage = 1
-            print.PrinterSettings.ToPage = print.PrinterSettings.MaximumPage
-        End If
-        If print.ShowDialog = Windows.Forms.DialogResult.OK Then 文档.Print()
+        窗口打印.输出(文档, Frm打印预览, 预览)
     End Sub
 
     Private Sub 打印_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 打印.Click, 预览.Click, 连续打印.Click, 连续预览.Click
@@ -120,33 +95,7 @@ Partial Public Class Frm财务处理_账簿
     End Sub
 
     Private Sub 页面设置_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 页面设置.Click, 凭证页面设置.Click
-        Try
-            Dim 所属窗体 As String = IIf(e.CallerLink.Command.Name = "凭证页面设置", "记账凭证", Me.Text)
-            Dim PSD As New PageSetupDialog
-            Dim 文档 As PrintDocument = 打印文档(所属窗体)
-            PSD.Document = 文档
-            If PSD.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Cmd = New OleDbCommand("DELETE * FROM 页面设置 WHERE 所属窗体=?", FrmLogin.SystemCon)
-                Cmd.Parameters.AddWithValue("?", 所属窗体)
-                Cmd.ExecuteNonQuery()
-                With 文档.DefaultPageSettings
-                    Cmd = New OleDbCommand("INSERT INTO 页面设置(所属窗体,横向,打印机,上,下,左,右,页宽,页高,纸张) VALUES (?,?,?,?,?,?,?,?,?,?)", FrmLogin.SystemCon)
-                    Cmd.Parameters.AddWithValue("?", 所属窗体)
-                    Cmd.Parameters.AddWithValue("?", .Landscape)
-                    Cmd.Parameters.AddWithValue("?", 文档.PrinterSettings.PrinterName)
-                    Cmd.Parameters.AddWithValue("?", CInt(.Margins.Top / 3.937))
-                    Cmd.Parameters.AddWithValue("?", CInt(.Margins.Bottom / 3.937))
-                    Cmd.Parameters.AddWithValue("?", CInt(.Margins.Left / 3.937))
-                    Cmd.Parameters.AddWithValue("?", CInt(.Margins.Right / 3.937))
-                    Cmd.Parameters.AddWithValue("?", CInt(.PaperSize.Width / 3.937))
-                    Cmd.Parameters.AddWithValue("?", CInt(.PaperSize.Height / 3.937))
-                    Cmd.Parameters.AddWithValue("?", .PaperSize.PaperName)
-                End With
-                Cmd.ExecuteNonQuery()
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+        窗口打印.页面设置(IIf(e.CallerLink.Command.Name = "凭证页面设置", "记账凭证", Me.Text))
     End Sub
 
     Private Sub 套打设置_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 套打设置.Click

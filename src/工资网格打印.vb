@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports System.Drawing.Printing
 Imports C1.Win.C1FlexGrid
 
@@ -7,8 +6,6 @@ Imports C1.Win.C1FlexGrid
 ''' 所属窗体为窗口标题的一行，页眉是标题、单位名称、月份和页号，页脚是打印日期和操作员。
 ''' </summary>
 Friend Class 工资网格打印
-    Dim Cmd As OleDbCommand
-    Dim Myreader As OleDbDataReader
     Dim 窗口 As Form
     Dim Grid As C1FlexGrid
     Dim 月份 As Control
@@ -36,40 +33,12 @@ Friend Class 工资网格打印
             LeftAlign.Alignment = StringAlignment.Near : LeftAlign.LineAlignment = StringAlignment.Center : LeftAlign.FormatFlags = StringFormatFlags.LineLimit
             RightAlign.Alignment = StringAlignment.Far : RightAlign.LineAlignment = StringAlignment.Center : RightAlign.FormatFlags = StringFormatFlags.LineLimit
             CenterAlign.Alignment = StringAlignment.Center : CenterAlign.LineAlignment = StringAlignment.Center : CenterAlign.FormatFlags = StringFormatFlags.LineLimit
-            PageNo = 1 : ColBegin = 0 : RowBegin = 0 : NewPage = False
-            Pd = New PrintDocument
-            Cmd = New OleDbCommand("SELECT 横向,打印机,上,下,左,右,纸张,页宽,页高 FROM 页面设置 WHERE 所属窗体=?", FrmLogin.SystemCon)
-            Cmd.Parameters.AddWithValue("@所属窗体", 窗口.Text)
-            Myreader = Cmd.ExecuteReader
-            While Myreader.Read
-                Pd.DefaultPageSettings.Landscape = Myreader("横向")
-                Dim pdc As New PrintDocument
-                pdc.PrinterSettings.PrinterName = Myreader("打印机")
-                If pdc.PrinterSettings.IsValid = True Then Pd.DefaultPageSettings.PrinterSettings.PrinterName = Myreader("打印机")
-                Pd.DefaultPageSettings.PaperSize = New PaperSize(Myreader("纸张"), Myreader("页宽") * 3.937, Myreader("页高") * 3.937)
-                Pd.DefaultPageSettings.Margins = New Margins(Myreader("左") * 3.937, Myreader("右") * 3.937, Myreader("上") * 3.937, Myreader("下") * 3.937)
-            End While
-            Myreader.Close()
+            Pd = 窗口打印.打印文档(窗口.Text)
+            AddHandler Pd.BeginPrint, Sub()
+                                          PageNo = 1 : ColBegin = 0 : RowBegin = 0 : NewPage = False
+                                      End Sub
             AddHandler Pd.PrintPage, AddressOf Pd_PrintPage
-            Select Case 命令
-                Case "预览"
-                    Frm打印预览.PrintPreviewControl1.Document = Pd
-                    If Frm打印预览.ShowDialog = Windows.Forms.DialogResult.OK Then
-                        PageNo = 1 : ColBegin = 0 : RowBegin = 0
-                        Dim PrintDialog1 As New PrintDialog
-                        PrintDialog1.Document = Pd
-                        PrintDialog1.AllowSomePages = True
-                        PrintDialog1.PrinterSettings.MinimumPage = 1
-                        PrintDialog1.PrinterSettings.MaximumPage = Frm打印预览.PageCount.Text
-                        PrintDialog1.PrinterSettings.FromPage = PrintDialog1.PrinterSettings.MinimumPage
-                        PrintDialog1.PrinterSettings.ToPage = PrintDialog1.PrinterSettings.MaximumPage
-                        If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then Pd.Print()
-                    End If
-                Case "打印"
-                    Dim Dig As New PrintDialog
-                    Dig.Document = Pd
-                    If Dig.ShowDialog = Windows.Forms.DialogResult.OK Then Pd.Print()
-            End Select
+            窗口打印.输出(Pd, Frm打印预览, 命令 = "预览")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
