@@ -1,6 +1,6 @@
 ' Stand-in for the MS Script Control ActiveX wrapper (AxMSScriptControl.AxScriptControl). The program only asks
-' it to Eval arithmetic (numbers, + - * / and brackets) built from the automatic transfer formulas; that work is
-' handed on to DataTable.Compute.
+' it to Eval arithmetic (numbers, + - * / and brackets) built from the automatic transfer formulas and the payroll
+' formulas (Frm工资管理_工资录入, checked by Frm工资管理_工资公式); that work is handed on to DataTable.Compute.
 Imports System.ComponentModel
 
 Namespace AxMSScriptControl
