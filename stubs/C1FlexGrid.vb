@@ -162,8 +162,7 @@ Namespace C1.Win.C1FlexGrid
     <Flags()> Public Enum ClearFlags
         Content = 1
         Style = 2
-        UserData = 4
-        All = 7
+        All = 3
     End Enum
 
     Public Enum FileFormatEnum
@@ -630,16 +629,6 @@ Namespace C1.Win.C1FlexGrid
             Return GetCellValue(row, _cols.IndexOfOrThrow(colName))
         End Function
 
-        Public Function SetData(row As Integer, col As Integer, value As Object) As Boolean
-            SetCellValue(row, col, value)
-            Return True
-        End Function
-
-        Public Function SetData(row As Integer, colName As String, value As Object) As Boolean
-            SetCellValue(row, _cols.IndexOfOrThrow(colName), value)
-            Return True
-        End Function
-
         ''' <summary>The cell's text as shown: the column's (or style's) Format applied; Boolean as "True"/"False".</summary>
         Public Function GetDataDisplay(row As Integer, col As Integer) As String
             Return FormatValue(GetCellValue(row, col), row, col)
@@ -810,15 +799,6 @@ Namespace C1.Win.C1FlexGrid
             If _rows.Count > _rows.Fixed Then _rows.Remove(_rows.Count - 1)
         End Sub
 
-        Public Function AddItem(item As String) As Row
-            Dim r As Row = _rows.Add()
-            Dim parts() As String = item.Split(ControlChars.Tab)
-            For c As Integer = 0 To Math.Min(parts.Length, _cols.Count) - 1
-                SetCellValue(r.Index, c, parts(c), False)
-            Next
-            Return r
-        End Function
-
         ''' <summary>Writes the grid as text: one line a row, cells as shown, separated by tabs (TextTab) or commas.</summary>
         Public Sub SaveGrid(fileName As String, format As FileFormatEnum, flags As FileFlags, encoding As System.Text.Encoding)
             EnsureData()
@@ -879,12 +859,6 @@ Namespace C1.Win.C1FlexGrid
         Public Sub SetCellStyle(row As Integer, col As Integer, styleName As String)
             SetCellStyle(row, col, _styles(styleName))
         End Sub
-
-        Public Function GetCellStyle(row As Integer, col As Integer) As CellStyle
-            EnsureData()
-            CheckCell(row, col)
-            Return CellOwnStyle(row, col)
-        End Function
 
         ''' <summary>The style a cell is drawn with: grid defaults, then its column's, row's and own styles; alignment resolved to Left/Center/Right.</summary>
         Public Function GetCellStyleDisplay(row As Integer, col As Integer) As CellStyle
@@ -1042,18 +1016,14 @@ Namespace C1.Win.C1FlexGrid
         Public Event EnterCell As EventHandler
         Public Event LeaveCell As EventHandler
         Public Event BeforeRowColChange As RangeEventHandler
-        Public Event BeforeSelChange As RangeEventHandler
         Public Event AfterSelChange As RangeEventHandler
         Public Event BeforeScroll As RangeEventHandler
-        Public Event AfterScroll As RangeEventHandler
         Public Event CellChanged As RowColEventHandler
         Public Event AfterResizeColumn As RowColEventHandler
         Public Event StartEdit As RowColEventHandler
-        Public Event ValidateEdit As ValidateEditEventHandler
         Public Event AfterEdit As RowColEventHandler
         Public Event LeaveEdit As RowColEventHandler
         Public Event KeyDownEdit As KeyEditEventHandler
-        Public Event KeyPressEdit As KeyPressEditEventHandler
 
         Protected Overridable Sub OnRowColChange(e As EventArgs)
             RaiseEvent RowColChange(Me, e)
@@ -1070,17 +1040,11 @@ Namespace C1.Win.C1FlexGrid
         Protected Overridable Sub OnBeforeRowColChange(e As RangeEventArgs)
             RaiseEvent BeforeRowColChange(Me, e)
         End Sub
-        Protected Overridable Sub OnBeforeSelChange(e As RangeEventArgs)
-            RaiseEvent BeforeSelChange(Me, e)
-        End Sub
         Protected Overridable Sub OnAfterSelChange(e As RangeEventArgs)
             RaiseEvent AfterSelChange(Me, e)
         End Sub
         Protected Overridable Sub OnBeforeScroll(e As RangeEventArgs)
             RaiseEvent BeforeScroll(Me, e)
-        End Sub
-        Protected Overridable Sub OnAfterScroll(e As RangeEventArgs)
-            RaiseEvent AfterScroll(Me, e)
         End Sub
         Protected Overridable Sub OnCellChanged(e As RowColEventArgs)
             RaiseEvent CellChanged(Me, e)
@@ -1091,9 +1055,6 @@ Namespace C1.Win.C1FlexGrid
         Protected Overridable Sub OnStartEdit(e As RowColEventArgs)
             RaiseEvent StartEdit(Me, e)
         End Sub
-        Protected Overridable Sub OnValidateEdit(e As ValidateEditEventArgs)
-            RaiseEvent ValidateEdit(Me, e)
-        End Sub
         Protected Overridable Sub OnAfterEdit(e As RowColEventArgs)
             RaiseEvent AfterEdit(Me, e)
         End Sub
@@ -1102,9 +1063,6 @@ Namespace C1.Win.C1FlexGrid
         End Sub
         Protected Overridable Sub OnKeyDownEdit(e As KeyEditEventArgs)
             RaiseEvent KeyDownEdit(Me, e)
-        End Sub
-        Protected Overridable Sub OnKeyPressEdit(e As KeyPressEditEventArgs)
-            RaiseEvent KeyPressEdit(Me, e)
         End Sub
 #End Region
 

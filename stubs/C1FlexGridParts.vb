@@ -75,8 +75,6 @@ Namespace C1.Win.C1FlexGrid
                 Return _style
             End Get
         End Property
-
-        Public Property UserData As Object
     End Class
 
     Public Class Row
@@ -117,12 +115,6 @@ Namespace C1.Win.C1FlexGrid
                 _height = value
                 _grid.InvalidateLayout()
             End Set
-        End Property
-
-        Public ReadOnly Property HeightDisplay As Integer
-            Get
-                Return _grid.RowHeightDisplay(Me)
-            End Get
         End Property
 
         ''' <summary>A bound row's DataRow (Nothing for fixed or unbound rows).</summary>
@@ -1136,12 +1128,6 @@ Namespace C1.Win.C1FlexGrid
             End Set
         End Property
 
-        Public ReadOnly Property DataDisplay As String
-            Get
-                Return _grid.GetDataDisplay(TopRow, LeftCol)
-            End Get
-        End Property
-
         Public Property Image As Image
             Get
                 Return _grid.GetCellImage(TopRow, LeftCol)
@@ -1228,14 +1214,6 @@ Namespace C1.Win.C1FlexGrid
         Public Property Cancel As Boolean
     End Class
 
-    Public Class ValidateEditEventArgs
-        Inherits RowColEventArgs
-
-        Public Sub New(row As Integer, col As Integer)
-            MyBase.New(row, col)
-        End Sub
-    End Class
-
     Public Class KeyEditEventArgs
         Inherits KeyEventArgs
 
@@ -1249,23 +1227,8 @@ Namespace C1.Win.C1FlexGrid
         Public ReadOnly Property Col As Integer
     End Class
 
-    Public Class KeyPressEditEventArgs
-        Inherits KeyPressEventArgs
-
-        Public Sub New(row As Integer, col As Integer, keyChar As Char)
-            MyBase.New(keyChar)
-            Me.Row = row
-            Me.Col = col
-        End Sub
-
-        Public ReadOnly Property Row As Integer
-        Public ReadOnly Property Col As Integer
-    End Class
-
     Public Delegate Sub RowColEventHandler(sender As Object, e As RowColEventArgs)
     Public Delegate Sub RangeEventHandler(sender As Object, e As RangeEventArgs)
-    Public Delegate Sub ValidateEditEventHandler(sender As Object, e As ValidateEditEventArgs)
     Public Delegate Sub KeyEditEventHandler(sender As Object, e As KeyEditEventArgs)
-    Public Delegate Sub KeyPressEditEventHandler(sender As Object, e As KeyPressEditEventArgs)
 #End Region
 End Namespace

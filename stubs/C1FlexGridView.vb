@@ -327,9 +327,8 @@ Namespace C1.Win.C1FlexGrid
             x = Math.Max(0, Math.Min(x, contentW - viewW))
             y = Math.Max(0, Math.Min(y, contentH - viewH))
             If x = _sx AndAlso y = _sy Then Return
-            Dim oldRange As CellRange = VisibleRange(_sx, _sy)
             If fromUser AndAlso Not _scrollNotifying Then
-                Dim e As New RangeEventArgs(oldRange, VisibleRange(x, y))
+                Dim e As New RangeEventArgs(VisibleRange(_sx, _sy), VisibleRange(x, y))
                 Dim beforeX As Integer = _sx, beforeY As Integer = _sy
                 _scrollNotifying = True
                 Try
@@ -347,7 +346,6 @@ Namespace C1.Win.C1FlexGrid
             _sy = y
             SyncBars()
             Invalidate()
-            OnAfterScroll(New RangeEventArgs(oldRange, VisibleRange(_sx, _sy)))
         End Sub
 
         Private Function VisibleRange(x As Integer, y As Integer) As CellRange
@@ -526,9 +524,6 @@ Namespace C1.Win.C1FlexGrid
                 OnBeforeRowColChange(e)
                 If e.Cancel Then Invalidate() : Return False
             End If
-            Dim es As New RangeEventArgs(oldSel, New CellRange(Me, newRow, newCol, newRowSel, newColSel))
-            OnBeforeSelChange(es)
-            If es.Cancel Then Invalidate() : Return False
             If cursorChanged AndAlso hadCell Then OnLeaveCell(EventArgs.Empty)
             _row = ClampRow(newRow) : _col = ClampColumn(newCol)
             _rowSel = ClampRow(newRowSel) : _colSel = ClampColumn(newColSel)
@@ -889,18 +884,6 @@ Namespace C1.Win.C1FlexGrid
             HookEditor(e.Control)
         End Sub
 
-        ''' <summary>Starts editing the cursor cell.</summary>
-        Public Function StartEditing() As Boolean
-            Return StartEditingCore(_row, _col, Nothing)
-        End Function
-
-        Public Function StartEditing(row As Integer, col As Integer) As Boolean
-            If row <> _row OrElse col <> _col Then
-                If Not DoSelect(row, col, row, col, False) Then Return False
-            End If
-            Return StartEditingCore(row, col, Nothing)
-        End Function
-
         Private Shared Function ValueProperty(ctl As Control) As Reflection.PropertyInfo
             If TypeOf ctl Is ComboBox OrElse TypeOf ctl Is TextBoxBase Then Return Nothing
             For Each p As Reflection.PropertyInfo In ctl.GetType().GetProperties()
@@ -1031,9 +1014,6 @@ Namespace C1.Win.C1FlexGrid
                 Dim ed As Control = _editor
                 Dim r As Integer = _editRow, c As Integer = _editCol
                 If Not cancel AndAlso r < _rows.Count AndAlso c < _cols.Count Then
-                    Dim ve As New ValidateEditEventArgs(r, c)
-                    OnValidateEdit(ve)
-                    If ve.Cancel Then Return False
                     Dim v As Object = ReadEditor(ed)
                     Dim old As Object = GetCellValue(r, c)
                     Dim same As Boolean = Object.Equals(old, v) OrElse
@@ -1109,9 +1089,6 @@ Namespace C1.Win.C1FlexGrid
 
         Private Sub EditorKeyPress(sender As Object, e As KeyPressEventArgs)
             If Not EditorIsActive(sender) OrElse e.Handled Then Return
-            Dim ke As New KeyPressEditEventArgs(_editRow, _editCol, e.KeyChar)
-            OnKeyPressEdit(ke)
-            If ke.Handled Then e.Handled = True
             If e.KeyChar = ControlChars.Cr OrElse e.KeyChar = ChrW(27) Then e.Handled = True
         End Sub
 

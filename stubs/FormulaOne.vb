@@ -386,13 +386,6 @@ Namespace AxTTF160
             End Get
         End Property
 
-        ''' <summary>The value as shown, in the cell's number format.</summary>
-        Public ReadOnly Property CellText(ByVal r As Integer, ByVal c As Integer) As String
-            Get
-                Return FormatValue(ValueAt(r, c), FormatOf(r, c).NumberFormat(0))
-            End Get
-        End Property
-
         ''' <summary>Evaluates every formula again (ACCT and GETSHEET are asked again too).</summary>
         Public Sub Recalc()
             CommitEdit()

@@ -139,7 +139,7 @@ Public Class 人事Tests
                     窗体.Frm工资管理_人事档案.查找和替换.PerformClick()
                     Dim G = 窗体.Frm工资管理_人事档案.C1FlexGrid1
                     Dim 行 = G.FindRow("李四", 1, G.Cols.IndexOf("职员姓名"), True, True, False)
-                    Assert.Equal("Find", G.GetCellStyle(行, G.Cols.IndexOf("职员姓名")).Name)
+                    Assert.Equal(Drawing.Color.FromArgb(222, 239, 199).ToArgb, G.GetCellStyleDisplay(行, G.Cols.IndexOf("职员姓名")).BackColor.ToArgb)
                 End Sub)
     End Sub
 

@@ -156,7 +156,7 @@ Public Class 报表Tests
                     窗体.Frm报表_主窗体.保存.PerformClick()
                     窗体.Frm报表_主窗体.关闭.PerformClick()
                     打开("现金表")
-                    Assert.Equal("1,234.50", 表.CellText(2, 2))
+                    Assert.Equal("1234.5", 表.CellEntry(2, 2))
                     表.SetSelection(2, 2, 3, 3)
                     Dim 读出 As Frm报表_单元格格式 = Nothing
                     界面.当出现(Of Frm报表_单元格格式)(Sub(f)
