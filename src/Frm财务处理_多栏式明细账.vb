@@ -13,7 +13,6 @@ Partial Public Class Frm财务处理_多栏式明细账
     Dim 固定列() As String = {"日期", "凭证字号", "摘要", "借方金额", "贷方金额", "借贷方向", "余额"}
 
     Private Sub Frm多栏式明细账_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.TextChanged
-        Dim 起始, 当前, 终止 As Date
         Try
             Planname.Items.Clear()
             Cmd = New OleDbCommand("SELECT DISTINCT 方案名称 FROM 多栏账方案", FrmLogin.SystemCon)
@@ -22,26 +21,7 @@ Partial Public Class Frm财务处理_多栏式明细账
                 Planname.Items.Add(Myreader("方案名称"))
             End While
             Myreader.Close()
-            Cmd = New OleDbCommand("SELECT 启用期间,财务处理当前期间 FROM 账套设置", FrmLogin.SystemCon)
-            Myreader = Cmd.ExecuteReader
-            While Myreader.Read
-                起始 = CDate(Myreader("启用期间"))
-                当前 = CDate(Myreader("财务处理当前期间"))
-            End While
-            Myreader.Close()
-            终止 = 当前
-            Cmd = New OleDbCommand("SELECT MAX(会计期间) FROM 记账凭证", FrmLogin.SystemCon)
-            If Not IsDBNull(Cmd.ExecuteScalar) Then
-                Dim 末期 As Double = Cmd.ExecuteScalar
-                If DateSerial(Int(末期), Math.Round((末期 - Int(末期)) * 100), 1) > 终止 Then 终止 = DateSerial(Int(末期), Math.Round((末期 - Int(末期)) * 100), 1)
-            End If
-            For Each 期间 As DateTimePicker In New DateTimePicker() {起始期间, 终止期间}
-                期间.MinDate = DateTimePicker.MinimumDateTime
-                期间.MaxDate = DateTimePicker.MaximumDateTime
-                期间.Value = 当前
-                期间.MinDate = 起始
-                期间.MaxDate = 终止
-            Next
+            期间选择框.设期间范围(起始期间, 终止期间)
             If Planname.Items.Count > 0 Then Planname.SelectedIndex = 0
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -69,15 +49,7 @@ Partial Public Class Frm财务处理_多栏式明细账
     End Sub
 
     Private Sub 上级科目_ModalButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles 上级科目.ModalButtonClick
-        Dim FrmChart As Frm财务处理_会计科目
-        Try
-            FrmChart = New Frm财务处理_会计科目
-            If FrmChart.ShowDialog = Windows.Forms.DialogResult.OK And FrmChart.TreeView1.SelectedNode IsNot Nothing Then
-                上级科目.Text = FrmChart.TreeView1.SelectedNode.Name
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+        Frm财务处理_总账过滤.选科目(上级科目)
     End Sub
 
     ' One column per account without sub-accounts under 上级科目 (vouchers are entered on those).
