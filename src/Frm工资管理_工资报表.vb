@@ -178,7 +178,7 @@ Public Class Frm工资管理_工资报表
                         Next
                         MyTable.Rows.Add(R)
                     Next
-                    合计(列, "职员代码")
+                    合计(列.FindAll(AddressOf 是数值), "职员代码")
                 End If
             Case "工资汇总表"
                 '按部门汇总

@@ -175,6 +175,19 @@ Public Class 工资Tests
                 End Sub)
     End Sub
 
+    '人事项目 身份证号（文本）不进“合  计”行
+    <Fact> Sub 工资发放表只合计数值项目()
+        界面.运行(Sub()
+                    查("ALTER TABLE 人事档案 ADD COLUMN [身份证号] TEXT(255)")
+                    查("INSERT INTO 工资项目(列名,数据类型,排序) VALUES ('身份证号','人事项目',0)")
+                    准备()
+                    查("UPDATE 人事档案 SET 身份证号='375151797752026000'")
+                    点工资菜单("工资发放表")
+                    Dim G = 窗体.Frm工资管理_工资报表.C1FlexGrid1
+                    Assert.Equal("", G(G.Rows.Count - 1, "身份证号") & "")
+                End Sub)
+    End Sub
+
     <Fact> Sub 工资报表预览()
         界面.运行(Sub()
                     准备()
