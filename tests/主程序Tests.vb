@@ -1,3 +1,5 @@
+Imports System.Reflection
+
 ''' <summary>启动、登录、导航与加密狗（主程序）。</summary>
 Public Class 主程序Tests
     Inherits 账套测试
@@ -51,6 +53,47 @@ Public Class 主程序Tests
                     窗体.FrmMain.激活加密狗.PerformClick()
                     Assert.Contains("激活加密狗失败，请联系软件开发商！", 界面.消息)
                     Assert.Equal("", 窗体.FrmMdi.授权状态.Text)
+                End Sub)
+    End Sub
+
+    '帮助菜单的“关于”打开关于窗口，单击即关闭
+    <Fact>
+    Public Sub 关于窗口单击即关闭()
+        界面.运行(Sub()
+                    Dim 关于 As FrmAbout = Nothing
+                    界面.当出现(Of FrmAbout)(Sub(f)
+                                               关于 = f
+                                               GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0)})
+                                           End Sub)
+                    窗体.FrmMain.帮助.CommandLinks.Cast(Of C1.Win.C1Command.C1CommandLink).First(Function(l) l.Text.StartsWith("关于")).Command.PerformClick()
+                    Assert.False(关于.Visible)
+                    Assert.Empty(界面.消息)
+                End Sub)
+    End Sub
+
+    '网络设置向导选服务端，完成时把本机地址写进已有的 网络设置.TXT（路径按程序的写法）
+    <Fact>
+    Public Sub 网络设置_服务端写入本机地址()
+        Dim 文件 As String = IO.Directory.GetCurrentDirectory() + "\网络锁服务程序\网络设置.TXT"
+        IO.File.WriteAllText(文件, "")
+        界面.运行(Sub()
+                    界面.当出现(Of FrmNet)(Sub(f)
+                                             f.BtnNext.PerformClick()
+                                             f.BtnNext.PerformClick()
+                                         End Sub)
+                    窗体.FrmMain.网络设置.PerformClick()
+                    Assert.Equal({"设置成功！"}, 界面.消息)
+                End Sub)
+        Assert.StartsWith("服务端" & vbTab, IO.File.ReadAllText(文件))
+        IO.File.Delete(文件)
+    End Sub
+
+    '在线升级程序不随程序发布：点链接报告找不到它
+    <Fact>
+    Public Sub 在线升级_升级程序不在时报告()
+        界面.运行(Sub()
+                    点击("在线升级")
+                    Assert.Equal({"File not found."}, 界面.消息)
                 End Sub)
     End Sub
 End Class

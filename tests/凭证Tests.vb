@@ -228,4 +228,25 @@ Public Class 凭证Tests
                     Assert.True(最近打印任务() > 之前)
                 End Sub)
     End Sub
+
+    '第二行的金额录在了借方：借贷方切换把它移到贷方，凭证平衡才能保存
+    <Fact>
+    Public Sub 借贷方切换_当前行金额移到另一方()
+        界面.运行(Sub()
+                    准备()
+                    当出现(Of Frm财务处理_记账凭证)(Sub(f)
+                                                        分录(f, 0, "1001  库存现金", "12345", "")
+                                                        分录(f, 1, "6001  主营业务收入", "12345", "")
+                                                        '从第一行的金额格移到第二行，第二行才可编辑
+                                                        f.C1FlexGrid1.Select(0, 2)
+                                                        f.C1FlexGrid1.Row = 1
+                                                        f.借贷方切换.PerformClick()
+                                                        f.保存.PerformClick()
+                                                        f.Close()
+                                                    End Sub)
+                    点击("凭证录入")
+                    Assert.Empty(界面.消息)
+                    Assert.Equal(123.45, CDbl(查("SELECT SUM(贷方金额) FROM 记账凭证 WHERE 科目代码='6001'")))
+                End Sub)
+    End Sub
 End Class
