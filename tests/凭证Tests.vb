@@ -202,6 +202,7 @@ Public Class 凭证Tests
                     Assert.Equal("2", 页数)
                 End Sub)
     End Sub
+
     'CUPS 里最近一个打印任务的编号（PDF-12 取 12），没有任务时为 0
     Private Function 最近打印任务() As Integer
         Dim P = Process.Start(New ProcessStartInfo("lpstat", "-W all -o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
