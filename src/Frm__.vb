@@ -64,7 +64,7 @@ Partial Public Class Frm财务处理_账簿
                         行定义 = "SELECT 代码 AS 科目代码, 科目名称,期间,摘要,IIF(借方1=0,NULL,借方1) AS 借方,IIF(贷方1=0,NULL,贷方1) AS 贷方,借贷方向,余额 FROM " & _
                             "(SELECT 科目代码,SPACE((科目级别-1)*2)+科目代码 AS 代码, SPACE((科目级别-1)*2)+科目名称 AS 科目名称, '" & Frm总账过滤.起始期间.Text.Replace("年", ".").Replace("月", "") & _
                             "' AS 期间, IIF(RIGHT('" & Frm总账过滤.起始期间.Text.Replace("年", ".").Replace("月", "") & _
-                            "',1)='1','年初余额','期初余额') AS 摘要, 0 AS 借方1,0 AS 贷方1,借贷方向 AS 借贷方向, (SELECT Sum(期初余额*IIF(借贷方向='借',1,-1)) FROM 会计科目 AS 会计科目_2 WHERE 会计科目_2.科目代码 LIKE 会计科目.科目代码+'%') AS 科目期初,(SELECT SUM(借方金额)-SUM(贷方金额) FROM 记账凭证 WHERE 会计期间<" & _
+                            "',2)='01','年初余额','期初余额') AS 摘要, 0 AS 借方1,0 AS 贷方1,借贷方向 AS 借贷方向, (SELECT Sum(期初余额*IIF(借贷方向='借',1,-1)) FROM 会计科目 AS 会计科目_2 WHERE 会计科目_2.科目代码 LIKE 会计科目.科目代码+'%') AS 科目期初,(SELECT SUM(借方金额)-SUM(贷方金额) FROM 记账凭证 WHERE 会计期间<" & _
                             Frm总账过滤.起始期间.Text.Replace("年", ".").Replace("月", "") & _
                         " AND 作废标志=FALSE  " & Frm总账过滤.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & _
                        " AND 记账凭证.科目代码 LIKE 会计科目.科目代码+'%')  AS 凭证期初,IIF(凭证期初 IS NULL,0,凭证期初)+IIF(科目期初 IS NULL,0,科目期初) AS 余额 FROM 会计科目 WHERE 科目级别<=" & Frm总账过滤.科目级别.Value.ToString & _
@@ -83,13 +83,13 @@ Partial Public Class Frm财务处理_账簿
                                          ") AS 贷方,'平' AS 借贷方向,0 AS 凭证期初,0 AS 科目期初,0 AS 余额 FROM 会计科目 WHERE 科目级别<=" & Frm总账过滤.科目级别.Value.ToString & _
                                           " AND (科目代码 Between '" & EscapeQuotes(Frm总账过滤.起始科目.Text) & "' AND '" & EscapeQuotes(Frm总账过滤.终止科目.Text) & "' OR 科目代码 LIKE '" & EscapeQuotes(Frm总账过滤.终止科目.Text) & "%') " & _
                                           "UNION SELECT 科目代码,'' AS 代码, '' AS 科目名称,'" & Myreader.Item("会计期间").ToString & _
-                                          "' AS 期间,'本年累计' AS 摘要,(SELECT SUM(借方金额) FROM 记账凭证 WHERE 科目代码 LIKE 会计科目.科目代码+'%' AND (会计期间 BETWEEN " & Frm总账过滤.起始期间.Value.Year.ToString & _
+                                          "' AS 期间,'本年累计' AS 摘要,(SELECT SUM(借方金额) FROM 记账凭证 WHERE 科目代码 LIKE 会计科目.科目代码+'%' AND (会计期间 BETWEEN " & Myreader.Item("会计期间").ToString.Substring(0, 4) & _
                                             ".01 AND " & Myreader.Item("会计期间").ToString & ") AND 作废标志=FALSE  " & Frm总账过滤.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & _
-                                          ")+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & Frm总账过滤.起始期间.Value.Year.ToString & _
+                                          ")+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & Myreader.Item("会计期间").ToString.Substring(0, 4) & _
                                             "',(SELECT SUM(累计借方) FROM 会计科目 AS B WHERE B.科目代码 LIKE 会计科目.科目代码+'%'),0) AS 借方,(SELECT SUM(贷方金额) FROM 记账凭证 WHERE 科目代码 LIKE 会计科目.科目代码+'%' AND (会计期间 BETWEEN " & _
-                                            Frm总账过滤.起始期间.Value.Year.ToString & ".01 AND " & Myreader.Item("会计期间").ToString & _
+                                            Myreader.Item("会计期间").ToString.Substring(0, 4) & ".01 AND " & Myreader.Item("会计期间").ToString & _
                                             ") AND 作废标志=FALSE  " & Frm总账过滤.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & _
-                                            ")+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & Frm总账过滤.起始期间.Value.Year.ToString & _
+                                            ")+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & Myreader.Item("会计期间").ToString.Substring(0, 4) & _
                                             "',(SELECT SUM(累计贷方) FROM 会计科目 AS B WHERE B.科目代码 LIKE 会计科目.科目代码+'%'),0) AS 贷方,'平' AS 借贷方向,0 AS 凭证期初,0 AS 科目期初,0 AS 余额 FROM 会计科目 WHERE 科目级别<=" & _
                                             Frm总账过滤.科目级别.Value.ToString & " AND (科目代码 Between '" & EscapeQuotes(Frm总账过滤.起始科目.Text) & "' AND '" & EscapeQuotes(Frm总账过滤.终止科目.Text) & "' OR 科目代码 LIKE '" & EscapeQuotes(Frm总账过滤.终止科目.Text) & "%')"
                         Loop
@@ -219,9 +219,9 @@ Partial Public Class Frm财务处理_账簿
                                                                      "%' AND 会计期间 BETWEEN " & Frm多栏式明细账.起始期间.Text.Replace("年", ".").Replace("月", "") & " AND " & Frm多栏式明细账.终止期间.Text.Replace("年", ".").Replace("月", "") & _
                                                                      "  AND 作废标志=FALSE  " & Frm多栏式明细账.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & " GROUP BY 会计期间" & _
                                                                      " UNION ALL SELECT 3 AS ID,DateSerial(YEAR(LEFT(会计期间,4)+'-'+RIGHT(STR(会计期间)+string(7-len(会计期间),'0'),2)+'-01'),MONTH(LEFT(会计期间,4)+'-'+RIGHT(STR(会计期间)+string(7-len(会计期间),'0'),2)+'-01')+1,1-1) AS 日期1, '' AS 凭证字号, '本年累计' AS 摘要, (SELECT SUM(借方金额) FROM 记账凭证 AS 记账凭证1 WHERE 记账凭证1.科目代码 LIKE '" & EscapeQuotes(Frm多栏式明细账.上级科目.Text) & "%' AND 记账凭证1.会计期间 BETWEEN " & _
-                                                                            Frm多栏式明细账.起始期间.Value.Year.ToString & ".01 AND 记账凭证.会计期间 AND 作废标志=FALSE  " & Frm多栏式明细账.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & _
+                                                                            "INT(记账凭证.会计期间) AND 记账凭证.会计期间 AND 作废标志=FALSE  " & Frm多栏式明细账.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & _
                                                                             ") AS 借方金额,(SELECT SUM(贷方金额) FROM 记账凭证 AS 记账凭证1 WHERE 记账凭证1.科目代码 LIKE '" & EscapeQuotes(Frm多栏式明细账.上级科目.Text) & _
-                                                                            "%' AND 记账凭证1.会计期间 BETWEEN " & Frm多栏式明细账.起始期间.Value.Year.ToString & ".01 AND 记账凭证.会计期间 AND 作废标志=FALSE  " & Frm多栏式明细账.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & _
+                                                                            "%' AND 记账凭证1.会计期间 BETWEEN INT(记账凭证.会计期间) AND 记账凭证.会计期间 AND 作废标志=FALSE  " & Frm多栏式明细账.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & _
                                                                             ") AS 贷方金额, '' AS 借贷方向, 0 AS 余额 FROM 记账凭证 WHERE 科目代码 LIKE '" & EscapeQuotes(Frm多栏式明细账.上级科目.Text) & _
                                                                             "%' AND 会计期间 BETWEEN " & Frm多栏式明细账.起始期间.Text.Replace("年", ".").Replace("月", "") & " AND " & Frm多栏式明细账.终止期间.Text.Replace("年", ".").Replace("月", "") & _
                                                                             "  AND 作废标志=FALSE  " & Frm多栏式明细账.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & " GROUP BY 会计期间" & _

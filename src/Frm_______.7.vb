@@ -93,16 +93,16 @@ Partial Public Class Frm财务处理_账簿
                     ", (SELECT SUM(借方金额) " & _
                         "FROM 记账凭证 AS 记账凭证1 " & _
                         "WHERE 记账凭证1.科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%' " & _
-                        "AND 记账凭证1.会计期间 BETWEEN " & CDate(BeginDate).Year.ToString & ".01 " & _
+                        "AND 记账凭证1.会计期间 BETWEEN INT(记账凭证.会计期间) " & _
                         "AND 记账凭证.会计期间 AND 作废标志=FALSE  " & KmCheck.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & Frm明细账过滤.SQLresult & ")" & _
-                        "+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & CDate(BeginDate).Year.ToString & "',(SELECT SUM(累计借方) FROM 会计科目 AS B WHERE B.科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%'),0)" & _
+                        "+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)=LEFT(记账凭证.会计期间,4),(SELECT SUM(累计借方) FROM 会计科目 AS B WHERE B.科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%'),0)" & _
                         " AS 借方金额" & _
                     ",(SELECT SUM(贷方金额) " & _
                         "FROM 记账凭证 AS 记账凭证1 " & _
                         "WHERE 记账凭证1.科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%' " & _
-                        "AND 记账凭证1.会计期间 BETWEEN " & CDate(BeginDate).Year.ToString & ".01 " & _
+                        "AND 记账凭证1.会计期间 BETWEEN INT(记账凭证.会计期间) " & _
                         "AND 记账凭证.会计期间 AND 作废标志=FALSE  " & KmCheck.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & Frm明细账过滤.SQLresult & ")" & _
-                        "+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)='" & CDate(BeginDate).Year.ToString & "',(SELECT SUM(累计贷方) FROM 会计科目 AS B WHERE B.科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%'),0)" & _
+                        "+IIF((SELECT LEFT(启用期间,4) FROM 账套设置)=LEFT(记账凭证.会计期间,4),(SELECT SUM(累计贷方) FROM 会计科目 AS B WHERE B.科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%'),0)" & _
                         " AS 贷方金额" & _
                     ", '' AS 借贷方向" & _
                     ", 0 AS 余额 " & _
@@ -281,28 +281,28 @@ Partial Public Class Frm财务处理_账簿
                     ", (SELECT SUM(IIF(借方金额<>0,数量,0))" & _
                         " FROM 记账凭证 AS 记账凭证1 " & _
                         "WHERE 记账凭证1.科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%' " & _
-                        "AND 记账凭证1.会计期间 BETWEEN " & Frm明细账过滤.起始期间.Value.Year.ToString & _
-                        ".01 AND 记账凭证.会计期间 AND 作废标志=FALSE AND 数量>0  " & Frm明细账过滤.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & Frm明细账过滤.SQLresult & ")" & _
+                        "AND 记账凭证1.会计期间 BETWEEN INT(记账凭证.会计期间) " & _
+                        "AND 记账凭证.会计期间 AND 作废标志=FALSE AND 数量>0  " & Frm明细账过滤.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & Frm明细账过滤.SQLresult & ")" & _
                         " AS 借方数量" & _
                         ",IIF(借方<>0 AND 借方数量<>0,借方/借方数量,NULL) AS 借方单价" & _
                         ",(SELECT SUM(借方金额) " & _
                         "FROM 记账凭证 AS 记账凭证1 " & _
                         "WHERE 记账凭证1.科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%' " & _
-                        "AND 记账凭证1.会计期间 BETWEEN " & Frm明细账过滤.起始期间.Value.Year.ToString & _
-                        ".01 AND 记账凭证.会计期间 AND 作废标志=FALSE AND 数量>0  " & Frm明细账过滤.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & Frm明细账过滤.SQLresult & ")" & _
+                        "AND 记账凭证1.会计期间 BETWEEN INT(记账凭证.会计期间) " & _
+                        "AND 记账凭证.会计期间 AND 作废标志=FALSE AND 数量>0  " & Frm明细账过滤.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & Frm明细账过滤.SQLresult & ")" & _
                         " AS 借方" & _
                         ",(SELECT SUM(IIF(贷方金额<>0,数量,0)) " & _
                         "FROM 记账凭证 AS 记账凭证1 " & _
                         "WHERE 记账凭证1.科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%' " & _
-                        "AND 记账凭证1.会计期间 BETWEEN " & Frm明细账过滤.起始期间.Value.Year.ToString & _
-                        ".01 AND 记账凭证.会计期间 AND 作废标志=FALSE AND 数量>0  " & Frm明细账过滤.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & Frm明细账过滤.SQLresult & ")" & _
+                        "AND 记账凭证1.会计期间 BETWEEN INT(记账凭证.会计期间) " & _
+                        "AND 记账凭证.会计期间 AND 作废标志=FALSE AND 数量>0  " & Frm明细账过滤.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & Frm明细账过滤.SQLresult & ")" & _
                         " AS 贷方数量" & _
                         ",IIF(贷方<>0 AND 贷方数量<>0,贷方/贷方数量,NULL) AS 贷方单价" & _
                         ",(SELECT SUM(贷方金额) " & _
                         "FROM 记账凭证 AS 记账凭证1 " & _
                         "WHERE 记账凭证1.科目代码 LIKE '" & MxTable.Rows(MxRowSel)("科目代码") & "%' " & _
-                        "AND 记账凭证1.会计期间 BETWEEN " & Frm明细账过滤.起始期间.Value.Year.ToString & _
-                        ".01 AND 记账凭证.会计期间 AND 作废标志=FALSE AND 数量>0  " & Frm明细账过滤.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & Frm明细账过滤.SQLresult & ")" & _
+                        "AND 记账凭证1.会计期间 BETWEEN INT(记账凭证.会计期间) " & _
+                        "AND 记账凭证.会计期间 AND 作废标志=FALSE AND 数量>0  " & Frm明细账过滤.包括未过账凭证.Checked.ToString.Replace("False", "AND 过账标志=TRUE ").Replace("True", "") & Frm明细账过滤.SQLresult & ")" & _
                         " AS 贷方" & _
                     ",0 AS 余额数量" & _
                     ",0 AS 余额单价" & _
