@@ -207,6 +207,7 @@ Partial Public Class FrmMain
                             Dim Frm账套名称 As New Frm系统管理_新建账套
                             Frm账套名称.CreatName = SaveDlg.FileName
                             If Frm账套名称.ShowDialog = Windows.Forms.DialogResult.OK Then
+                                FrmLogin.Addlogin(Frm账套名称.CreatName)
                                 ' Reloads the main form so it reflects the ledger just created.
                                 FrmMain_Load(sender, e)
                                 MySelItem.Row = 5

@@ -238,6 +238,7 @@ Public Class Frm系统管理_用户权限
                         e.Node.ImageIndex = 0
                         e.Node.SelectedImageIndex = 0
                 End Select
+                HasChange = True
                 CheckNodes(e.Node) '检查所有父节点
             End If
         Catch ex As Exception

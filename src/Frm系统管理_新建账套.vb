@@ -43,14 +43,12 @@ Public Class Frm系统管理_新建账套
             If File.Exists(CreatName) Then File.Delete(CreatName)
             账套.创建账套(CreatName)
 
-            ' 改开新账套（Addlogin 关闭原账套的窗口，重连 SystemCon 并记入 Login.ini）
-            FrmLogin.Addlogin(CreatName)
-            If FrmLogin.SystemCon.DataSource <> CreatName Then Exit Sub
-            FrmMdi.Text = "jalbelor - " & CreatName
-            FrmMdi.单位名称.Text = 单位名称.Text
+            ' 设置写入新账套；对话框关闭后 FrmMain 才改开新账套（模式对话框开着时，原账套的窗口关不掉）
+            Dim Con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;jet oledb:database password='DB_PASSWORD_PLACEHOLDER';Data Source=" & CreatName)
+            Con.Open()
 
             Dim 期间 As String = Format(启用期间.Value, "yyyy年MM月")
-            Cmd = New OleDbCommand("UPDATE 账套设置 SET 单位名称=?,所属行业=?,启用期间=?,财务处理当前期间=?,固定资产当前期间=?,工资管理当前期间=?,出纳管理当前期间=?,启用账套=FALSE", FrmLogin.SystemCon)
+            Cmd = New OleDbCommand("UPDATE 账套设置 SET 单位名称=?,所属行业=?,启用期间=?,财务处理当前期间=?,固定资产当前期间=?,工资管理当前期间=?,出纳管理当前期间=?,启用账套=FALSE", Con)
             Cmd.Parameters.AddWithValue("@单位名称", 单位名称.Text)
             Cmd.Parameters.AddWithValue("@所属行业", 会计制度.Text)
             Cmd.Parameters.AddWithValue("@启用期间", 期间)
@@ -62,11 +60,12 @@ Public Class Frm系统管理_新建账套
             科目长度 = 0
             For i As Integer = 0 To 5
                 科目长度 += 级长(i).Value
-                Cmd = New OleDbCommand("UPDATE 科目级别 SET 科目长度=? WHERE 科目级别=?", FrmLogin.SystemCon)
+                Cmd = New OleDbCommand("UPDATE 科目级别 SET 科目长度=? WHERE 科目级别=?", Con)
                 Cmd.Parameters.AddWithValue("@科目长度", 科目长度)
                 Cmd.Parameters.AddWithValue("@科目级别", i + 1)
                 Cmd.ExecuteNonQuery()
             Next
+            Con.Close()
             MsgBox("账套""" & CreatName & """建立成功！", MsgBoxStyle.Information)
             Me.DialogResult = Windows.Forms.DialogResult.OK
         Catch ex As Exception

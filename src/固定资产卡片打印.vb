@@ -124,6 +124,7 @@ Friend Class 固定资产卡片打印
                         dialog1.PrinterSettings.MaximumPage = Frm打印预览.PageCount.Text
                         dialog1.PrinterSettings.FromPage = dialog1.PrinterSettings.MinimumPage
                         dialog1.PrinterSettings.ToPage = dialog1.PrinterSettings.MaximumPage
+                        PageNo = 1
                         If dialog1.ShowDialog = DialogResult.OK Then Pd.Print()
                     End If
                 Else

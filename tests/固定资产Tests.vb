@@ -114,7 +114,7 @@ Public Class 固定资产Tests
     End Sub
 
     <Fact>
-    Public Sub 卡片预览_每张卡片一页()
+    Public Sub 卡片预览后打印_每张卡片一页()
         界面.运行(Sub()
                     准备()
                     卡片("BG0001", 6000, "平均年限法", 60)
@@ -122,12 +122,18 @@ Public Class 固定资产Tests
                     点击("固定资产增加")
                     管理.C1FlexGrid1.Row = 1
                     Dim 页数 As String = ""
+                    Dim 打印页数 As Integer
                     出现后(Of Frm打印预览)(Sub(f)
                                           页数 = f.PageCount.Text
-                                          f.DialogResult = DialogResult.Cancel
+                                          '每次打印（预览或送打印机）从零数起：最后一次是预览后的打印
+                                          AddHandler f.PrintPreviewControl1.Document.BeginPrint, Sub() 打印页数 = 0
+                                          AddHandler f.PrintPreviewControl1.Document.PrintPage, Sub() 打印页数 += 1
+                                          界面.对话框确定()
+                                          f.BtnPrint.PerformClick()
                                       End Sub)
                     管理.卡片预览.PerformClick()
                     Assert.Equal("2", 页数)
+                    Assert.Equal(2, 打印页数)
                     Assert.Empty(界面.消息)
                 End Sub)
     End Sub

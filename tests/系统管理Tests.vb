@@ -23,8 +23,10 @@ Public Class 系统管理Tests
                                                       f.级长2.Value = 3
                                                       稍后(f, Sub() f.BtnOK.PerformClick())
                                                   End Sub)
+                    点击("初始数据")
                     窗体.FrmMain.MySelItem.Row = 6
                     点击("新建账套")
+                    Assert.Equal({窗体.FrmMain}, 窗体.FrmMdi.MdiChildren)
                     Assert.Equal(新账套, 窗体.FrmLogin.SystemCon.DataSource)
                     Assert.Equal("新单位", 查("SELECT 单位名称 FROM 账套设置"))
                     Assert.Equal("2024年03月", 查("SELECT 出纳管理当前期间 FROM 账套设置"))
@@ -33,26 +35,47 @@ Public Class 系统管理Tests
                 End Sub)
     End Sub
 
+    '用户管理：新增用户"会计甲"，在授权窗口里 处理
+    Private Sub 新增并授权(ByVal 处理 As Action(Of Frm系统管理_用户权限))
+        界面.当出现(Of Frm系统管理_用户管理_子项)(Sub(z)
+                                            z.Txtname.Text = "会计甲"
+                                            z.BtnOK.PerformClick()
+                                        End Sub)
+        界面.当出现(Of Frm系统管理_用户权限)(处理)
+        界面.当出现(Of Frm系统管理_用户管理)(Sub(f) 稍后(f, Sub()
+                                                           f.BtnAdd.PerformClick()
+                                                           f.Btn授权.PerformClick()
+                                                           f.BtnClose.PerformClick()
+                                                       End Sub))
+        点击("用户管理")
+    End Sub
+
     <Fact>
     Public Sub 用户管理_新增用户授权后按权限放行()
         界面.运行(Sub()
-                    界面.当出现(Of Frm系统管理_用户管理_子项)(Sub(z)
-                                                        z.Txtname.Text = "会计甲"
-                                                        z.BtnOK.PerformClick()
-                                                    End Sub)
-                    界面.当出现(Of Frm系统管理_用户权限)(Sub(q)
-                                                      q.TreeView1.Nodes.Find("账套备份", True)(0).ImageIndex = 1
-                                                      q.BtnOK.PerformClick()
-                                                  End Sub)
-                    界面.当出现(Of Frm系统管理_用户管理)(Sub(f) 稍后(f, Sub()
-                                                                       f.BtnAdd.PerformClick()
-                                                                       f.Btn授权.PerformClick()
-                                                                       f.BtnClose.PerformClick()
-                                                                   End Sub))
-                    点击("用户管理")
+                    新增并授权(Sub(q)
+                              q.TreeView1.Nodes.Find("账套备份", True)(0).ImageIndex = 1
+                              q.BtnOK.PerformClick()
+                          End Sub)
                     登录("会计甲", "")
                     Assert.False(窗体.FrmMain.CheckLimit("账套备份"))
                     Assert.True(窗体.FrmMain.CheckLimit("账套恢复"))
+                End Sub)
+    End Sub
+
+    '点一个明细权限后用关闭框关窗口：问是否保存，答是则存下
+    <Fact>
+    Public Sub 授权_点明细权限后关闭时问是否保存()
+        界面.运行(Sub()
+                    Dim 权限 As Integer
+                    新增并授权(Sub(q)
+                              Dim 节点 = q.TreeView1.Nodes.Find("账套备份", True)(0)
+                              GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(q.TreeView1, New Object() {New TreeNodeMouseClickEventArgs(节点, MouseButtons.Left, 1, 60, 5)})
+                              权限 = 节点.ImageIndex
+                              q.Close()
+                          End Sub)
+                    Assert.Contains("是否保存对""", 界面.消息.FirstOrDefault)
+                    Assert.Equal(权限 = 1, CBool(查("SELECT 账套备份 FROM 系统登录表 WHERE 用户名称=?", "会计甲")))
                 End Sub)
     End Sub
 

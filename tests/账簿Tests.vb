@@ -239,16 +239,21 @@ Public Class 账簿Tests
         点击("期末结账")
     End Sub
 
+    '总分类账：过滤框选 起～止 的期间
+    Private Function 总分类账(ByVal 起 As Date, ByVal 止 As Date) As Frm财务处理_账簿
+        当出现(Of Frm财务处理_总账过滤)(Sub(d)
+                                         d.起始期间.Value = 起
+                                         d.终止期间.Value = 止
+                                         d.BtnOK.PerformClick()
+                                     End Sub)
+        Return 报表("总分类账")
+    End Function
+
     <Fact>
     Public Sub 总分类账_没有凭证的期间列出各科目的年初余额()
         界面.运行(Sub()
                     建账()
-                    当出现(Of Frm财务处理_总账过滤)(Sub(d)
-                                                     d.起始期间.Value = New Date(2027, 1, 1)
-                                                     d.终止期间.Value = New Date(2027, 1, 1)
-                                                     d.BtnOK.PerformClick()
-                                                 End Sub)
-                    Dim F = 报表("总分类账")
+                    Dim F = 总分类账(New Date(2027, 1, 1), New Date(2027, 1, 1))
                     Assert.Equal({"结账成功！"}, 界面.消息)
                     Assert.Equal({"1001|2027.01|年初余额|借|1,380.00", "1002|2027.01|年初余额|贷|280.00", "1122|2027.01|年初余额|借|70.00", "1403|2027.01|年初余额|借|200.00",
                                   "6001|2027.01|年初余额|贷|500.00", "6602|2027.01|年初余额|借|200.00"},
@@ -291,12 +296,7 @@ Public Class 账簿Tests
                     建账()
                     凭证(6, "2027-01-05", "收", 1, "1001", "6001", 70, 0)
                     凭证(7, "2027-01-06", "转", 1, "1403", "1002", 200, 5)
-                    当出现(Of Frm财务处理_总账过滤)(Sub(d)
-                                                     d.起始期间.Value = New Date(2026, 12, 1)
-                                                     d.终止期间.Value = New Date(2027, 1, 1)
-                                                     d.BtnOK.PerformClick()
-                                                 End Sub)
-                    Dim F = 报表("总分类账")
+                    Dim F = 总分类账(New Date(2026, 12, 1), New Date(2027, 1, 1))
                     Assert.Equal({"1001|2026.12|期初余额|||借|1,000.00", "|2026.12|本期合计|500.00|120.00|借|1,380.00", "|2026.12|本年累计|1,300.00|420.00|借|1,380.00",
                                   "|2027.01|本期合计|70.00||借|1,450.00", "|2027.01|本年累计|70.00||借|1,450.00"},
                                  各行(F, "科目代码", "期间", "摘要", "借方", "贷方", "借贷方向", "余额").Take(5))
@@ -323,12 +323,7 @@ Public Class 账簿Tests
         界面.运行(Sub()
                     准备()
                     查("UPDATE 账套设置 SET 财务处理当前期间='2024年12月'")
-                    当出现(Of Frm财务处理_总账过滤)(Sub(d)
-                                                     d.起始期间.Value = New Date(2024, 11, 1)
-                                                     d.终止期间.Value = New Date(2024, 11, 1)
-                                                     d.BtnOK.PerformClick()
-                                                 End Sub)
-                    Assert.Equal("期初余额", 格(报表("总分类账"), "科目代码", "1001", "摘要"))
+                    Assert.Equal("期初余额", 格(总分类账(New Date(2024, 11, 1), New Date(2024, 11, 1)), "科目代码", "1001", "摘要"))
                 End Sub)
     End Sub
 End Class
