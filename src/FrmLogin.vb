@@ -38,7 +38,6 @@ Partial Public Class FrmLogin
                 SystemCon = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;jet oledb:database password='DB_PASSWORD_PLACEHOLDER';Data Source=" & DBPath)
                 SystemCon.Open()
                 FrmMdi.单位名称.Text = New OleDbCommand("SELECT 单位名称 FROM 账套设置", SystemCon).ExecuteScalar.ToString
-                FrmMdi.Text = "jalbelor - " & DBPath
                 FrmMain.FrmMain_Load(Me, EventArgs.Empty)
             End If
             读用户(DBPath)

@@ -208,6 +208,7 @@ Partial Public Class FrmMain
                             Frm账套名称.CreatName = SaveDlg.FileName
                             If Frm账套名称.ShowDialog = Windows.Forms.DialogResult.OK Then
                                 FrmLogin.Addlogin(Frm账套名称.CreatName)
+                                FrmMdi.Text = "jalbelor - " & Frm账套名称.CreatName
                                 ' Reloads the main form so it reflects the ledger just created.
                                 FrmMain_Load(sender, e)
                                 MySelItem.Row = 5
