@@ -8,12 +8,12 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Shared by every menu label. Because sender is typed Object, ForeColor and Font are bound at
     ''' run time, so any control added to this Handles list must expose both. MouseMove fires on
-    ''' each pixel moved, so a new Font is created on every move while the pointer is over a label.
+    ''' each pixel moved, so a new Font is created only when the label is not yet underlined.
     ''' </summary>
     Private Sub LinkLbl_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles 出纳结账.MouseMove, 凭证管理.MouseMove, 凭证录入.MouseMove, 期末结账.MouseMove, 凭证过账.MouseMove, 结转损益.MouseMove, 自动转账.MouseMove, 计提折旧.MouseMove, 固定资产变动.MouseMove, 固定资产增加.MouseMove, 银行对账.MouseMove, 现金盘点.MouseMove, 银行对账单.MouseMove, 银行日记账.MouseMove, 现金日记账.MouseMove, 报表分析.MouseMove, 报表系统.MouseMove, 工资公式.MouseMove, 月末处理.MouseMove, 计件工资.MouseMove, 工资录入.MouseMove, 工资项目.MouseMove, 新建账套.MouseMove, 在线升级.MouseMove, 账套备份.MouseMove, 账套整理.MouseMove, 账套恢复.MouseMove, 账套设置.MouseMove, 修改密码.MouseMove, 用户管理.MouseMove, 会计科目.MouseMove, 启用账套.MouseMove, 初始数据.MouseMove, 工作量管理.MouseMove, 固定资产结账.MouseMove
         Try
             sender.ForeColor = Color.DarkOrange
-            sender.Font = New Font("宋体", 10.5, FontStyle.Underline)
+            If Not sender.Font.Underline Then sender.Font = New Font("宋体", 10.5, FontStyle.Underline)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -292,15 +292,18 @@ Partial Public Class FrmMain
                         ' Jet cannot compact a file that is open, so the connection is closed
                         ' first. DataSource is still readable afterward.
                         FrmLogin.SystemCon.Close()
-                        ' Engine Type=5 writes the Jet 4.0 format. TEMP.AIS is relative, so it
-                        ' lands in the current directory.
-                        objScope.CompactDatabase("Provider=Microsoft.Jet.OLEDB.4.0;jet oledb:database password='DB_PASSWORD_PLACEHOLDER';Data Source=" & FrmLogin.SystemCon.DataSource, "Provider=Microsoft.Jet.OLEDB.4.0;jet oledb:database password='DB_PASSWORD_PLACEHOLDER';Data Source=TEMP.AIS;Jet OLEDB:Engine Type=5")
-                        ' Overwrites the original ledger with the compacted copy.
-                        My.Computer.FileSystem.CopyFile("TEMP.AIS", FrmLogin.SystemCon.DataSource, True)
-                        If My.Computer.FileSystem.FileExists("TEMP.AIS") Then My.Computer.FileSystem.DeleteFile("TEMP.AIS")
-                        ' If any step above throws, control jumps to the Catch before this line,
-                        ' and the connection is left closed.
-                        FrmLogin.SystemCon.Open()
+                        Try
+                            ' Engine Type=5 writes the Jet 4.0 format. TEMP.AIS is relative, so it
+                            ' lands in the current directory.
+                            objScope.CompactDatabase("Provider=Microsoft.Jet.OLEDB.4.0;jet oledb:database password='DB_PASSWORD_PLACEHOLDER';Data Source=" & FrmLogin.SystemCon.DataSource, "Provider=Microsoft.Jet.OLEDB.4.0;jet oledb:database password='DB_PASSWORD_PLACEHOLDER';Data Source=TEMP.AIS;Jet OLEDB:Engine Type=5")
+                            ' Overwrites the original ledger with the compacted copy.
+                            My.Computer.FileSystem.CopyFile("TEMP.AIS", FrmLogin.SystemCon.DataSource, True)
+                            If My.Computer.FileSystem.FileExists("TEMP.AIS") Then My.Computer.FileSystem.DeleteFile("TEMP.AIS")
+                        Finally
+                            ' If any step above throws, the connection is reopened here before
+                            ' control reaches the Catch.
+                            FrmLogin.SystemCon.Open()
+                        End Try
                         MsgBox("账套整理成功！", MsgBoxStyle.Information)
                     End If
                 Case "账套设置"
