@@ -45,8 +45,8 @@ Public Class FrmNet
                     Panel2.Visible = False
                     Panel3.Visible = True
                 Case Else
-                    ' Final step. The settings file is rewritten only if it already exists. Either
-                    ' way, the dialog still ends with OK.
+                    ' Final step. The settings file is rewritten only if it already exists. If it is
+                    ' missing, a message is shown and the dialog stays open.
                     If IO.File.Exists(IO.Directory.GetCurrentDirectory() + "\网络锁服务程序\网络设置.TXT") = True Then
                         Dim txt As String = My.Computer.FileSystem.ReadAllText(IO.Directory.GetCurrentDirectory() + "\网络锁服务程序\网络设置.TXT", System.Text.Encoding.Default)
 
@@ -75,6 +75,9 @@ Public Class FrmNet
                         My.Computer.FileSystem.WriteAllText(IO.Directory.GetCurrentDirectory() + "\网络锁服务程序\网络设置.TXT", textline, False)
                         MsgBox("设置成功！", MsgBoxStyle.Information)
                         Me.DialogResult = System.Windows.Forms.DialogResult.OK
+                    Else
+                        MsgBox("网络设置文件不存在！", MsgBoxStyle.Exclamation)
+                        Exit Sub
                     End If
                     Me.DialogResult = System.Windows.Forms.DialogResult.OK
             End Select
