@@ -13,9 +13,8 @@ Public Class Frm报表_公式
                 If Myreader("报表名称") <> Frm报表_主窗体.Text Then Listreportname.Items.Add(Myreader("报表名称"))
             Loop
             Myreader.Close()
-            ' Find also selects the first ACCT it meets, so a later insert replaces that text. The
-            ' type keeps no selection in that case.
-            If RichTextBox1.Find("ACCT") = -1 Then 取数类型.SelectedIndex = 0
+            ' The type always starts on its first item, and the formula text keeps its selection.
+            取数类型.SelectedIndex = 0
             FunctionList.SelectedIndex = 0
         Catch ex As Exception
             MsgBox(ex.Message)
