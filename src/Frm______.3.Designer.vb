@@ -231,7 +231,7 @@ Partial Class Frm固定资产账表
         '
         '过滤
         '
-        Me.过滤.ImageIndex = 17
+        Me.过滤.ImageIndex = 16
         Me.过滤.Name = "过滤"
         Me.过滤.Text = "过滤"
         '
@@ -255,7 +255,7 @@ Partial Class Frm固定资产账表
         '
         '排序
         '
-        Me.排序.ImageIndex = 16
+        Me.排序.ImageIndex = 17
         Me.排序.Name = "排序"
         Me.排序.Text = "排序"
         Me.排序.Visible = False
