@@ -312,10 +312,10 @@ Partial Public Class Frm固定资产账表
 
                     FieldSet()
 
-                    ' Spill lets text run into empty neighbouring cells. Group captions in row 0
-                    ' still merge across their columns.
+                    ' RestrictAll merges equal neighbouring header cells. Group captions in row 0
+                    ' merge across their columns.
                     C1FlexGrid1.Rows.Fixed = 2
-                    C1FlexGrid1.AllowMerging = AllowMergingEnum.Spill
+                    C1FlexGrid1.AllowMerging = AllowMergingEnum.RestrictAll
 
                     C1FlexGrid1.Rows(1)("日期") = "日期"
                     C1FlexGrid1.Cols("日期").AllowMerging = True
