@@ -57,11 +57,11 @@ Partial Public Class Frm固定资产账表
                                 Exit For
                             End If
                         End If
-                        ' This is reached only when every remaining column fitted. Adding n - 1
-                        ' makes the next page print from grid row RowBegin + n - 1 + Rows.Fixed.
-                        If i = Me.C1FlexGrid1.Cols.Count - 1 And RowBegin + n < Me.C1FlexGrid1.Rows.Count - 1 Then
+                        ' This is reached only when every remaining column fitted. Adding n - Rows.Fixed
+                        ' makes the next page print from grid row RowBegin + n.
+                        If i = Me.C1FlexGrid1.Cols.Count - 1 And RowBegin + n < Me.C1FlexGrid1.Rows.Count Then
                             ColBegin = 0
-                            RowBegin = RowBegin + (n - 1)
+                            RowBegin = RowBegin + (n - Me.C1FlexGrid1.Rows.Fixed)
                             NewPage = True
                         End If
                     Next
@@ -131,7 +131,7 @@ Partial Public Class Frm固定资产账表
                         ' intRow's position.
                         For intRow = Me.C1FlexGrid1.Rows.Fixed To n - 1
                             isMerge = True
-                            If isMerge = (Me.C1FlexGrid1.GetMergedRange(intRow, i, False).r1 = Me.C1FlexGrid1.GetMergedRange(intRow, i, False).r2) Then
+                            If isMerge = (Me.C1FlexGrid1.GetMergedRange(intRow + RowBegin, i, False).r1 = Me.C1FlexGrid1.GetMergedRange(intRow + RowBegin, i, False).r2) Then
                                 e.Graphics.DrawRectangle(LinePen, New Rectangle(m + e.PageSettings.Margins.Left + 2, intRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20))
                                 '填格式
                                 Select Case Me.C1FlexGrid1.GetCellStyleDisplay(intRow + RowBegin, i).TextAlign
@@ -150,12 +150,12 @@ Partial Public Class Frm固定资产账表
                                             e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intRow + RowBegin, i), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, intRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20), CenterAlign)
                                         End If
                                 End Select
-                            ElseIf isMerge = (Me.C1FlexGrid1.GetMergedRange(intRow, i, False).r1 <> Me.C1FlexGrid1.GetMergedRange(intRow, i, False).r2 And intRow < Me.C1FlexGrid1.GetMergedRange(intRow, i, False).r2) Then
+                            ElseIf isMerge = (Me.C1FlexGrid1.GetMergedRange(intRow + RowBegin, i, False).r1 <> Me.C1FlexGrid1.GetMergedRange(intRow + RowBegin, i, False).r2 And intRow + RowBegin < Me.C1FlexGrid1.GetMergedRange(intRow + RowBegin, i, False).r2) Then
                                 ' intMerge counts the rows of a vertical merge before its last
                                 ' row. For a three-row merge it reaches 2, so the cell is drawn
                                 ' from intRow - 2 with height 60.
                                 intMerge = intMerge + 1
-                            ElseIf isMerge = (Me.C1FlexGrid1.GetMergedRange(intRow, i, False).r1 <> Me.C1FlexGrid1.GetMergedRange(intRow, i, False).r2 And intRow = Me.C1FlexGrid1.GetMergedRange(intRow, i, False).r2) Then
+                            ElseIf isMerge = (Me.C1FlexGrid1.GetMergedRange(intRow + RowBegin, i, False).r1 <> Me.C1FlexGrid1.GetMergedRange(intRow + RowBegin, i, False).r2 And intRow + RowBegin = Me.C1FlexGrid1.GetMergedRange(intRow + RowBegin, i, False).r2) Then
                                 e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intRow + RowBegin, i), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, (intRow - intMerge) * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, (intMerge + 1) * 20), LeftAlign)
                                 e.Graphics.DrawRectangle(LinePen, New Rectangle(m + e.PageSettings.Margins.Left + 2, (intRow - intMerge) * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, (intMerge + 1) * 20))
                                 intMerge = 0
@@ -169,9 +169,9 @@ Partial Public Class Frm固定资产账表
                         Exit For
                     End If
                 End If
-                If i = Me.C1FlexGrid1.Cols.Count - 1 And RowBegin + n < Me.C1FlexGrid1.Rows.Count - 1 Then
+                If i = Me.C1FlexGrid1.Cols.Count - 1 And RowBegin + n < Me.C1FlexGrid1.Rows.Count Then
                     ColBegin = 0
-                    RowBegin = RowBegin + (n - 1)
+                    RowBegin = RowBegin + (n - Me.C1FlexGrid1.Rows.Fixed)
                     NewPage = True
                 End If
             Next
