@@ -6,7 +6,7 @@ Public Class Frm引入总账数据
 
     Private Sub 起始科目_ModalButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles 起始科目.ModalButtonClick
         Try
-            Dim Sjkm As New Frm财务处理_会计科目
+            Using Sjkm As New Frm财务处理_会计科目
             If Sjkm.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Cmd = New OleDbCommand("SELECT COUNT(科目代码) AS 合计 FROM 会计科目 WHERE 科目代码 LIKE ?", FrmLogin.SystemCon)
                 ' The code is the node text's first 15 characters with trailing spaces trimmed,
@@ -25,6 +25,7 @@ Public Class Frm引入总账数据
                     MsgBox("科目不存在！", MsgBoxStyle.Exclamation)
                 End If
             End If
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
