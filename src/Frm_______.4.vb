@@ -42,6 +42,7 @@ Partial Public Class Frm财务处理_账簿
             Next
             AddHandler C1FlexGrid1.RowColChange, New EventHandler(AddressOf Me.C1FlexGrid1_RowColChange)
         Catch ee As Exception
+            AddHandler C1FlexGrid1.RowColChange, New EventHandler(AddressOf Me.C1FlexGrid1_RowColChange)
             MsgBox(ee.Message)
         End Try
     End Sub
@@ -87,6 +88,7 @@ Partial Public Class Frm财务处理_账簿
             Loop
             Myreader.Close()
         Catch ee As Exception
+            If Myreader IsNot Nothing AndAlso Not Myreader.IsClosed Then Myreader.Close()
             MsgBox(ee.Message)
         End Try
     End Sub
