@@ -131,7 +131,7 @@ Partial Public Class Frm财务处理_账簿
             Cmd.Parameters.AddWithValue("?", N)
             Myreader = Cmd.ExecuteReader
             Do While Myreader.Read
-                For I As Int16 = 0 To MyTable.Rows.Count - 1
+                For I As Int32 = 0 To MyTable.Rows.Count - 1
                     If MyTable.Rows.Item(I)("顺序号") = N Then
                         Dim 标志 As Boolean = True
                         Select Case 标志
@@ -368,6 +368,7 @@ Partial Public Class Frm财务处理_账簿
             Frm公共_报告.BtnCancel.Enabled = True
             Me.AddFlex()
         Catch exp As Exception
+            Frm公共_报告.Timer1.Enabled = False
             MsgBox(exp.Message)
         End Try
 
