@@ -45,7 +45,7 @@ Partial Public Class Frm财务处理_账簿
                                 Exit For
                             End If
                         End If
-                        If iCol = Me.C1FlexGrid1.Cols.Count - 1 And RowBegin + SkipRows < Me.C1FlexGrid1.Rows.Count - 1 Then '如果列位于屏允许打印的最右列且行没有打印完毕
+                        If iCol = Me.C1FlexGrid1.Cols.Count - 1 And RowBegin + SkipRows < Me.C1FlexGrid1.Rows.Count Then '如果列位于屏允许打印的最右列且行没有打印完毕
                             ColBegin = 0
                             ' A page shows rows RowBegin + Fixed through RowBegin + PrtRows - 1.
                             ' Moving on by PrtRows - 1 makes the next page start right after the
@@ -196,7 +196,7 @@ Partial Public Class Frm财务处理_账簿
 
                 ' This is reached only when no column overflowed, so the rows move on only after
                 ' the last column strip of the band.
-                If iCol = Me.C1FlexGrid1.Cols.Count - 1 And RowBegin + PrtRows < Me.C1FlexGrid1.Rows.Count - 1 Then '如果列位于屏允许打印的最右列且行没有打印完毕
+                If iCol = Me.C1FlexGrid1.Cols.Count - 1 And RowBegin + PrtRows < Me.C1FlexGrid1.Rows.Count Then '如果列位于屏允许打印的最右列且行没有打印完毕
                     ColBegin = 0 '下一页的起始列
                     ' Same rule as the skip loop. With one fixed row and PrtRows = 38, a page
                     ' starting at RowBegin 0 prints rows 1 to 37, and the next page starts at
