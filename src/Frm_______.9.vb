@@ -30,7 +30,7 @@ Partial Public Class Frm财务处理_账簿
                     ' Walks up from the selected row to the nearest row whose 日期 is not DBNull,
                     ' and sets the commands from that row's marks. If no such row exists down to
                     ' row 1, the commands keep their previous state.
-                    For RowSel As Int16 = C1FlexGrid1.RowSel To 1 Step -1
+                    For RowSel As Integer = C1FlexGrid1.RowSel To 1 Step -1
                         If Not IsDBNull(C1FlexGrid1.Rows(RowSel).Item("日期")) Then
                             Me.审核.Enabled = False
                             Me.销章.Enabled = False
