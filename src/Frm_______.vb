@@ -55,8 +55,8 @@ Public Class Frm公共_基础资料
                     ' Reloading re-reads the table, so the list matches what is actually stored.
                     Frm基础资料_Load(sender, e)
                     ' This selects the entry above the deleted one. When the first entry is
-                    ' deleted, IntI - 1 is -1, which leaves nothing selected.
-                    If ListBox1.Items.Count > 0 Then ListBox1.SelectedIndex = IntI - 1
+                    ' deleted, the new first entry is selected instead.
+                    If ListBox1.Items.Count > 0 Then ListBox1.SelectedIndex = Math.Max(IntI - 1, 0)
                 End If
             End If
         Catch ex As Exception
@@ -87,10 +87,10 @@ Public Class Frm公共_基础资料
                                 cmd.Parameters.AddWithValue("?", CType(NewForm.折旧方法, C1.Win.C1Input.C1TextBox).Value.ToString)
                                 cmd.Parameters.AddWithValue("?", NewForm.卡片编码前缀.Value.ToString)
                                 cmd.Parameters.AddWithValue("?", CType(NewForm.卡片编码位数, C1.Win.C1Input.C1TextBox).Value.ToString)
-                                ' 排序 is set to Count + 1, which sorts the new entry after every
-                                ' existing one. The next line therefore selects the last row after
-                                ' the reload.
-                                cmd.Parameters.AddWithValue("?", (ListBox1.Items.Count + 1).ToString)
+                                ' 排序 is set one above the largest stored value, which sorts the new
+                                ' entry after every existing one. The next line therefore selects the
+                                ' last row after the reload.
+                                cmd.Parameters.AddWithValue("?", NextSortValue())
                                 cmd.ExecuteNonQuery()
                                 Frm基础资料_Load(sender, e)
                                 ListBox1.SelectedIndex = ListBox1.Items.Count - 1
@@ -105,7 +105,7 @@ Public Class Frm公共_基础资料
                         Case CBool(new_data <> "")
                             cmd = New OleDbCommand("INSERT INTO " & Me.Text & "(项目名称,排序) VALUES (?,?)", FrmLogin.SystemCon)
                             cmd.Parameters.AddWithValue("?", new_data)
-                            cmd.Parameters.AddWithValue("?", (ListBox1.Items.Count + 1).ToString)
+                            cmd.Parameters.AddWithValue("?", NextSortValue())
                             cmd.ExecuteNonQuery()
                             Frm基础资料_Load(sender, e)
                             ListBox1.SelectedIndex = ListBox1.Items.Count - 1
@@ -191,6 +191,13 @@ Public Class Frm公共_基础资料
             MsgBox(ex.Message)
         End Try
     End Sub
+
+    Private Function NextSortValue() As String
+        Dim sortCmd As New OleDbCommand("SELECT MAX(排序) FROM " & Me.Text, FrmLogin.SystemCon)
+        Dim maxSort As Object = sortCmd.ExecuteScalar
+        If IsNothing(maxSort) OrElse IsDBNull(maxSort) Then Return "1"
+        Return (CLng(maxSort) + 1).ToString
+    End Function
 
     Private Sub BtnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click
         Try
