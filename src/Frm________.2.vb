@@ -51,6 +51,7 @@ Public Class Frm初始化_启用账套
                 End If
             End If
         Catch ex As Exception
+            If Myreader IsNot Nothing AndAlso Not Myreader.IsClosed Then Myreader.Close()
             MsgBox(ex.Message)
         End Try
     End Sub
