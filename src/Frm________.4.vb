@@ -119,12 +119,14 @@ Public Class Frm报表_单元格格式
             ' Row 0 has no style and -1 means no selection; the panel stays cleared in both cases.
             If ListLine.Row <= 0 Then Exit Sub
 
-            If X1 = True Then DisPanel.CreateGraphics.DrawLine(Pen1, 11, 11, 171, 11)
-            If X2 = True Then DisPanel.CreateGraphics.DrawLine(Pen1, 11, 46, 171, 46)
-            If X3 = True Then DisPanel.CreateGraphics.DrawLine(Pen1, 11, 81, 171, 81)
-            If Y1 = True Then DisPanel.CreateGraphics.DrawLine(Pen1, 11, 11, 11, 81)
-            If Y2 = True Then DisPanel.CreateGraphics.DrawLine(Pen1, 91, 11, 91, 81)
-            If Y3 = True Then DisPanel.CreateGraphics.DrawLine(Pen1, 171, 11, 171, 81)
+            Using G As System.Drawing.Graphics = DisPanel.CreateGraphics
+                If X1 = True Then G.DrawLine(Pen1, 11, 11, 171, 11)
+                If X2 = True Then G.DrawLine(Pen1, 11, 46, 171, 46)
+                If X3 = True Then G.DrawLine(Pen1, 11, 81, 171, 81)
+                If Y1 = True Then G.DrawLine(Pen1, 11, 11, 11, 81)
+                If Y2 = True Then G.DrawLine(Pen1, 91, 11, 91, 81)
+                If Y3 = True Then G.DrawLine(Pen1, 171, 11, 171, 81)
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
