@@ -26,19 +26,19 @@ Public Class Frm工资管理_职员信息
                         If Not IsNothing(Me.C1FlexGrid1.Rows(j)(i)) Then
                             ' The Dv1 row index is the 人事档案 grid row minus 1. Column i holds the
                             ' label and column i+1 the value.
-                            Me.C1FlexGrid1.Rows(j)(i + 1) = Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.RowSel - 1).Item(Me.C1FlexGrid1.Rows(j)(i).ToString.TrimEnd(New Char() {"："}))
+                            Me.C1FlexGrid1.Rows(j)(i + 1) = Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.Row - 1).Item(Me.C1FlexGrid1.Rows(j)(i).ToString.TrimEnd(New Char() {"："}))
                         End If
                     Next
                 Next
-                If Not IsDBNull(Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.RowSel - 1).Item("相片")) Then
-                    Dim strAge As Byte() = CType(Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.RowSel - 1).Item("相片"), Byte())
+                If Not IsDBNull(Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.Row - 1).Item("相片")) Then
+                    Dim strAge As Byte() = CType(Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.Row - 1).Item("相片"), Byte())
                     Dim retImage As Image = Image.FromStream(New System.IO.MemoryStream(strAge))
                     ' Bind the image to the cell.
                     Me.C1FlexGrid1.SetCellImage(0, 4, retImage.GetThumbnailImage(CInt(170 * retImage.Width / retImage.Height), 170, Nothing, System.IntPtr.Zero))
                 Else
                     Me.C1FlexGrid1.SetCellImage(0, 4, Nothing)
                 End If
-                Me.不参与工资核算.Checked = CBool(Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.RowSel - 1).Item("不参与工资核算"))
+                Me.不参与工资核算.Checked = CBool(Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.Row - 1).Item("不参与工资核算"))
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -95,6 +95,8 @@ Public Class Frm工资管理_职员信息
             ' against editing.
             If Me.C1FlexGrid1.ColSel / 2 <> Me.C1FlexGrid1.ColSel \ 2 Then
                 Select Case True
+                    Case True = IsNothing(Me.C1FlexGrid1.Item(Me.C1FlexGrid1.RowSel, Me.C1FlexGrid1.ColSel - 1))
+                        Me.C1FlexGrid1.Cols(Me.C1FlexGrid1.ColSel).Editor = Nothing
                     Case True = (Me.C1FlexGrid1.Item(Me.C1FlexGrid1.RowSel, Me.C1FlexGrid1.ColSel - 1).ToString.TrimEnd(New Char() {"："}) = "部门")
                         Me.C1FlexGrid1.Cols(Me.C1FlexGrid1.ColSel).Editor = 部门
                     Case True = (Frm工资管理_人事档案.MyTable.Columns(Me.C1FlexGrid1.Item(Me.C1FlexGrid1.RowSel, Me.C1FlexGrid1.ColSel - 1).ToString.TrimEnd(New Char() {"："})).DataType.ToString = "System.DateTime")
@@ -317,8 +319,9 @@ Public Class Frm工资管理_职员信息
             MyOpenFile.Filter = "JPEG(*.jpg)|*.jpg|All files (*.*)|*.*"
             If (MyOpenFile.ShowDialog() = DialogResult.OK) And MyOpenFile.FileName.Length > 0 Then
                 ' 打开文件，创建 Image 对象，并将单元格位图设置为它。
-                Dim img As Image = Image.FromFile(MyOpenFile.FileName)
-                Me.C1FlexGrid1.SetCellImage(0, 4, img.GetThumbnailImage(CInt(170 * img.Width / img.Height), 170, Nothing, System.IntPtr.Zero))
+                Using img As Image = Image.FromFile(MyOpenFile.FileName)
+                    Me.C1FlexGrid1.SetCellImage(0, 4, img.GetThumbnailImage(CInt(170 * img.Width / img.Height), 170, Nothing, System.IntPtr.Zero))
+                End Using
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -343,7 +346,7 @@ Public Class Frm工资管理_职员信息
                 MySaveFile.RestoreDirectory = True
                 MySaveFile.Filter = "JPEG(*.jpg)|*.jpg|All files (*.*)|*.*"
                 If (MySaveFile.ShowDialog() = DialogResult.OK) And MySaveFile.FileName.Length > 0 Then
-                    Me.C1FlexGrid1.GetCellImage(0, 4).Save(MySaveFile.FileName)
+                    Me.C1FlexGrid1.GetCellImage(0, 4).Save(MySaveFile.FileName, Imaging.ImageFormat.Jpeg)
                     MsgBox("导出相片成功！", MsgBoxStyle.Information)
                 End If
             End If
