@@ -11,6 +11,7 @@ Public Class Frm系统管理_账套设置
         ' Every row is read and the last one wins. Decimal places are the characters after the
         ' dot: "#,##0.00" is 8 long with the dot at index 5, so 8 - 6 = 2. With no dot, IndexOf
         ' gives -1, the "0" becomes the full length, and the result is 0.
+        Try
         While Myreader.Read
             单位名称.Text = Myreader("单位名称")
             会计制度.Text = Myreader("所属行业")
@@ -42,8 +43,10 @@ Public Class Frm系统管理_账套设置
             备份路径.Text = Myreader("备份路径")
 
         End While
+        Finally
         ' Closing the reader frees the shared connection for later commands.
         Myreader.Close()
+        End Try
     End Sub
 
 
