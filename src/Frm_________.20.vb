@@ -85,6 +85,9 @@ Public Class Frm财务处理_凭证过账
             Me.Panel1.Visible = False
 
         Catch ex As Exception
+            If Myreader IsNot Nothing AndAlso Not Myreader.IsClosed Then
+                Myreader.Close()
+            End If
             MsgBox(ex.Message)
         End Try
     End Sub
