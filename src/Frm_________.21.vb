@@ -35,6 +35,8 @@ Public Class Frm财务处理_套打设置
             Cal()
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If Myreader IsNot Nothing AndAlso Not Myreader.IsClosed Then Myreader.Close()
         End Try
     End Sub
 
