@@ -236,7 +236,7 @@ Partial Public Class Frm财务处理_记账凭证
 		Try
 			If Me.C1FlexGrid1.ColSel = 1 Then
 				Me.C1FlexGrid1.EndInit()
-				Dim frm As Frm财务处理_会计科目 = New Frm财务处理_会计科目()
+				Using frm As Frm财务处理_会计科目 = New Frm财务处理_会计科目()
 				If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
 					' Throws if the node has no space or nothing is selected; the two Enters
 					' commit the code and move past the cell.
@@ -244,6 +244,7 @@ Partial Public Class Frm财务处理_记账凭证
 					System.Windows.Forms.SendKeys.Send("{Enter}")
 					System.Windows.Forms.SendKeys.Send("{Enter}")
 				End If
+				End Using
 			End If
 		Catch ex As Exception
 			MsgBox(ex.Message)
