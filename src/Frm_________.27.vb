@@ -67,6 +67,7 @@ Partial Public Class Frm财务处理_记账凭证
             Next
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return -1
         End Try
     End Function
 #Region " 清除数据 "
@@ -80,10 +81,10 @@ Partial Public Class Frm财务处理_记账凭证
             数量金额核算.Visible = False
             JFsum.Text = ""
             DFsum.Text = ""
-            ' The grid always starts with five rows. Clearing content leaves cell styles such as
-            ' red text in place.
+            ' The grid always starts with five rows. Clearing content and styles removes cell
+            ' styles such as red text.
             C1FlexGrid1.Rows.Count = 5
-            C1FlexGrid1.Clear(C1.Win.C1FlexGrid.ClearFlags.Content)
+            C1FlexGrid1.Clear(C1.Win.C1FlexGrid.ClearFlags.Content Or C1.Win.C1FlexGrid.ClearFlags.Style)
             附单据.Value = 0
             Lblgz.Text = ""
             Lblsh.Text = ""
@@ -192,9 +193,8 @@ Partial Public Class Frm财务处理_记账凭证
                 C1FlexGrid1.Rows(y).Item("摘要") = Myreader("摘要")
                 C1FlexGrid1.Rows(y).Item("会计科目") = ChangeKm(Myreader("科目代码"))
 
-                ' The colour is set on every loaded cell because clearing the grid keeps earlier
-                ' styles. Red marks a negative amount, and the value itself is stored without its
-                ' sign.
+                ' The colour is set on every loaded cell. Red marks a negative amount, and the
+                ' value itself is stored without its sign.
                 If CDbl(Myreader("借方金额")) < 0 Then
                     C1FlexGrid1.GetCellRange(y, 2).StyleNew.ForeColor = Color.Red
                 Else
@@ -235,6 +235,7 @@ Partial Public Class Frm财务处理_记账凭证
             ' Filling the grid from the database does not count as an unsaved change.
             HasChange = False
         Catch ex As Exception
+            If Myreader IsNot Nothing AndAlso Not Myreader.IsClosed Then Myreader.Close()
             MsgBox(ex.Message)
         End Try
     End Sub
