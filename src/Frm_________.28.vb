@@ -224,9 +224,9 @@ Partial Public Class Frm财务处理_记账凭证
 
     Private Sub 粘贴计算结果_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 粘贴计算结果.Click
         Try
-            If C1FlexGrid1.ColSel >= 2 And IsNumeric(My.Computer.Clipboard.GetText) Then
+            If (C1FlexGrid1.ColSel = 2 Or C1FlexGrid1.ColSel = 3) And IsNumeric(My.Computer.Clipboard.GetText) Then
                 ' Clipboard text is rounded to two decimals and turned into cents, so 12.5 is
-                ' stored as 1250. Only amount columns (index 2 and up) accept it.
+                ' stored as 1250. Only amount columns (index 2 and 3) accept it.
                 C1FlexGrid1.Rows.Item(C1FlexGrid1.RowSel).Item(C1FlexGrid1.ColSel) = Format(CDbl(My.Computer.Clipboard.GetText), "#####0.00") * 100
             End If
         Catch ex As Exception
