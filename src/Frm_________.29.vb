@@ -19,6 +19,7 @@ Partial Public Class Frm财务处理_记账凭证
                 End If
             End If
             If CheckRow() > 0 Then
+                If Frm打印预览 IsNot Nothing Then Frm打印预览.Dispose()
                 Frm打印预览 = New Frm打印预览
                 SpaceLine.DashStyle = Drawing2D.DashStyle.Dash
                 SpaceLine.DashPattern = New Single() {4.0F, 4.0F}
@@ -107,6 +108,7 @@ Partial Public Class Frm财务处理_记账凭证
                 End If
             End If
         Catch ex As Exception
+            If Myreader IsNot Nothing AndAlso Not Myreader.IsClosed Then Myreader.Close()
             MsgBox(ex.Message)
         End Try
     End Sub
