@@ -46,7 +46,7 @@ Partial Public Class Frm工资管理_人事档案
                         End If
                         ' After the last column, if rows remain, the next page goes back to column
                         ' 0 and moves down.
-                        If Column = C1FlexGrid1.Cols.Count - 1 And RowBegin + PrinterLines < C1FlexGrid1.Rows.Count - 1 Then
+                        If Column = C1FlexGrid1.Cols.Count - 1 And RowBegin + PrinterLines < C1FlexGrid1.Rows.Count Then
                             ColBegin = 0
                             ' Each page repeats grid row 0 as its header, so only PrinterLines - 1
                             ' data rows are used. The next page's first data row is RowBegin + 1.
@@ -69,27 +69,28 @@ Partial Public Class Frm工资管理_人事档案
             Else
                 PrinterLines = CInt((e.MarginBounds.Height - 140) / C1FlexGrid1.Rows.DefaultSize)
             End If
+            Static CellFont As New Font("宋体", 9, FontStyle.Regular)
             For Column As Integer = ColBegin To C1FlexGrid1.Cols.Count - 1
                 If C1FlexGrid1.Cols(Column).WidthDisplay > 0 Then
                     If intNumChar + C1FlexGrid1.Cols(Column).WidthDisplay / 0.96 <= e.MarginBounds.Width Then '判断当前行能打印的列数总宽度是否大于页面宽度，可根据列宽度是否大于余下的空间来创建新表，也可根据总列宽是否超过页面宽度创建。
-                        e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(0, Column), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(intNumChar + e.PageSettings.Margins.Left + 2, e.PageSettings.Margins.Top + 70, CInt(C1FlexGrid1.Cols(Column).WidthDisplay / 0.96), C1FlexGrid1.Rows.DefaultSize), CenterAlign)
+                        e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(0, Column), CellFont, Brushes.Black, New Rectangle(intNumChar + e.PageSettings.Margins.Left + 2, e.PageSettings.Margins.Top + 70, CInt(C1FlexGrid1.Cols(Column).WidthDisplay / 0.96), C1FlexGrid1.Rows.DefaultSize), CenterAlign)
                         e.Graphics.DrawRectangle(LinePen, New Rectangle(intNumChar + e.PageSettings.Margins.Left + 2, e.PageSettings.Margins.Top + 70, CInt(C1FlexGrid1.Cols(Column).WidthDisplay / 0.96), C1FlexGrid1.Rows.DefaultSize))
                         For Row = 1 To PrinterLines - 1
                             RectRow = New Rectangle(intNumChar + e.PageSettings.Margins.Left + 2, Row * C1FlexGrid1.Rows.DefaultSize + e.PageSettings.Margins.Top + 70, CInt(C1FlexGrid1.Cols(Column).WidthDisplay / 0.96), C1FlexGrid1.Rows.DefaultSize)
                             Select Case C1FlexGrid1.GetCellStyleDisplay(Row + RowBegin, Column).TextAlign
                                 Case TextAlignEnum.LeftCenter
-                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(Row + RowBegin, Column), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, RectRow, LeftAlign)
+                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(Row + RowBegin, Column), CellFont, Brushes.Black, RectRow, LeftAlign)
                                 Case TextAlignEnum.RightCenter
-                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(Row + RowBegin, Column), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, RectRow, RightAlign)
+                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(Row + RowBegin, Column), CellFont, Brushes.Black, RectRow, RightAlign)
                                 Case TextAlignEnum.CenterCenter
                                     ' Boolean cells print a check mark for True and nothing for
                                     ' False.
                                     If (C1FlexGrid1.Cols(Column).DataType Is GetType(Boolean) And C1FlexGrid1.GetDataDisplay(Row + RowBegin, Column) = "True") Then
-                                        e.Graphics.DrawString("√", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, RectRow, CenterAlign)
+                                        e.Graphics.DrawString("√", CellFont, Brushes.Black, RectRow, CenterAlign)
 
                                     ElseIf (C1FlexGrid1.Cols(Column).DataType Is GetType(Boolean) And C1FlexGrid1.GetDataDisplay(Row + RowBegin, Column) = "False") Then
                                     Else
-                                        e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(Row + RowBegin, Column), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, RectRow, CenterAlign)
+                                        e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(Row + RowBegin, Column), CellFont, Brushes.Black, RectRow, CenterAlign)
                                     End If
                             End Select
                             e.Graphics.DrawRectangle(LinePen, RectRow)
@@ -103,7 +104,7 @@ Partial Public Class Frm工资管理_人事档案
                         Exit For
                     End If
                 End If
-                If Column = C1FlexGrid1.Cols.Count - 1 And RowBegin + PrinterLines < C1FlexGrid1.Rows.Count - 1 Then
+                If Column = C1FlexGrid1.Cols.Count - 1 And RowBegin + PrinterLines < C1FlexGrid1.Rows.Count Then
                     ColBegin = 0
                     RowBegin += PrinterLines - 1
                     NewPage = True
