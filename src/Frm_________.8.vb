@@ -10,7 +10,7 @@ Partial Public Class Frm工资管理_人事档案
             Dim Find As String = ""
             ' A date search is also normalised to yyyy-MM-dd. Cells are then matched against both
             ' the normalised and the raw text.
-            If IsDate(NewFind.F查找内容.Text) Then Find = Format(CDate(NewFind.R查找内容.Text), "yyyy-MM-dd") Else Find = NewFind.R查找内容.Text
+            If IsDate(NewFind.R查找内容.Text) Then Find = Format(CDate(NewFind.R查找内容.Text), "yyyy-MM-dd") Else Find = NewFind.R查找内容.Text
             Dim cs As C1.Win.C1FlexGrid.CellStyle
             cs = C1FlexGrid1.Styles.Add("Find")
             cs.BackColor = Color.FromArgb(CType(222, Byte), CType(239, Byte), CType(199, Byte))
@@ -56,7 +56,7 @@ Partial Public Class Frm工资管理_人事档案
         Try
             ClearFind()
             Dim Find As String = ""
-            If IsDate(NewFind.F查找内容.Text) Then Find = Format(CDate(NewFind.R查找内容.Text), "yyyy-MM-dd") Else Find = NewFind.R查找内容.Text
+            If IsDate(NewFind.R查找内容.Text) Then Find = Format(CDate(NewFind.R查找内容.Text), "yyyy-MM-dd") Else Find = NewFind.R查找内容.Text
             Dim cs As C1.Win.C1FlexGrid.CellStyle
             cs = C1FlexGrid1.Styles.Add("Find")
             cs.BackColor = Color.FromArgb(CType(222, Byte), CType(239, Byte), CType(199, Byte))
@@ -69,6 +69,7 @@ Partial Public Class Frm工资管理_人事档案
                         ' The next search starts at the cell after this one.
                         FindColIndex = Y + 1
                         FindRowIndex = X
+                        HasChange = True
                         Exit Sub
                     End If
                 Next
@@ -133,6 +134,8 @@ Partial Public Class Frm工资管理_人事档案
             Next
             ' Nothing is inserted unless every checked cell passes.
             If Not ChkResult Then
+                Frm公共_报告.Timer1.Enabled = False
+                AddHandler C1FlexGrid1.SelChange, AddressOf C1FlexGrid1_SelChange
                 MsgBox("数据关系性检查不通过！请检查...", MsgBoxStyle.Exclamation)
                 Exit Sub
             Else
@@ -153,7 +156,8 @@ Partial Public Class Frm工资管理_人事档案
                         Values &= "?,"
                         ' Boolean cells are stored as text "0" or "-1", matching the VB value of
                         ' True.
-                        Params.Add(FrmImport.Flex.Rows(X).Item(FrmImport.C1FlexGrid1.Rows(Y).Item("工作表列名")).ToString.Replace("False", "0").Replace("True", "-1"))
+                        Dim CellValue As Object = FrmImport.Flex.Rows(X).Item(FrmImport.C1FlexGrid1.Rows(Y).Item("工作表列名"))
+                        If TypeOf CellValue Is Boolean Then Params.Add(If(CBool(CellValue), "-1", "0")) Else Params.Add(CellValue.ToString)
                     End If
                 Next
                 ' Columns with no sheet mapping, or an empty cell, are written as a NULL literal,
@@ -188,6 +192,9 @@ Partial Public Class Frm工资管理_人事档案
             Frm公共_报告.Timer1.Enabled = False
             Frm公共_报告.BtnCancel.Enabled = True
         Catch ex As Exception
+            Frm公共_报告.Timer1.Enabled = False
+            RemoveHandler C1FlexGrid1.SelChange, AddressOf C1FlexGrid1_SelChange
+            AddHandler C1FlexGrid1.SelChange, AddressOf C1FlexGrid1_SelChange
             MsgBox(ex.Message)
         End Try
     End Sub
