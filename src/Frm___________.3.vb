@@ -117,7 +117,7 @@ Partial Public Class Frm固定资产_固定资产卡片
                                 ' A suffix that is empty (all zeros) or not a number leaves only
                                 ' the prefix, for the user to complete.
                                 If IsNumeric(TempCode) Then
-                                    资产编码.Text = Myreader("卡片编码前缀").ToString & StrDup(Myreader("卡片编码位数") - Len(Myreader("卡片编码前缀")) - Len(TempCode), "0") & CStr(CInt(TempCode) + 1)
+                                    资产编码.Text = Myreader("卡片编码前缀").ToString & StrDup(Myreader("卡片编码位数") - Len(Myreader("卡片编码前缀")) - Len(CStr(CInt(TempCode) + 1)), "0") & CStr(CInt(TempCode) + 1)
                                 Else
                                     资产编码.Text = Myreader("卡片编码前缀").ToString
                                 End If
