@@ -23,9 +23,9 @@ Partial Public Class Frm固定资产_固定资产卡片
                     Case "第一张卡片"
                         Frm固定资产_固定资产管理.C1FlexGrid1.Row = 1
                     Case "上一张卡片"
-                        Frm固定资产_固定资产管理.C1FlexGrid1.Row -= 1
+                        If Frm固定资产_固定资产管理.C1FlexGrid1.Row > 1 Then Frm固定资产_固定资产管理.C1FlexGrid1.Row -= 1
                     Case "下一张卡片"
-                        Frm固定资产_固定资产管理.C1FlexGrid1.Row += 1
+                        If Frm固定资产_固定资产管理.C1FlexGrid1.Row < Frm固定资产_固定资产管理.C1FlexGrid1.Rows.Count - 1 Then Frm固定资产_固定资产管理.C1FlexGrid1.Row += 1
                     Case "最后一张卡片"
                         Frm固定资产_固定资产管理.C1FlexGrid1.Row = Frm固定资产_固定资产管理.C1FlexGrid1.Rows.Count - 1
                 End Select
