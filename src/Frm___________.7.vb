@@ -116,6 +116,7 @@ Partial Public Class Frm固定资产_固定资产管理
                     If Dig.ShowDialog = Windows.Forms.DialogResult.OK Then Pd.Print()
             End Select
         Catch ex As Exception
+            If Myreader IsNot Nothing AndAlso Not Myreader.IsClosed Then Myreader.Close()
             MsgBox(ex.Message)
         End Try
     End Sub
