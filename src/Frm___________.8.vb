@@ -39,7 +39,7 @@ Partial Public Class Frm固定资产_固定资产管理
                                 Exit For
                             End If
                         End If
-                        If col = C1FlexGrid1.Cols.Count - 1 And RowBegin + PageRowCount < C1FlexGrid1.Rows.Count - 1 Then
+                        If col = C1FlexGrid1.Cols.Count - 1 And RowBegin + PageRowCount < C1FlexGrid1.Rows.Count Then
                             ColBegin = 0
                             RowBegin = RowBegin + PageRowCount - 1
                             NewPage = True  '设置为需要转换到新页  
@@ -69,6 +69,7 @@ Partial Public Class Frm固定资产_固定资产管理
                 RowCount = (e.MarginBounds.Height - 140) / 20     '实际打印行数
             End If
             Dim RowSpan As Int16 = 0     '行合并时标识合并的行数
+            Static CellFont As New Font("宋体", 9, FontStyle.Regular)
 
             For col As Integer = ColBegin To C1FlexGrid1.Cols.Count - 1
                 If C1FlexGrid1.Cols(col).WidthDisplay > 0 Then '仅当列为可见时
@@ -83,14 +84,14 @@ Partial Public Class Frm固定资产_固定资产管理
                             If IsMerged = (C1FlexGrid1.GetMergedRange(i, col).c1 = C1FlexGrid1.GetMergedRange(i, col).c2) Then
                                 If C1FlexGrid1.GetMergedRange(0, col, True).r1 = C1FlexGrid1.GetMergedRange(0, col, True).r2 Then
                                     '单元格无合并 
-                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(i, col), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(ColCount + e.PageSettings.Margins.Left + 2, _
+                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(i, col), CellFont, Brushes.Black, New Rectangle(ColCount + e.PageSettings.Margins.Left + 2, _
                                     i * 20 + e.PageSettings.Margins.Top + 70, C1FlexGrid1.Cols(col).WidthDisplay / 0.96, 20), CenterAlign)
                                     e.Graphics.DrawRectangle(LinePen, New Rectangle(ColCount + e.PageSettings.Margins.Left + 2, _
                                     i * 20 + e.PageSettings.Margins.Top + 70, C1FlexGrid1.Cols(col).WidthDisplay / 0.96, 20))
                                 Else
                                     '单元格有合并行
-                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(0, col), New Font("宋体", 9, _
-                                    FontStyle.Regular), Brushes.Black, New Rectangle(ColCount + e.PageSettings.Margins.Left + 2, _
+                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(0, col), CellFont, _
+                                    Brushes.Black, New Rectangle(ColCount + e.PageSettings.Margins.Left + 2, _
                                     e.PageSettings.Margins.Top + 70, C1FlexGrid1.Cols(col).WidthDisplay / 0.96, _
                                     (C1FlexGrid1.GetMergedRange(i, col).r2 - C1FlexGrid1.GetMergedRange(i, col).r1 + 1) * 20), CenterAlign)
                                     e.Graphics.DrawRectangle(LinePen, New Rectangle(ColCount + e.PageSettings.Margins.Left + 2, _
@@ -102,15 +103,15 @@ Partial Public Class Frm固定资产_固定资产管理
                                 ' Here col is below the range's last column, so col + 1 always
                                 ' exists.
                                 If ColCount + C1FlexGrid1.Cols(col).WidthDisplay / 0.96 + C1FlexGrid1.Cols(col + 1).WidthDisplay / 0.96 > e.MarginBounds.Width Then
-                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(i, col), New Font("宋体", 9, _
-                                    FontStyle.Regular), Brushes.Black, New Rectangle(ColCount - TempColCount + e.PageSettings.Margins.Left + 2, _
+                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(i, col), CellFont, _
+                                    Brushes.Black, New Rectangle(ColCount - TempColCount + e.PageSettings.Margins.Left + 2, _
                                     i * 20 + e.PageSettings.Margins.Top + 70, C1FlexGrid1.Cols(col).WidthDisplay / 0.96 + TempColCount, 20), CenterAlign)
                                     e.Graphics.DrawRectangle(LinePen, New Rectangle(ColCount - TempColCount + e.PageSettings.Margins.Left + 2, _
                                     i * 20 + e.PageSettings.Margins.Top + 70, C1FlexGrid1.Cols(col).WidthDisplay / 0.96 + TempColCount, 20))
                                     TempColCount = 0
                                 ElseIf C1FlexGrid1.Cols(col + 1).WidthDisplay = 0 Then
-                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(i, col), New Font("宋体", 9, _
-                                    FontStyle.Regular), Brushes.Black, New Rectangle(ColCount + e.PageSettings.Margins.Left + 2, _
+                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(i, col), CellFont, _
+                                    Brushes.Black, New Rectangle(ColCount + e.PageSettings.Margins.Left + 2, _
                                     i * 20 + e.PageSettings.Margins.Top + 70, C1FlexGrid1.Cols(col).WidthDisplay / 0.96, 20), CenterAlign)
                                     e.Graphics.DrawRectangle(LinePen, New Rectangle(ColCount + e.PageSettings.Margins.Left + 2, _
                                     i * 20 + e.PageSettings.Margins.Top + 70, C1FlexGrid1.Cols(col).WidthDisplay / 0.96, 20))
@@ -123,8 +124,8 @@ Partial Public Class Frm固定资产_固定资产管理
                                     TempColCount = TempColCount + C1FlexGrid1.Cols(col).WidthDisplay / 0.96
                                 End If
                             ElseIf IsMerged = (C1FlexGrid1.GetMergedRange(i, col).c1 <> C1FlexGrid1.GetMergedRange(i, col).c2 And col = C1FlexGrid1.GetMergedRange(i, col).c2) Then
-                                e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(i, col), New Font("宋体", 9, _
-                                FontStyle.Regular), Brushes.Black, New Rectangle(ColCount - TempColCount + e.PageSettings.Margins.Left + 2, _
+                                e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(i, col), CellFont, _
+                                Brushes.Black, New Rectangle(ColCount - TempColCount + e.PageSettings.Margins.Left + 2, _
                                 i * 20 + e.PageSettings.Margins.Top + 70, C1FlexGrid1.Cols(col).WidthDisplay / 0.96 + TempColCount, 20), CenterAlign)
                                 e.Graphics.DrawRectangle(LinePen, New Rectangle(ColCount - TempColCount + e.PageSettings.Margins.Left + 2, _
                                 i * 20 + e.PageSettings.Margins.Top + 70, C1FlexGrid1.Cols(col).WidthDisplay / 0.96 + TempColCount, 20))
@@ -139,17 +140,17 @@ Partial Public Class Frm固定资产_固定资产管理
                             ' alignment stays blank on paper.
                             Select Case C1FlexGrid1.GetCellStyleDisplay(row + RowBegin, col).TextAlign
                                 Case C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
-                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(row + RowBegin, col), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, r, LeftAlign)
+                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(row + RowBegin, col), CellFont, Brushes.Black, r, LeftAlign)
                                 Case C1.Win.C1FlexGrid.TextAlignEnum.RightCenter
-                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(row + RowBegin, col), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, r, RightAlign)
+                                    e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(row + RowBegin, col), CellFont, Brushes.Black, r, RightAlign)
                                 Case C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
                                     ' Boolean cells print a check mark for True and nothing for
                                     ' False.
                                     If (C1FlexGrid1.Cols(col).DataType Is GetType(Boolean) And C1FlexGrid1.GetDataDisplay(row + RowBegin, col) = "True") Then '是布尔类型且为真时，打印对号，否则为空
-                                        e.Graphics.DrawString("√", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, r, CenterAlign)
+                                        e.Graphics.DrawString("√", CellFont, Brushes.Black, r, CenterAlign)
                                     ElseIf (C1FlexGrid1.Cols(col).DataType Is GetType(Boolean) And C1FlexGrid1.GetDataDisplay(row + RowBegin, col) = "False") Then
                                     Else
-                                        e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(row + RowBegin, col), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, r, CenterAlign)
+                                        e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(row + RowBegin, col), CellFont, Brushes.Black, r, CenterAlign)
                                     End If
                             End Select
                             Dim xx As Boolean = True
@@ -173,7 +174,7 @@ Partial Public Class Frm固定资产_固定资产管理
                     End If
                 End If
 
-                If col = C1FlexGrid1.Cols.Count - 1 And RowBegin + RowCount < C1FlexGrid1.Rows.Count - 1 Then
+                If col = C1FlexGrid1.Cols.Count - 1 And RowBegin + RowCount < C1FlexGrid1.Rows.Count Then
                     ColBegin = 0
                     ' Header rows fill the first slots of every page. With one fixed row and
                     ' RowCount 38, page 1 prints grid rows 1 to 37, RowBegin becomes 37 and page 2
