@@ -33,6 +33,7 @@ Partial Public Class Frm财务处理_记账凭证
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return d
         End Try
     End Function
     Private Function UpMoney(ByVal x As String) As String
@@ -104,9 +105,9 @@ Partial Public Class Frm财务处理_记账凭证
                 End If
                 '计算本页之和
             Next
-            ' The capital-numeral total appears only when both totals are non-empty and D equals
+            ' The capital-numeral total appears only when both totals are non-zero and D equals
             ' J.
-            If JFsum.Text = "" Or DFsum.Text = "" Or D <> J Then
+            If D = 0 Or J = 0 Or D <> J Then
                 Lblhj.Text = "合    计"
                 Lblhj.TextAlign = ContentAlignment.MiddleCenter
             Else
@@ -178,7 +179,7 @@ Partial Public Class Frm财务处理_记账凭证
                 e.Cancel = True
                 Exit Sub
             End If
-            If True = (e.OldRange.c1 >= 2 And MyKeyData = "Right" And MyCursor.Left < 580) Then
+            If True = (e.OldRange.c1 >= 2 And MyKeyData = "Right" And MyCursor.Left < 580 + (e.OldRange.c1 - 2) * 118) Then
                 MyCursor.Left += 9
                 MyCursor.BringToFront()
                 Timer1.Enabled = True
@@ -269,6 +270,7 @@ Partial Public Class Frm财务处理_记账凭证
                 数量金额核算.Visible = False
             End If
         Catch ex As Exception
+            If Myreader IsNot Nothing AndAlso Not Myreader.IsClosed Then Myreader.Close()
             MsgBox(ex.Message)
         End Try
     End Sub
