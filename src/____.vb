@@ -101,6 +101,7 @@ Partial Public Class Frm财务处理_记账凭证
                     ' copied in ID order.
                     Cmd.CommandText = "SELECT * FROM 记账凭证 WHERE 顺序号=" & Frm财务处理_账簿.MyTable.Rows(Frm财务处理_账簿.C1FlexGrid1.Row - 1).Item("顺序号").ToString & " ORDER BY ID"
                     Myreader = Cmd.ExecuteReader
+                    Try
                     Dim line As Short = 0
                     While Myreader.Read
                         ' The grid always keeps at least 5 rows. Each line past the fifth adds one
@@ -142,7 +143,9 @@ Partial Public Class Frm财务处理_记账凭证
                         End If
                         line += 1
                     End While
-                    Myreader.Close()
+                    Finally
+                        Myreader.Close()
+                    End Try
                     SumAccount()
                 Else
                     ' On a new voucher, rows 1 to 4 start locked.
