@@ -6,6 +6,9 @@ Partial Public Class Frm财务处理_账簿
     Inherits C1.Win.C1Ribbon.C1RibbonForm
 
     Private Sub PzPd_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
+        Static Font9 As New Font("宋体", 9, FontStyle.Regular)
+        Static Font9Bold As New Font("宋体", 9, FontStyle.Bold)
+        Static Font18Bold As New Font("黑体", 18, FontStyle.Bold)
         Try
             Dim Item As Short
 
@@ -13,17 +16,17 @@ Partial Public Class Frm财务处理_账簿
                 ' Forms left over after the rows run out stay blank.
                 If RowSel <= C1FlexGrid1.Rows.Count - 1 Then
                     ''单位名称
-                    e.Graphics.DrawString(FrmMdi.单位名称.Text, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight, (e.MarginBounds).Width, 20), CenterAlign)
+                    e.Graphics.DrawString(FrmMdi.单位名称.Text, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight, (e.MarginBounds).Width, 20), CenterAlign)
                     ''记账凭证
-                    e.Graphics.DrawString("记  账  凭  证", New Font("黑体", 18, FontStyle.Bold), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 20, (e.MarginBounds).Width, 30), CenterAlign)
+                    e.Graphics.DrawString("记  账  凭  证", Font18Bold, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 20, (e.MarginBounds).Width, 30), CenterAlign)
                     ' Double underline under the title, 180 wide, centred within the margins.
                     e.Graphics.DrawLine(LinePen, CSng((e.MarginBounds).Width / 2 - 90 + e.PageSettings.Margins.Left), e.PageSettings.Margins.Top + Item * ItemHeight + 46, CSng((e.MarginBounds).Width / 2 + 90 + e.PageSettings.Margins.Left), e.PageSettings.Margins.Top + Item * ItemHeight + 46)
                     e.Graphics.DrawLine(LinePen, CSng((e.MarginBounds).Width / 2 - 90 + e.PageSettings.Margins.Left), e.PageSettings.Margins.Top + Item * ItemHeight + 48, CSng((e.MarginBounds).Width / 2 + 90 + e.PageSettings.Margins.Left), e.PageSettings.Margins.Top + Item * ItemHeight + 48)
                     ''右侧部分
-                    e.Graphics.DrawString(C1FlexGrid1.Rows(RowBegin).Item("作废").ToString.ToString.Replace("√", "作  废"), New Font("黑体", 18, FontStyle.Bold), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 20, (e.MarginBounds).Width, 30), RightAlign)
-                    e.Graphics.DrawString("附单据" & C1FlexGrid1.Rows(RowBegin).Item("附件数").ToString & "张", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 70, (e.MarginBounds).Width, 20), LeftAlign)
+                    e.Graphics.DrawString(C1FlexGrid1.Rows(RowBegin).Item("作废").ToString.ToString.Replace("√", "作  废"), Font18Bold, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 20, (e.MarginBounds).Width, 30), RightAlign)
+                    e.Graphics.DrawString("附单据" & C1FlexGrid1.Rows(RowBegin).Item("附件数").ToString & "张", Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 70, (e.MarginBounds).Width, 20), LeftAlign)
                     ' CDate throws on a non-date value. The handler below catches it.
-                    e.Graphics.DrawString(Format(CDate(C1FlexGrid1.Rows(RowBegin).Item("日期")), "yyyy年MM月dd日"), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 70, (e.MarginBounds).Width, 20), CenterAlign)
+                    e.Graphics.DrawString(Format(CDate(C1FlexGrid1.Rows(RowBegin).Item("日期")), "yyyy年MM月dd日"), Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 70, (e.MarginBounds).Width, 20), CenterAlign)
 
                     Dim BeginEqual As Boolean
                     Dim I As Short
@@ -42,8 +45,8 @@ Partial Public Class Frm财务处理_账簿
                         End If
                     Next I
                     ' Grid row RowBegin maps to table row RowBegin - 1, as in the scan above. The
-                    ' sheet count is a ceiling: RowEnd - RowBegin = 7 with tms = 5 gives 2.
-                    e.Graphics.DrawString(MyTable.Rows(RowBegin - 1).Item("凭证字").ToString & "字第" & MyTable.Rows(RowBegin - 1).Item("凭证号").ToString & "号(" & ItemNo.ToString & "/" & Ceiling((RowEnd - RowBegin) / tms).ToString & ")", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 70, (e.MarginBounds).Width, 20), RightAlign)
+                    ' sheet count is a ceiling: RowEnd - RowBegin + 1 = 6 lines with tms = 5 gives 2.
+                    e.Graphics.DrawString(MyTable.Rows(RowBegin - 1).Item("凭证字").ToString & "字第" & MyTable.Rows(RowBegin - 1).Item("凭证号").ToString & "号(" & ItemNo.ToString & "/" & Ceiling((RowEnd - RowBegin + 1) / tms).ToString & ")", Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 70, (e.MarginBounds).Width, 20), RightAlign)
 
                     '总盒子
                     e.Graphics.DrawRectangle(LinePen, New Rectangle(e.PageSettings.Margins.Left + 0, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 1) * Hg, zy + kjkm, hg))
@@ -53,27 +56,27 @@ Partial Public Class Frm财务处理_账簿
                     e.Graphics.DrawRectangle(LinePen, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm + jf, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 1) * Hg, df, hg))
                     ' Only the voucher's last sheet shows the totals. Earlier sheets get a dashed
                     ' line across the total row instead.
-                    If ItemNo = Ceiling((RowEnd - RowBegin) / tms) Then
-                        e.Graphics.DrawString("合        计", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 1) * Hg, zy + kjkm, hg), CenterAlign)
+                    If ItemNo = Ceiling((RowEnd - RowBegin + 1) / tms) Then
+                        e.Graphics.DrawString("合        计", Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 1) * Hg, zy + kjkm, hg), CenterAlign)
                         ' Sums grid rows RowBegin..RowEnd of the column. For example, 1234567.5
                         ' prints as "1,234,567.50".
-                        e.Graphics.DrawString(Format(C1FlexGrid1.Aggregate(AggregateEnum.Sum, RowBegin, C1FlexGrid1.Cols.IndexOf("借方金额"), RowEnd, C1FlexGrid1.Cols.IndexOf("借方金额")), "###,##0.00"), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 1) * Hg, jf, hg), RightAlign)
-                        e.Graphics.DrawString(Format(C1FlexGrid1.Aggregate(AggregateEnum.Sum, RowBegin, C1FlexGrid1.Cols.IndexOf("贷方金额"), RowEnd, C1FlexGrid1.Cols.IndexOf("贷方金额")), "###,##0.00"), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm + jf, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 1) * Hg, df, hg), RightAlign)
+                        e.Graphics.DrawString(Format(C1FlexGrid1.Aggregate(AggregateEnum.Sum, RowBegin, C1FlexGrid1.Cols.IndexOf("借方金额"), RowEnd, C1FlexGrid1.Cols.IndexOf("借方金额")), "###,##0.00"), Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 1) * Hg, jf, hg), RightAlign)
+                        e.Graphics.DrawString(Format(C1FlexGrid1.Aggregate(AggregateEnum.Sum, RowBegin, C1FlexGrid1.Cols.IndexOf("贷方金额"), RowEnd, C1FlexGrid1.Cols.IndexOf("贷方金额")), "###,##0.00"), Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm + jf, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 1) * Hg, df, hg), RightAlign)
                     Else
                         ''Tms 代表规定一页多少行明细的单数
                         e.Graphics.DrawLine(SpaceLine, e.PageSettings.Margins.Left, CSng(e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 1.5) * Hg), e.PageSettings.Margins.Left + (e.MarginBounds).Width, CSng(e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 1.5) * Hg))
                     End If
                     ''底部部分
-                    e.Graphics.DrawString("主管：", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 2) * Hg, (e.MarginBounds).Width / 5, 30), LeftAlign)
+                    e.Graphics.DrawString("主管：", Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 2) * Hg, (e.MarginBounds).Width / 5, 30), LeftAlign)
                     ' The five signature cells are each a fifth of the margin width, starting at
                     ' 0, 0.2, 0.4, 0.6 and 0.8.
-                    e.Graphics.DrawString("出纳：", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + (e.MarginBounds).Width * 0.2, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 2) * Hg, (e.MarginBounds).Width / 5, 30), LeftAlign)
+                    e.Graphics.DrawString("出纳：", Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + (e.MarginBounds).Width * 0.2, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 2) * Hg, (e.MarginBounds).Width / 5, 30), LeftAlign)
                     ' Header, totals and signatures are drawn before the detail loop, which may
                     ' move RowBegin to the next voucher, so they still describe this form's
                     ' voucher.
-                    e.Graphics.DrawString("复核：" & C1FlexGrid1.Rows(RowBegin).Item("审核人").ToString, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + (e.MarginBounds).Width * 0.4, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 2) * Hg, (e.MarginBounds).Width / 5, 30), LeftAlign)
-                    e.Graphics.DrawString("记账：" & C1FlexGrid1.Rows(RowBegin).Item("过账人").ToString, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + (e.MarginBounds).Width * 0.6, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 2) * Hg, (e.MarginBounds).Width / 5, 30), LeftAlign)
-                    e.Graphics.DrawString("制单：" & C1FlexGrid1.Rows(RowBegin).Item("制单人").ToString, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + (e.MarginBounds).Width * 0.8, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 2) * Hg, (e.MarginBounds).Width / 5, 30), LeftAlign)
+                    e.Graphics.DrawString("复核：" & C1FlexGrid1.Rows(RowBegin).Item("审核人").ToString, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + (e.MarginBounds).Width * 0.4, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 2) * Hg, (e.MarginBounds).Width / 5, 30), LeftAlign)
+                    e.Graphics.DrawString("记账：" & C1FlexGrid1.Rows(RowBegin).Item("过账人").ToString, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + (e.MarginBounds).Width * 0.6, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 2) * Hg, (e.MarginBounds).Width / 5, 30), LeftAlign)
+                    e.Graphics.DrawString("制单：" & C1FlexGrid1.Rows(RowBegin).Item("制单人").ToString, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + (e.MarginBounds).Width * 0.8, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + (tms + 2) * Hg, (e.MarginBounds).Width / 5, 30), LeftAlign)
                     ''Draw Rectangle 外盒子
                     e.Graphics.DrawRectangle(LinePen, New Rectangle(e.PageSettings.Margins.Left - 2, e.PageSettings.Margins.Top + Item * ItemHeight + 88, zy + kjkm + jf + df + 4, (tms + 2) * Hg + 4))
                     If Pline = -1 Then
@@ -89,10 +92,10 @@ Partial Public Class Frm财务处理_账簿
                     '贷方
                     e.Graphics.DrawRectangle(LinePen, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm + jf, e.PageSettings.Margins.Top + Item * ItemHeight + 90, df, hg))
 
-                    e.Graphics.DrawString("摘    要", New Font("宋体", 9, FontStyle.Bold), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 90, zy, hg), CenterAlign)
-                    e.Graphics.DrawString("会计科目", New Font("宋体", 9, FontStyle.Bold), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy, e.PageSettings.Margins.Top + Item * ItemHeight + 90, kjkm, hg), CenterAlign)
-                    e.Graphics.DrawString("借方金额", New Font("宋体", 9, FontStyle.Bold), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm, e.PageSettings.Margins.Top + Item * ItemHeight + 90, jf, hg), CenterAlign)
-                    e.Graphics.DrawString("贷方金额", New Font("宋体", 9, FontStyle.Bold), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm + jf, e.PageSettings.Margins.Top + Item * ItemHeight + 90, df, hg), CenterAlign)
+                    e.Graphics.DrawString("摘    要", Font9Bold, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 90, zy, hg), CenterAlign)
+                    e.Graphics.DrawString("会计科目", Font9Bold, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy, e.PageSettings.Margins.Top + Item * ItemHeight + 90, kjkm, hg), CenterAlign)
+                    e.Graphics.DrawString("借方金额", Font9Bold, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm, e.PageSettings.Margins.Top + Item * ItemHeight + 90, jf, hg), CenterAlign)
+                    e.Graphics.DrawString("贷方金额", Font9Bold, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm + jf, e.PageSettings.Margins.Top + Item * ItemHeight + 90, df, hg), CenterAlign)
                     ''这是明细部分
                     Dim blNewBegin As Boolean
                     blNewBegin = False
@@ -125,10 +128,10 @@ Partial Public Class Frm财务处理_账簿
                                 End If
                             End If
 
-                            e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(RowSel, C1FlexGrid1.Cols.IndexOf("摘要")), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + Itm * Hg, zy, hg), LeftAlign)
-                            e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(RowSel, C1FlexGrid1.Cols.IndexOf("科目代码")) & "  " & C1FlexGrid1.GetDataDisplay(RowSel, C1FlexGrid1.Cols.IndexOf("科目名称")), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + Itm * Hg, kjkm, hg), LeftAlign)
-                            e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(RowSel, C1FlexGrid1.Cols.IndexOf("借方金额")), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + Itm * Hg, jf, hg), RightAlign)
-                            e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(RowSel, C1FlexGrid1.Cols.IndexOf("贷方金额")), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm + jf, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + Itm * Hg, df, hg), RightAlign)
+                            e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(RowSel, C1FlexGrid1.Cols.IndexOf("摘要")), Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + Itm * Hg, zy, hg), LeftAlign)
+                            e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(RowSel, C1FlexGrid1.Cols.IndexOf("科目代码")) & "  " & C1FlexGrid1.GetDataDisplay(RowSel, C1FlexGrid1.Cols.IndexOf("科目名称")), Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + Itm * Hg, kjkm, hg), LeftAlign)
+                            e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(RowSel, C1FlexGrid1.Cols.IndexOf("借方金额")), Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + Itm * Hg, jf, hg), RightAlign)
+                            e.Graphics.DrawString(C1FlexGrid1.GetDataDisplay(RowSel, C1FlexGrid1.Cols.IndexOf("贷方金额")), Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm + jf, e.PageSettings.Margins.Top + Item * ItemHeight + 90 + Itm * Hg, df, hg), RightAlign)
                             RowSel += 1
                         End If
                     Next Itm
@@ -138,13 +141,13 @@ Partial Public Class Frm财务处理_账簿
                 ItemNo += 1
             Next Item
 
-            If RowSel >= C1FlexGrid1.Rows.Count - 1 Then
+            If RowSel > C1FlexGrid1.Rows.Count - 1 Then
                 Frm打印预览.PageCount.Text = PageNo
                 e.HasMorePages = False
             ElseIf e.PageSettings.PrinterSettings.PrintRange = PrintRange.SomePages And e.PageSettings.PrinterSettings.ToPage <= PageNo Then
                 Frm打印预览.PageCount.Text = PageNo
                 e.HasMorePages = False
-            ElseIf RowSel < C1FlexGrid1.Rows.Count - 1 Then
+            ElseIf RowSel <= C1FlexGrid1.Rows.Count - 1 Then
                 e.HasMorePages = True
                 ' PageNo grows only when another page follows, so it is always the number of the
                 ' page just printed.
