@@ -91,6 +91,7 @@ Public Class Frm财务处理_自动转账_明细
     End Sub
 
     Private Sub BtnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click
+        Dim Tran As OleDbTransaction = Nothing
         Try
             If 名称.Text = "" = True Then
                 MsgBox("名称不能为空！", MsgBoxStyle.Exclamation)
@@ -112,20 +113,23 @@ Public Class Frm财务处理_自动转账_明细
                 Next
             Next
 
+            Tran = FrmLogin.SystemCon.BeginTransaction()
+            Dim 表头ID As String = 序号ID
             If Me.Text = "自动转账 - 修改" Then
-                Cmd = New OleDbCommand("UPDATE 自动转账 SET 名称=?,凭证字=? WHERE ID=" & 序号ID, FrmLogin.SystemCon)
+                Cmd = New OleDbCommand("UPDATE 自动转账 SET 名称=?,凭证字=? WHERE ID=" & 序号ID, FrmLogin.SystemCon, Tran)
                 Cmd.Parameters.AddWithValue("?", 名称.Text)
                 Cmd.Parameters.AddWithValue("?", 凭证字.Text)
                 Cmd.ExecuteNonQuery()
                 ' The grid holds the full set of lines, so the old lines are removed and every
                 ' grid row is written again below.
-                Cmd = New OleDbCommand("DELETE * FROM 自动转账明细 WHERE 序号ID=" & 序号ID, FrmLogin.SystemCon)
+                Cmd = New OleDbCommand("DELETE * FROM 自动转账明细 WHERE 序号ID=" & 序号ID, FrmLogin.SystemCon, Tran)
                 Cmd.ExecuteNonQuery()
             Else
-                Cmd = New OleDbCommand("INSERT INTO 自动转账(名称,凭证字) VALUES (?,?)", FrmLogin.SystemCon)
+                Cmd = New OleDbCommand("INSERT INTO 自动转账(名称,凭证字) VALUES (?,?)", FrmLogin.SystemCon, Tran)
                 Cmd.Parameters.AddWithValue("?", 名称.Text)
                 Cmd.Parameters.AddWithValue("?", 凭证字.Text)
                 Cmd.ExecuteNonQuery()
+                表头ID = New OleDbCommand("SELECT @@IDENTITY", FrmLogin.SystemCon, Tran).ExecuteScalar().ToString
             End If
             For i As Short = 1 To C1FlexGrid1.Rows.Count - 1
                 If C1FlexGrid1.GetDataDisplay(i, 0) = "" = True Then
@@ -142,24 +146,27 @@ Public Class Frm财务处理_自动转账_明细
                     Exit Sub
                 Else
                     ' The header must already be written, because each line takes its 序号ID by
-                    ' looking up the header ID through the current 名称.
+                    ' looking up the header through its ID.
                     Cmd = New OleDbCommand("INSERT INTO 自动转账明细 " _
                     & "SELECT ID AS 序号ID, ? AS 摘要,? AS 科目代码,? AS 借贷,? AS 取数公式," _
-                    & CInt(C1FlexGrid1.Rows(i)("含本期未过账凭证")).ToString & " AS 含本期未过账凭证 FROM 自动转账 WHERE 名称=?", FrmLogin.SystemCon)
+                    & CInt(C1FlexGrid1.Rows(i)("含本期未过账凭证")).ToString & " AS 含本期未过账凭证 FROM 自动转账 WHERE ID=" & 表头ID, FrmLogin.SystemCon, Tran)
                     ' OLE DB parameters are positional, so they must be added in the order of the
-                    ' question marks: 摘要, 科目代码, 借贷, 取数公式, then 名称.
+                    ' question marks: 摘要, 科目代码, 借贷, then 取数公式.
                     Cmd.Parameters.AddWithValue("?", C1FlexGrid1.Rows(i)("摘要").ToString)
                     Cmd.Parameters.AddWithValue("?", C1FlexGrid1.Rows(i)("科目代码").ToString)
                     Cmd.Parameters.AddWithValue("?", C1FlexGrid1.Rows(i)("借贷").ToString)
                     Cmd.Parameters.AddWithValue("?", C1FlexGrid1.Rows(i)("取数公式").ToString)
-                    Cmd.Parameters.AddWithValue("?", 名称.Text)
                     Cmd.ExecuteNonQuery()
                 End If
             Next
             ' Reached only after all lines are written; any exception above leaves the dialog
             ' open.
+            Tran.Commit()
             Me.DialogResult = Windows.Forms.DialogResult.OK
         Catch ex As Exception
+            If Tran IsNot Nothing AndAlso Tran.Connection IsNot Nothing Then
+                Tran.Rollback()
+            End If
             MsgBox(ex.Message)
         End Try
     End Sub

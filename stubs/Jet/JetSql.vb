@@ -695,6 +695,10 @@ Namespace Global.System.Data.OleDb
                     ParamCount += 1
                     Return n
                 Case TokKind.Op
+                    If t0.Text = "@" AndAlso Peek(1).IsOp("@") AndAlso Peek(2).IsWord("IDENTITY") Then
+                        P += 3
+                        Return New JNode With {.Kind = "identity"}
+                    End If
                     If t0.Text = "(" Then
                         P += 1
                         If Cur.IsWord("SELECT") Then

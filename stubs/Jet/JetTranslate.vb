@@ -495,6 +495,8 @@ Namespace Global.System.Data.OleDb
                     Return New JR(n.Text, JetType.Bool, n)
                 Case "star"
                     Return New JR("*", JetType.Unknown, n)
+                Case "identity"
+                    Return New JR("last_insert_rowid()", JetType.Int, n)
                 Case "col"
                     Return Resolve(n, sc)
                 Case "paren"

@@ -87,6 +87,11 @@ Namespace Global.System.Data.OleDb
             Me.Connection = connection
         End Sub
 
+        ''' <summary>A transaction stands for the whole connection, so the command runs in it as any other does.</summary>
+        Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection, ByVal transaction As OleDbTransaction)
+            Me.New(cmdText, connection)
+        End Sub
+
         Public Property CommandText As String
         Public Property Connection As OleDbConnection
 

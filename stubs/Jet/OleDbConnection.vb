@@ -102,6 +102,11 @@ Namespace Global.System.Data.OleDb
             End If
         End Sub
 
+        Public Function BeginTransaction() As OleDbTransaction
+            RequireOpen("BeginTransaction")
+            Return New OleDbTransaction(Me)
+        End Function
+
         Friend Sub RequireOpen(ByVal what As String)
             If Sqlite Is Nothing Then Throw New InvalidOperationException(what & " 要求已打开且可用的连接。连接的当前状态为已关闭。")
         End Sub
@@ -125,6 +130,40 @@ Namespace Global.System.Data.OleDb
 
         Friend Sub SchemaChanged()
             Schema.Clear()
+        End Sub
+    End Class
+
+    ''' <summary>A transaction on the SQLite connection, from BEGIN to COMMIT or ROLLBACK; Connection is Nothing once it has ended.</summary>
+    Public Class OleDbTransaction
+        Private _connection As OleDbConnection
+
+        Friend Sub New(ByVal connection As OleDbConnection)
+            _connection = connection
+            Execute("BEGIN")
+        End Sub
+
+        Public ReadOnly Property Connection As OleDbConnection
+            Get
+                Return _connection
+            End Get
+        End Property
+
+        Public Sub Commit()
+            Execute("COMMIT")
+            _connection = Nothing
+        End Sub
+
+        Public Sub Rollback()
+            Execute("ROLLBACK")
+            _connection = Nothing
+        End Sub
+
+        Private Sub Execute(ByVal sql As String)
+            If _connection Is Nothing Then Throw New InvalidOperationException("该 OleDbTransaction 已完成；它再也无法使用。")
+            _connection.RequireOpen(sql)
+            Using cmd As New SqliteCommand(sql, _connection.Sqlite)
+                cmd.ExecuteNonQuery()
+            End Using
         End Sub
     End Class
 
