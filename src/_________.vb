@@ -82,6 +82,8 @@ Public Class Frm固定资产_资产类别
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If Myreader IsNot Nothing AndAlso Not Myreader.IsClosed Then Myreader.Close()
         End Try
     End Sub
 
