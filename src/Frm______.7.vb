@@ -8,6 +8,7 @@ Partial Public Class Frm固定资产账表
     ''' RowBegin, so the pagination here and in the skip loop below must stay identical.
     ''' </summary>
     Private Sub Pd_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        Static Font9 As New Font("宋体", 9, FontStyle.Regular)
         Try
             Dim i As Integer
             Dim j As Integer
@@ -73,9 +74,9 @@ Partial Public Class Frm固定资产账表
                 NewPage = False
             End If
             e.Graphics.DrawString(Me.Text, New Font("黑体", 18, FontStyle.Bold), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top, e.MarginBounds.Width, 30), CenterAlign)
-            e.Graphics.DrawString(FrmMdi.Msg.Text.Replace("就绪", ""), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 38, e.MarginBounds.Width, 15), LeftAlign)
-            e.Graphics.DrawString("单位名称：" & FrmMdi.单位名称.Text, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 50, e.MarginBounds.Width, 20), LeftAlign)
-            e.Graphics.DrawString("第 " & PageNo.ToString & " 页", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 50, e.MarginBounds.Width, 20), RightAlign)
+            e.Graphics.DrawString(FrmMdi.Msg.Text.Replace("就绪", ""), Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 38, e.MarginBounds.Width, 15), LeftAlign)
+            e.Graphics.DrawString("单位名称：" & FrmMdi.单位名称.Text, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 50, e.MarginBounds.Width, 20), LeftAlign)
+            e.Graphics.DrawString("第 " & PageNo.ToString & " 页", Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 50, e.MarginBounds.Width, 20), RightAlign)
             m = 0
             j = 0
             n = 0
@@ -97,22 +98,22 @@ Partial Public Class Frm固定资产账表
                                 ' one vertical block from the top.
                                 If Me.C1FlexGrid1.GetMergedRange(0, i, False).r1 = Me.C1FlexGrid1.GetMergedRange(0, i, False).r2 Then
                                     '不存在合并单元格
-                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intMerge2, i), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, intMerge2 * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20), CenterAlign)
+                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intMerge2, i), Font9, Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, intMerge2 * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20), CenterAlign)
                                     e.Graphics.DrawRectangle(LinePen, New Rectangle(m + e.PageSettings.Margins.Left + 2, intMerge2 * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20))
                                 Else
                                     '存在合并纵向单元格
-                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(0, i), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, (Me.C1FlexGrid1.GetMergedRange(intMerge2, i, False).r2 - Me.C1FlexGrid1.GetMergedRange(intMerge2, i, False).r1 + 1) * 20), CenterAlign)
+                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(0, i), Font9, Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, (Me.C1FlexGrid1.GetMergedRange(intMerge2, i, False).r2 - Me.C1FlexGrid1.GetMergedRange(intMerge2, i, False).r1 + 1) * 20), CenterAlign)
                                     e.Graphics.DrawRectangle(LinePen, New Rectangle(m + e.PageSettings.Margins.Left + 2, e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, (Me.C1FlexGrid1.GetMergedRange(intMerge2, i, False).r2 - Me.C1FlexGrid1.GetMergedRange(intMerge2, i, False).r1 + 1) * 20))
                                 End If
                             ElseIf isMerge = (Me.C1FlexGrid1.GetMergedRange(intMerge2, i, False).c1 <> Me.C1FlexGrid1.GetMergedRange(intMerge2, i, False).c2 And i < Me.C1FlexGrid1.GetMergedRange(intMerge2, i, False).c2) Then
                                 '存在合并横向单元格
                                 If m + Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96 + Me.C1FlexGrid1.Cols(i + 1).WidthDisplay / 0.96 > e.MarginBounds.Width Then
                                     '下一个单元格为合并单元格
-                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intMerge2, i), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(m - j + e.PageSettings.Margins.Left + 2, intMerge2 * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96 + j, 20), CenterAlign)
+                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intMerge2, i), Font9, Brushes.Black, New Rectangle(m - j + e.PageSettings.Margins.Left + 2, intMerge2 * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96 + j, 20), CenterAlign)
                                     e.Graphics.DrawRectangle(LinePen, New Rectangle(m - j + e.PageSettings.Margins.Left + 2, intMerge2 * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96 + j, 20))
                                     j = 0
                                 ElseIf Me.C1FlexGrid1.Cols(i + 1).WidthDisplay = 0 Then
-                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intMerge2, i), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, intMerge2 * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20), CenterAlign)
+                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intMerge2, i), Font9, Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, intMerge2 * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20), CenterAlign)
                                     e.Graphics.DrawRectangle(LinePen, New Rectangle(m + e.PageSettings.Margins.Left + 2, intMerge2 * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20))
                                     j = 0
                                 Else
@@ -120,7 +121,7 @@ Partial Public Class Frm固定资产账表
                                 End If
                             ElseIf isMerge = (Me.C1FlexGrid1.GetMergedRange(intMerge2, i, False).c1 <> Me.C1FlexGrid1.GetMergedRange(intMerge2, i, False).c2 And i = Me.C1FlexGrid1.GetMergedRange(intMerge2, i, False).c2) Then
                                 '存在合并横向单元格
-                                e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intMerge2, i), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(m - j + e.PageSettings.Margins.Left + 2, intMerge2 * 20 + e.PageSettings.Margins.Top + 70, CInt(Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96) + j, 20), CenterAlign)
+                                e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intMerge2, i), Font9, Brushes.Black, New Rectangle(m - j + e.PageSettings.Margins.Left + 2, intMerge2 * 20 + e.PageSettings.Margins.Top + 70, CInt(Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96) + j, 20), CenterAlign)
                                 e.Graphics.DrawRectangle(LinePen, New Rectangle(m - j + e.PageSettings.Margins.Left + 2, intMerge2 * 20 + e.PageSettings.Margins.Top + 70, CInt(Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96) + j, 20))
                                 j = 0
                             End If
@@ -136,18 +137,18 @@ Partial Public Class Frm固定资产账表
                                 '填格式
                                 Select Case Me.C1FlexGrid1.GetCellStyleDisplay(intRow + RowBegin, i).TextAlign
                                     Case TextAlignEnum.LeftCenter
-                                        e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intRow + RowBegin, i), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, intRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20), LeftAlign)
+                                        e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intRow + RowBegin, i), Font9, Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, intRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20), LeftAlign)
                                     Case TextAlignEnum.RightCenter
-                                        e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intRow + RowBegin, i), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, intRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20), RightAlign)
+                                        e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intRow + RowBegin, i), Font9, Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, intRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20), RightAlign)
                                     Case TextAlignEnum.CenterCenter
                                         ' Boolean cells compare the display text "True" or
                                         ' "False". True prints a tick and False prints nothing.
                                         If Me.C1FlexGrid1.Cols(i).DataType Is GetType(System.Boolean) = True And Me.C1FlexGrid1.GetDataDisplay(intRow + RowBegin, i) = "True" Then    '如果是布尔单元格且等于True,则显示"√"
-                                            e.Graphics.DrawString("√", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, intRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20), CenterAlign)
+                                            e.Graphics.DrawString("√", Font9, Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, intRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20), CenterAlign)
                                         ElseIf Me.C1FlexGrid1.Cols(i).DataType Is GetType(System.Boolean) = True And Me.C1FlexGrid1.GetDataDisplay(intRow + RowBegin, i) = "False" Then
                                             '不显示
                                         Else
-                                            e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intRow + RowBegin, i), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, intRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20), CenterAlign)
+                                            e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intRow + RowBegin, i), Font9, Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, intRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, 20), CenterAlign)
                                         End If
                                 End Select
                             ElseIf isMerge = (Me.C1FlexGrid1.GetMergedRange(intRow + RowBegin, i, False).r1 <> Me.C1FlexGrid1.GetMergedRange(intRow + RowBegin, i, False).r2 And intRow + RowBegin < Me.C1FlexGrid1.GetMergedRange(intRow + RowBegin, i, False).r2) Then
@@ -156,7 +157,7 @@ Partial Public Class Frm固定资产账表
                                 ' from intRow - 2 with height 60.
                                 intMerge = intMerge + 1
                             ElseIf isMerge = (Me.C1FlexGrid1.GetMergedRange(intRow + RowBegin, i, False).r1 <> Me.C1FlexGrid1.GetMergedRange(intRow + RowBegin, i, False).r2 And intRow + RowBegin = Me.C1FlexGrid1.GetMergedRange(intRow + RowBegin, i, False).r2) Then
-                                e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intRow + RowBegin, i), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, (intRow - intMerge) * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, (intMerge + 1) * 20), LeftAlign)
+                                e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(intRow + RowBegin, i), Font9, Brushes.Black, New Rectangle(m + e.PageSettings.Margins.Left + 2, (intRow - intMerge) * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, (intMerge + 1) * 20), LeftAlign)
                                 e.Graphics.DrawRectangle(LinePen, New Rectangle(m + e.PageSettings.Margins.Left + 2, (intRow - intMerge) * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(i).WidthDisplay / 0.96, (intMerge + 1) * 20))
                                 intMerge = 0
                             End If
@@ -178,9 +179,9 @@ Partial Public Class Frm固定资产账表
             ' The outer frame starts 2 units above and to the left of the cells, which begin at
             ' Left + 2 and Top + 70. The extra 4 on each side encloses them.
             e.Graphics.DrawRectangle(LinePen, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 68, m + 4, n * 20 + 4))                              '打印方框
-            e.Graphics.DrawString("打印日期：" & Date.Today.ToShortDateString, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + n * 20 + 70, e.MarginBounds.Width, 30), LeftAlign)
-            e.Graphics.DrawString("操作员：" & FrmMdi.操作员.Text, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + n * 20 + 70, e.MarginBounds.Width, 30), CenterAlign)
-            e.Graphics.DrawString("【萨博软件】", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + n * 20 + 70, e.MarginBounds.Width, 30), RightAlign)
+            e.Graphics.DrawString("打印日期：" & Date.Today.ToShortDateString, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + n * 20 + 70, e.MarginBounds.Width, 30), LeftAlign)
+            e.Graphics.DrawString("操作员：" & FrmMdi.操作员.Text, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + n * 20 + 70, e.MarginBounds.Width, 30), CenterAlign)
+            e.Graphics.DrawString("【萨博软件】", Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + n * 20 + 70, e.MarginBounds.Width, 30), RightAlign)
             ' Select Case True takes the first matching case. Finishing the grid comes first, then
             ' reaching ToPage, and only then another page.
             Select Case True

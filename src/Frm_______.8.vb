@@ -8,6 +8,7 @@ Partial Public Class Frm财务处理_账簿
 
 
     Private Sub Pd_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        Static Font9 As New Font("宋体", 9, FontStyle.Regular)
         Try
 
            
@@ -70,9 +71,9 @@ Partial Public Class Frm财务处理_账簿
             End If
             '标题
             e.Graphics.DrawString(Me.Text, New Font("黑体", 18, FontStyle.Bold), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top, e.MarginBounds.Width, 30), CenterAlign)
-            e.Graphics.DrawString(FrmMdi.Msg.Text.Replace("就绪", ""), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 38, e.MarginBounds.Width, 15), LeftAlign)
-            e.Graphics.DrawString("单位名称：" & FrmMdi.单位名称.Text, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 50, e.MarginBounds.Width, 20), LeftAlign)
-            e.Graphics.DrawString("第 " & PageNo.ToString() & " 页", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 50, e.MarginBounds.Width, 20), RightAlign)
+            e.Graphics.DrawString(FrmMdi.Msg.Text.Replace("就绪", ""), Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 38, e.MarginBounds.Width, 15), LeftAlign)
+            e.Graphics.DrawString("单位名称：" & FrmMdi.单位名称.Text, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 50, e.MarginBounds.Width, 20), LeftAlign)
+            e.Graphics.DrawString("第 " & PageNo.ToString() & " 页", Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 50, e.MarginBounds.Width, 20), RightAlign)
 
             Dim PrtLineHeight As Integer = 20
             Dim PrtLineWidth As Integer = 0
@@ -94,13 +95,13 @@ Partial Public Class Frm财务处理_账簿
                                 ' If row 0 is merged down, the header text is drawn once, from the
                                 ' top, at the height of the merged rows.
                                 If (Me.C1FlexGrid1.GetMergedRange(0, iCol, True).r1 = Me.C1FlexGrid1.GetMergedRange(0, iCol, True).r2) Then '合并后第一行
-                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(iRow, iCol), New Font("宋体", 9, FontStyle.Regular), _
+                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(iRow, iCol), Font9, _
                                                            Brushes.Black, _
                                                            New Rectangle(PrtLineWidth + e.PageSettings.Margins.Left + 2, iRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(iCol).WidthDisplay / 0.96, 20), CenterAlign)
                                     e.Graphics.DrawRectangle(LinePen, New Rectangle(PrtLineWidth + e.PageSettings.Margins.Left + 2, iRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(iCol).WidthDisplay / 0.96, 20))
 
                                 Else
-                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(0, iCol), New Font("宋体", 9, FontStyle.Regular), _
+                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(0, iCol), Font9, _
                                                           Brushes.Black, _
                                                           New Rectangle(PrtLineWidth + e.PageSettings.Margins.Left + 2, e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(iCol).WidthDisplay / 0.96, (Me.C1FlexGrid1.GetMergedRange(iRow, iCol, False).r2 - Me.C1FlexGrid1.GetMergedRange(iRow, iCol, False).r1 + 1) * 20), CenterAlign)
                                     e.Graphics.DrawRectangle(LinePen, _
@@ -111,14 +112,14 @@ Partial Public Class Frm财务处理_账簿
                                 ' A merged header that runs past the page edge is cut here. It is
                                 ' drawn over the widths gathered so far in WidthAdjust.
                                 If PrtLineWidth + Me.C1FlexGrid1.Cols(iCol).WidthDisplay / 0.96 + Me.C1FlexGrid1.Cols(iCol + 1).WidthDisplay / 0.96 > e.MarginBounds.Width Then '超出可用的第一行的长度
-                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(iRow, iCol), New Font("宋体", 9, FontStyle.Regular), _
+                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(iRow, iCol), Font9, _
                                                                                                  Brushes.Black, _
                                                                                                  New Rectangle(PrtLineWidth - WidthAdjust + e.PageSettings.Margins.Left + 2, iRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(iCol).WidthDisplay / 0.96 + WidthAdjust, 20), CenterAlign)
                                     e.Graphics.DrawRectangle(LinePen, _
                                                           New Rectangle(PrtLineWidth - WidthAdjust + e.PageSettings.Margins.Left + 2, iRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(iCol).WidthDisplay / 0.96 + WidthAdjust, 20))
                                     WidthAdjust = 0
                                 ElseIf Me.C1FlexGrid1.Cols(iCol + 1).WidthDisplay = 0 Then '如果下一列不可见   
-                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(iRow, iCol), New Font("宋体", 9, FontStyle.Regular), _
+                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(iRow, iCol), Font9, _
                                                    Brushes.Black, _
                                                    New Rectangle(PrtLineWidth + e.PageSettings.Margins.Left + 2, iRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(iCol).WidthDisplay / 0.96, 20), CenterAlign)
                                     e.Graphics.DrawRectangle(LinePen, _
@@ -136,7 +137,7 @@ Partial Public Class Frm财务处理_账簿
                             ElseIf cb = ((Me.C1FlexGrid1.GetMergedRange(iRow, iCol, False).c1 <> Me.C1FlexGrid1.GetMergedRange(iRow, iCol, False).c2) And iCol = Me.C1FlexGrid1.GetMergedRange(iRow, iCol, False).c2) Then
 
 
-                                e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(iRow, iCol), New Font("宋体", 9, FontStyle.Regular), _
+                                e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(iRow, iCol), Font9, _
                                                                                             Brushes.Black, _
                                                                                             New Rectangle(PrtLineWidth - WidthAdjust + e.PageSettings.Margins.Left + 2, iRow * 20 + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(iCol).WidthDisplay / 0.96 + WidthAdjust, 20), CenterAlign)
                                 e.Graphics.DrawRectangle(LinePen, _
@@ -150,18 +151,18 @@ Partial Public Class Frm财务处理_账簿
                             PrintRect = New Rectangle(PrtLineWidth + e.PageSettings.Margins.Left + 2, iRow1 * 20 + e.PageSettings.Margins.Top + +70, Me.C1FlexGrid1.Cols(iCol).WidthDisplay / 0.96, 20)
                             Select Case Me.C1FlexGrid1.GetCellStyleDisplay(iRow1 + RowBegin, iCol).TextAlign
                                 Case C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter '左
-                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(iRow1 + RowBegin, iCol), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, PrintRect, LeftAlign)
+                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(iRow1 + RowBegin, iCol), Font9, Brushes.Black, PrintRect, LeftAlign)
                                 Case C1.Win.C1FlexGrid.TextAlignEnum.RightCenter '右 
-                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(iRow1 + RowBegin, iCol), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, PrintRect, RightAlign)
+                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(iRow1 + RowBegin, iCol), Font9, Brushes.Black, PrintRect, RightAlign)
                                 Case C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter '中
                                     Dim b As Boolean = True
                                     ' Boolean columns print a check mark for True and leave the
                                     ' cell blank for False.
                                     If b = ((Me.C1FlexGrid1.Cols(iCol).DataType Is GetType(Boolean)) And Me.C1FlexGrid1.GetDataDisplay(iRow1 + RowBegin, iCol) = "True") Then
-                                        e.Graphics.DrawString("√", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, PrintRect, CenterAlign)
+                                        e.Graphics.DrawString("√", Font9, Brushes.Black, PrintRect, CenterAlign)
                                     ElseIf b = ((Me.C1FlexGrid1.Cols(iCol).DataType Is GetType(Boolean)) And Me.C1FlexGrid1.GetDataDisplay(iRow1 + RowBegin, iCol) = "False") Then '排除checkbox列的文字,得到方框
                                     Else
-                                        e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(iRow1 + RowBegin, iCol), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, PrintRect, CenterAlign)
+                                        e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(iRow1 + RowBegin, iCol), Font9, Brushes.Black, PrintRect, CenterAlign)
                                     End If
 
                             End Select
@@ -212,9 +213,9 @@ Partial Public Class Frm财务处理_账簿
             e.Graphics.DrawRectangle(LinePen, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 68, PrtLineWidth + 4, PrtRows * 20 + 4))
 
             ' The footer sits just below the last printed row, not at the bottom margin.
-            e.Graphics.DrawString("打印日期：" & Date.Today.ToShortDateString(), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + PrtRows * 20 + 70, e.MarginBounds.Width, 30), LeftAlign)
-            e.Graphics.DrawString("操作员：" & FrmMdi.操作员.Text, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + PrtRows * 20 + 70, e.MarginBounds.Width, 30), CenterAlign)
-            e.Graphics.DrawString("【萨博软件】", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + PrtRows * 20 + 70, e.MarginBounds.Width, 30), RightAlign)
+            e.Graphics.DrawString("打印日期：" & Date.Today.ToShortDateString(), Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + PrtRows * 20 + 70, e.MarginBounds.Width, 30), LeftAlign)
+            e.Graphics.DrawString("操作员：" & FrmMdi.操作员.Text, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + PrtRows * 20 + 70, e.MarginBounds.Width, 30), CenterAlign)
+            e.Graphics.DrawString("【萨博软件】", Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + PrtRows * 20 + 70, e.MarginBounds.Width, 30), RightAlign)
 
             ' In batch printing, once a ledger has no pages left, the next MxTable row is loaded
             ' through AddMx and printing starts again at the top left. All ledgers then print as

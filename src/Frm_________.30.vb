@@ -14,6 +14,7 @@ Partial Public Class Frm财务处理_记账凭证
     ''' </summary>
     Private Sub Pd_PrintPage(ByVal sender As Object, _
                             ByVal e As PrintPageEventArgs)
+        Static Font9 As New Font("宋体", 9, FontStyle.Regular)
         ' When printing a page range, jump straight to FromPage on the first call. For example,
         ' PageNo 1 with FromPage 3 becomes 3. On later calls PageNo is already past FromPage, so
         ' this does not fire again.
@@ -28,7 +29,7 @@ Partial Public Class Frm财务处理_记账凭证
             ' Slots past ItemCount stay blank, so the last page may hold fewer copies than zs.
             If I + (Me.PageNo - 1) * zs < Me.ItemCount Then
                 e.Graphics.DrawString(FrmMdi.单位名称.Text, _
-                        New Font("宋体", 9, FontStyle.Regular), Brushes.Black, _
+                        Font9, Brushes.Black, _
                         New Rectangle(e.PageSettings.Margins.Left, _
                                         e.PageSettings.Margins.Top + I * Me.ItemHeight, _
                                         e.MarginBounds.Width, 20), CenterAlign)
@@ -55,18 +56,18 @@ Partial Public Class Frm财务处理_记账凭证
                                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 20, _
                                                 e.MarginBounds.Width, 30), RightAlign)
                 e.Graphics.DrawString("附单据" + Me.附单据.Value.ToString + "张", _
-                                New Font("宋体", 9, FontStyle.Regular), Brushes.Black, _
+                                Font9, Brushes.Black, _
                                 New Rectangle(e.PageSettings.Margins.Left, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 70, _
                                 e.MarginBounds.Width, 20), LeftAlign)
-                e.Graphics.DrawString(Me.日期.Text, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, _
+                e.Graphics.DrawString(Me.日期.Text, Font9, Brushes.Black, _
                                 New Rectangle(e.PageSettings.Margins.Left, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 70, _
                                 e.MarginBounds.Width, 20), CenterAlign)
                 ' The page total is the grid row count divided by tms, rounded up. For example, 12
                 ' rows with tms 5 gives "(n/3)".
                 e.Graphics.DrawString(Me.凭证字.Text + "字第" + 凭证号.Value.ToString + "号(" & I + 1 + (Me.PageNo - 1) * zs & "/" + Math.Ceiling(Me.C1FlexGrid1.Rows.Count / tms).ToString + ")", _
-                                New Font("宋体", 9, FontStyle.Regular), Brushes.Black, _
+                                Font9, Brushes.Black, _
                                 New Rectangle(e.PageSettings.Margins.Left, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 70, _
                                 e.MarginBounds.Width, 20), RightAlign)
@@ -122,22 +123,22 @@ Partial Public Class Frm财务处理_记账凭证
                     ' and copy 3 shows rows 15 to 19. Rows beyond the grid's count are left empty.
                     If J + (I + (Me.PageNo - 1) * zs) * tms <= Me.C1FlexGrid1.Rows.Count Then
                         e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(J + (I + (Me.PageNo - 1) * zs) * tms - 1, 0), _
-                                    New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, _
+                                    Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + J * hg, _
                                 zy, hg), LeftAlign)
                         e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(J + (I + (Me.PageNo - 1) * zs) * tms - 1, 1), _
-                                    New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy, _
+                                    Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + J * hg, _
                                 kjkm, hg), LeftAlign)
                         ' Amounts are held in the grid in hundredths and printed with two
                         ' decimals, so "123456" prints as "1,234.56". Empty cells are skipped
                         ' because dividing "" by 100 would fail the conversion.
                         If Me.C1FlexGrid1.GetDataDisplay(J + (I + (Me.PageNo - 1) * zs) * tms - 1, 2) <> "" Then e.Graphics.DrawString(Format(Me.C1FlexGrid1.GetDataDisplay(J + (I + (Me.PageNo - 1) * zs) * tms - 1, 2) / 100, "###,##0.00"), _
-                                    New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm, _
+                                    Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + J * hg, _
                                 jf, hg), RightAlign)
                         If Me.C1FlexGrid1.GetDataDisplay(J + (I + (Me.PageNo - 1) * zs) * tms - 1, 3) <> "" Then e.Graphics.DrawString(Format(Me.C1FlexGrid1.GetDataDisplay(J + (I + (Me.PageNo - 1) * zs) * tms - 1, 3) / 100, "###,##0.00"), _
-                                    New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm + jf, _
+                                    Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm + jf, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + J * hg, _
                                 df, hg), RightAlign)
                     End If
@@ -156,17 +157,17 @@ Partial Public Class Frm财务处理_记账凭证
                 ' through the middle of that row instead.
                 If I + 1 + (Me.PageNo - 1) * zs = ItemCount Then
                     e.Graphics.DrawString("合        计", _
-                                New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, _
+                                Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + (tms + 1) * hg, _
                                 zy + kjkm, hg), CenterAlign)
                     ' JFsum and DFsum hold hundredths like the grid cells, and the same empty-text
                     ' check applies.
                     If JFsum.Text <> "" Then e.Graphics.DrawString(Format(JFsum.Text / 100, "###,##0.00"), _
-                                New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm, _
+                                Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + (tms + 1) * hg, _
                                 jf, hg), RightAlign)
                     If DFsum.Text <> "" Then e.Graphics.DrawString(Format(DFsum.Text / 100, "###,##0.00"), _
-                                New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm + jf, _
+                                Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + zy + kjkm + jf, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + (tms + 1) * hg, _
                                 df, hg), RightAlign)
                 Else
@@ -176,23 +177,23 @@ Partial Public Class Frm财务处理_记账凭证
                 ' The five sign-off labels each take a fifth of the margin width, starting at 0,
                 ' 0.2, 0.4, 0.6 and 0.8 of it.
                 e.Graphics.DrawString("主管：", _
-                                New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, _
+                                Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + (tms + 2) * hg, _
                                 e.MarginBounds.Width / 5, 30), LeftAlign)
                 e.Graphics.DrawString("出纳：", _
-                                New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + e.MarginBounds.Width * 0.2, _
+                                Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + e.MarginBounds.Width * 0.2, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + (tms + 2) * hg, _
                                 e.MarginBounds.Width / 5, 30), LeftAlign)
                 e.Graphics.DrawString("复核：" + Me.Lblsh.Text, _
-                                New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + e.MarginBounds.Width * 0.4, _
+                                Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + e.MarginBounds.Width * 0.4, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + (tms + 2) * hg, _
                                 e.MarginBounds.Width / 5, 30), LeftAlign)
                 e.Graphics.DrawString("记账：" + Me.Lblgz.Text, _
-                                New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + e.MarginBounds.Width * 0.6, _
+                                Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + e.MarginBounds.Width * 0.6, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + (tms + 2) * hg, _
                                 e.MarginBounds.Width / 5, 30), LeftAlign)
                 e.Graphics.DrawString("制单：" + Me.Lblzd.Text, _
-                                New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + e.MarginBounds.Width * 0.8, _
+                                Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + e.MarginBounds.Width * 0.8, _
                                 e.PageSettings.Margins.Top + I * Me.ItemHeight + 90 + (tms + 2) * hg, _
                                 e.MarginBounds.Width / 5, 30), LeftAlign)
                 ' The outer frame sits 2 units outside the table on every side. The column widths

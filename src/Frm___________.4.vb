@@ -132,7 +132,8 @@ Partial Public Class Frm固定资产_固定资产卡片
         End Try
     End Sub
     Private Sub Pd_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs)
-        e.Graphics.DrawString(FrmMdi.单位名称.Text, New Font("宋体", 9, System.Drawing.FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top, e.MarginBounds.Width, 20), CenterAlign)
+        Static Font9 As New Font("宋体", 9, FontStyle.Regular)
+        e.Graphics.DrawString(FrmMdi.单位名称.Text, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top, e.MarginBounds.Width, 20), CenterAlign)
         e.Graphics.DrawString("固 定 资 产 卡 片", New Font("黑体", 18, System.Drawing.FontStyle.Bold), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 20, e.MarginBounds.Width, 30), CenterAlign)
         e.Graphics.DrawLine(LinePen, CSng(e.MarginBounds.Width / 2 - 107 + e.PageSettings.Margins.Left), e.PageSettings.Margins.Top + 46, CSng(e.MarginBounds.Width / 2 + 107 + e.PageSettings.Margins.Left), e.PageSettings.Margins.Top + 46)
         e.Graphics.DrawLine(LinePen, CSng(e.MarginBounds.Width / 2 - 107 + e.PageSettings.Margins.Left), e.PageSettings.Margins.Top + 48, CSng(e.MarginBounds.Width / 2 + 107 + e.PageSettings.Margins.Left), e.PageSettings.Margins.Top + 48)
@@ -147,11 +148,11 @@ Partial Public Class Frm固定资产_固定资产卡片
                     ' and it is reset after each box.
                     If I / 2 <> I \ 2 Then
                         e.Graphics.DrawRectangle(LinePen, New Rectangle(e.PageSettings.Margins.Left + Me.Controls(J).Left - K, e.PageSettings.Margins.Top - 60 + Me.Controls(J).Top, Me.Controls(J).Width - 2 + K, Me.Controls(J).Height - 1))
-                        e.Graphics.DrawString(Me.Controls(J).Text, New Font("宋体", 9, System.Drawing.FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + Me.Controls(J).Left, e.PageSettings.Margins.Top - 60 + Me.Controls(J).Top, Me.Controls(J).Width, Me.Controls(J).Height - 1), LeftAlign)
+                        e.Graphics.DrawString(Me.Controls(J).Text, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + Me.Controls(J).Left, e.PageSettings.Margins.Top - 60 + Me.Controls(J).Top, Me.Controls(J).Width, Me.Controls(J).Height - 1), LeftAlign)
                         K = 0
                     Else
                         K = Me.Controls(J).Width
-                        e.Graphics.DrawString(Me.Controls(J).Text, New Font("宋体", 9, System.Drawing.FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + Me.Controls(J).Left, e.PageSettings.Margins.Top - 60 + Me.Controls(J).Top, Me.Controls(J).Width + 10, Me.Controls(J).Height - 1), LeftAlign)
+                        e.Graphics.DrawString(Me.Controls(J).Text, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + Me.Controls(J).Left, e.PageSettings.Margins.Top - 60 + Me.Controls(J).Top, Me.Controls(J).Width + 10, Me.Controls(J).Height - 1), LeftAlign)
                     End If
                 End If
             Next
@@ -159,9 +160,9 @@ Partial Public Class Frm固定资产_固定资产卡片
         e.Graphics.DrawRectangle(LinePen, New Rectangle(e.PageSettings.Margins.Left + 21, e.PageSettings.Margins.Top + 73, 694, 274))
         ' The footer has three columns, each a fifth of the printable width, placed at 0%, 40% and
         ' 80% of it.
-        e.Graphics.DrawString("打印日期：" & Date.Today.ToShortDateString, New Font("宋体", 9, System.Drawing.FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 347, e.MarginBounds.Width / 5, 30), LeftAlign)
-        e.Graphics.DrawString("复核：" & 审核人.Text, New Font("宋体", 9, System.Drawing.FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + (e.MarginBounds.Width * 0.4), e.PageSettings.Margins.Top + 347, e.MarginBounds.Width / 5, 30), LeftAlign)
-        e.Graphics.DrawString("制单：" & 制单人.Text, New Font("宋体", 9, System.Drawing.FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + (e.MarginBounds.Width * 0.8), e.PageSettings.Margins.Top + 347, e.MarginBounds.Width / 5, 30), LeftAlign)
+        e.Graphics.DrawString("打印日期：" & Date.Today.ToShortDateString, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 347, e.MarginBounds.Width / 5, 30), LeftAlign)
+        e.Graphics.DrawString("复核：" & 审核人.Text, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + (e.MarginBounds.Width * 0.4), e.PageSettings.Margins.Top + 347, e.MarginBounds.Width / 5, 30), LeftAlign)
+        e.Graphics.DrawString("制单：" & 制单人.Text, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + (e.MarginBounds.Width * 0.8), e.PageSettings.Margins.Top + 347, e.MarginBounds.Width / 5, 30), LeftAlign)
     End Sub
     Private Sub 页面设置_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 页面设置.Click
         Try

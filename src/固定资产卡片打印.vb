@@ -140,6 +140,7 @@ Friend Class 固定资产卡片打印
         End Try
     End Sub
     Private Sub CardPd_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        Static Font9 As New Font("宋体", 9, FontStyle.Regular)
         Try
             ' For a page range, PageNo jumps forward to FromPage, so printing pages 3 to 5 starts
             ' at grid row 3. Page number and grid row index are the same value.
@@ -148,7 +149,7 @@ Friend Class 固定资产卡片打印
                     PageNo += 1
                 Next
             End If
-            e.Graphics.DrawString(FrmMdi.单位名称.Text, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top, e.MarginBounds.Width, 20), CenterAlign)
+            e.Graphics.DrawString(FrmMdi.单位名称.Text, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top, e.MarginBounds.Width, 20), CenterAlign)
             e.Graphics.DrawString("固 定 资 产 卡 片", New Font("黑体", 18, FontStyle.Bold), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 20, e.MarginBounds.Width, 30), CenterAlign)
             e.Graphics.DrawLine(LinePen, CSng(e.MarginBounds.Width / 2 - 107 + e.PageSettings.Margins.Left), e.PageSettings.Margins.Top + 46, CSng(e.MarginBounds.Width / 2 + 107 + e.PageSettings.Margins.Left), e.PageSettings.Margins.Top + 46)
             e.Graphics.DrawLine(LinePen, CSng(e.MarginBounds.Width / 2 - 107 + e.PageSettings.Margins.Left), e.PageSettings.Margins.Top + 48, CSng(e.MarginBounds.Width / 2 + 107 + e.PageSettings.Margins.Left), e.PageSettings.Margins.Top + 48)
@@ -164,9 +165,9 @@ Friend Class 固定资产卡片打印
                             If 窗口.Text = "固定资产增加" Then
                                 ' On the 固定资产增加 form, the card's 变动方式 and 变动日期 fields are read
                                 ' from the grid columns 增加方式 and 入账日期.
-                                e.Graphics.DrawString(Grid.GetDataDisplay(PageNo, Grid.Cols.IndexOf(Frm卡片.Controls(J).Name.Replace("变动方式", "增加方式").Replace("变动日期", "入账日期"))), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + Frm卡片.Controls(J).Left, e.PageSettings.Margins.Top - 60 + Frm卡片.Controls(J).Top, (Frm卡片.Controls(J).Width), (Frm卡片.Controls(J).Height - 1)), LeftAlign)
+                                e.Graphics.DrawString(Grid.GetDataDisplay(PageNo, Grid.Cols.IndexOf(Frm卡片.Controls(J).Name.Replace("变动方式", "增加方式").Replace("变动日期", "入账日期"))), Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + Frm卡片.Controls(J).Left, e.PageSettings.Margins.Top - 60 + Frm卡片.Controls(J).Top, (Frm卡片.Controls(J).Width), (Frm卡片.Controls(J).Height - 1)), LeftAlign)
                             Else
-                                e.Graphics.DrawString(Grid.GetDataDisplay(PageNo, Grid.Cols.IndexOf(Frm卡片.Controls(J).Name)), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + Frm卡片.Controls(J).Left, e.PageSettings.Margins.Top - 60 + Frm卡片.Controls(J).Top, (Frm卡片.Controls(J).Width), (Frm卡片.Controls(J).Height - 1)), LeftAlign)
+                                e.Graphics.DrawString(Grid.GetDataDisplay(PageNo, Grid.Cols.IndexOf(Frm卡片.Controls(J).Name)), Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left + Frm卡片.Controls(J).Left, e.PageSettings.Margins.Top - 60 + Frm卡片.Controls(J).Top, (Frm卡片.Controls(J).Width), (Frm卡片.Controls(J).Height - 1)), LeftAlign)
                             End If
                             h = 0
                         Else
@@ -175,18 +176,18 @@ Friend Class 固定资产卡片打印
                             ' makes the box start 80 further left and 80 wider. h is then reset to
                             ' 0.
                             h = Frm卡片.Controls(J).Width
-                            e.Graphics.DrawString(Frm卡片.Controls(J).Text, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle((e.PageSettings.Margins.Left + Frm卡片.Controls(J).Left), e.PageSettings.Margins.Top - 60 + Frm卡片.Controls(J).Top, (Frm卡片.Controls(J).Width + 10), (Frm卡片.Controls(J).Height - 1)), LeftAlign)
+                            e.Graphics.DrawString(Frm卡片.Controls(J).Text, Font9, Brushes.Black, New Rectangle((e.PageSettings.Margins.Left + Frm卡片.Controls(J).Left), e.PageSettings.Margins.Top - 60 + Frm卡片.Controls(J).Top, (Frm卡片.Controls(J).Width + 10), (Frm卡片.Controls(J).Height - 1)), LeftAlign)
                         End If
                     End If
                 Next
             Next
             ' The card frame has a fixed size and does not scale with the page width.
             e.Graphics.DrawRectangle(LinePen, New Rectangle((e.PageSettings.Margins.Left + 21), e.PageSettings.Margins.Top + 73, 694, 274))
-            e.Graphics.DrawString("打印日期：" & Date.Today.ToShortDateString, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 347, (e.MarginBounds.Width / 5), 30), LeftAlign)
+            e.Graphics.DrawString("打印日期：" & Date.Today.ToShortDateString, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 347, (e.MarginBounds.Width / 5), 30), LeftAlign)
             ' The signature line is split into three fifth-width cells starting at 0, 40 and 80
             ' percent of the printable width.
-            e.Graphics.DrawString("复核：" & Grid.Rows(PageNo)("审核人").ToString, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle((e.PageSettings.Margins.Left + e.MarginBounds.Width * 0.4), e.PageSettings.Margins.Top + 347, (e.MarginBounds.Width / 5), 30), LeftAlign)
-            e.Graphics.DrawString("制单：" & Grid.Rows(PageNo)("制单人").ToString, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle((e.PageSettings.Margins.Left + e.MarginBounds.Width * 0.8), e.PageSettings.Margins.Top + 347, (e.MarginBounds.Width / 5), 30), LeftAlign)
+            e.Graphics.DrawString("复核：" & Grid.Rows(PageNo)("审核人").ToString, Font9, Brushes.Black, New Rectangle((e.PageSettings.Margins.Left + e.MarginBounds.Width * 0.4), e.PageSettings.Margins.Top + 347, (e.MarginBounds.Width / 5), 30), LeftAlign)
+            e.Graphics.DrawString("制单：" & Grid.Rows(PageNo)("制单人").ToString, Font9, Brushes.Black, New Rectangle((e.PageSettings.Margins.Left + e.MarginBounds.Width * 0.8), e.PageSettings.Margins.Top + 347, (e.MarginBounds.Width / 5), 30), LeftAlign)
             ' The last grid row ends the job. The count is written back to the preview form, where
             ' the print dialog reads it as MaximumPage.
             If True = (PageNo >= Grid.Rows.Count - 1) Then

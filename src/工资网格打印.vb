@@ -46,6 +46,7 @@ Friend Class 工资网格打印
 
     '每次打一页：放不下的列转到下一页（同样的行），列打完后转到下面的行；表头行每页重复
     Private Sub Pd_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+        Static Font9 As New Font("宋体", 9, FontStyle.Regular)
         Try
             Dim Lines, Width As Integer
             Dim RowSize As Integer = Grid.Rows.DefaultSize
@@ -71,8 +72,8 @@ Friend Class 工资网格打印
                 Next
             End If
             e.Graphics.DrawString(窗口.Text, New Font("黑体", 18, FontStyle.Bold), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top, e.MarginBounds.Width, 30), CenterAlign)
-            e.Graphics.DrawString("单位名称：" & FrmMdi.单位名称.Text & "    月份：" & 月份.Text, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 50, e.MarginBounds.Width, 20), LeftAlign)
-            e.Graphics.DrawString("第 " & PageNo.ToString & " 页", New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 50, e.MarginBounds.Width, 20), RightAlign)
+            e.Graphics.DrawString("单位名称：" & FrmMdi.单位名称.Text & "    月份：" & 月份.Text, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 50, e.MarginBounds.Width, 20), LeftAlign)
+            e.Graphics.DrawString("第 " & PageNo.ToString & " 页", Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + 50, e.MarginBounds.Width, 20), RightAlign)
             Lines = Math.Min(Grid.Rows.Count - RowBegin, CInt(Int((e.MarginBounds.Height - 140) / RowSize)))
             Width = 0
             For Column As Integer = ColBegin To Grid.Cols.Count - 1
@@ -80,17 +81,17 @@ Friend Class 工资网格打印
                     Dim W As Integer = CInt(Grid.Cols(Column).WidthDisplay / 0.96)
                     If Width + W <= e.MarginBounds.Width Then
                         Dim Rect As New Rectangle(Width + e.PageSettings.Margins.Left + 2, e.PageSettings.Margins.Top + 70, W, RowSize)
-                        e.Graphics.DrawString(Grid.GetDataDisplay(0, Column), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, Rect, CenterAlign)
+                        e.Graphics.DrawString(Grid.GetDataDisplay(0, Column), Font9, Brushes.Black, Rect, CenterAlign)
                         e.Graphics.DrawRectangle(LinePen, Rect)
                         For Row As Integer = 1 To Lines - 1
                             Rect = New Rectangle(Width + e.PageSettings.Margins.Left + 2, Row * RowSize + e.PageSettings.Margins.Top + 70, W, RowSize)
                             Select Case Grid.GetCellStyleDisplay(Row + RowBegin, Column).TextAlign
                                 Case TextAlignEnum.RightCenter
-                                    e.Graphics.DrawString(Grid.GetDataDisplay(Row + RowBegin, Column), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, Rect, RightAlign)
+                                    e.Graphics.DrawString(Grid.GetDataDisplay(Row + RowBegin, Column), Font9, Brushes.Black, Rect, RightAlign)
                                 Case TextAlignEnum.CenterCenter
-                                    e.Graphics.DrawString(Grid.GetDataDisplay(Row + RowBegin, Column), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, Rect, CenterAlign)
+                                    e.Graphics.DrawString(Grid.GetDataDisplay(Row + RowBegin, Column), Font9, Brushes.Black, Rect, CenterAlign)
                                 Case Else
-                                    e.Graphics.DrawString(Grid.GetDataDisplay(Row + RowBegin, Column), New Font("宋体", 9, FontStyle.Regular), Brushes.Black, Rect, LeftAlign)
+                                    e.Graphics.DrawString(Grid.GetDataDisplay(Row + RowBegin, Column), Font9, Brushes.Black, Rect, LeftAlign)
                             End Select
                             e.Graphics.DrawRectangle(LinePen, Rect)
                         Next
@@ -107,8 +108,8 @@ Friend Class 工资网格打印
                     NewPage = True
                 End If
             Next
-            e.Graphics.DrawString("打印日期：" & Date.Today.ToShortDateString, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Lines * RowSize + 70, e.MarginBounds.Width, 30), LeftAlign)
-            e.Graphics.DrawString("操作员：" & FrmMdi.操作员.Text, New Font("宋体", 9, FontStyle.Regular), Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Lines * RowSize + 70, e.MarginBounds.Width, 30), CenterAlign)
+            e.Graphics.DrawString("打印日期：" & Date.Today.ToShortDateString, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Lines * RowSize + 70, e.MarginBounds.Width, 30), LeftAlign)
+            e.Graphics.DrawString("操作员：" & FrmMdi.操作员.Text, Font9, Brushes.Black, New Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + Lines * RowSize + 70, e.MarginBounds.Width, 30), CenterAlign)
             Select Case True
                 Case NewPage = False
                     Frm打印预览.PageCount.Text = PageNo
