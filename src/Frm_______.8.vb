@@ -49,9 +49,9 @@ Partial Public Class Frm财务处理_账簿
                         If iCol = Me.C1FlexGrid1.Cols.Count - 1 And RowBegin + SkipRows < Me.C1FlexGrid1.Rows.Count Then '如果列位于屏允许打印的最右列且行没有打印完毕
                             ColBegin = 0
                             ' A page shows rows RowBegin + Fixed through RowBegin + PrtRows - 1.
-                            ' Moving on by PrtRows - 1 makes the next page start right after the
-                            ' last printed row only when the grid has exactly one fixed row.
-                            RowBegin = RowBegin + (SkipRows - 1)
+                            ' Moving on by PrtRows - Fixed makes the next page start right after
+                            ' the last printed row.
+                            RowBegin = RowBegin + (SkipRows - Me.C1FlexGrid1.Rows.Fixed)
                             NewPage = True
                         End If
                     Next
@@ -202,7 +202,7 @@ Partial Public Class Frm财务处理_账簿
                     ' Same rule as the skip loop. With one fixed row and PrtRows = 38, a page
                     ' starting at RowBegin 0 prints rows 1 to 37, and the next page starts at
                     ' RowBegin 37, which is row 38.
-                    RowBegin = RowBegin + (PrtRows - 1) '下一页起始行
+                    RowBegin = RowBegin + (PrtRows - Me.C1FlexGrid1.Rows.Fixed) '下一页起始行
                     NewPage = True
                 End If
 
