@@ -181,7 +181,7 @@ Public Class Frm财务处理_科目明细
                     & ",科目级别=DLOOKUP('科目级别','科目级别','科目级别=(SELECT 科目级别 FROM 科目级别 WHERE 科目长度=LEN(''" & SqlText(SqlText(科目代码.Text)) & "''))')" _
                     & ",科目名称='" & SqlText(科目名称.Text) & "',类别='" & SqlText(科目类别.Text) & "',助记码='" & SqlText(助记码.Text) & "',借贷方向='" & 借方.Checked.ToString.Replace("True", "借").Replace("False", "贷") & "',结算类科目=" & CInt(结算类科目.Checked).ToString & ",数量金额核算=" & CInt(数量金额核算.Checked).ToString & " WHERE 科目代码='" & SqlText(OldCode) & "'", FrmLogin.SystemCon)
                     Cmd.ExecuteNonQuery()
-                    Cmd = New OleDbCommand("UPDATE 会计科目 SET 上级代码='" & SqlText(科目代码.Text) & "',科目代码='" & SqlText(科目代码.Text) & "'+RIGHT(科目代码,LEN(科目代码)-LEN('" & SqlText(科目代码.Text) & "')) WHERE 上级代码='" & SqlText(OldCode) & "'", FrmLogin.SystemCon)
+                    Cmd = New OleDbCommand("UPDATE 会计科目 SET 上级代码='" & SqlText(科目代码.Text) & "'+RIGHT(上级代码,LEN(上级代码)-LEN('" & SqlText(科目代码.Text) & "')),科目代码='" & SqlText(科目代码.Text) & "'+RIGHT(科目代码,LEN(科目代码)-LEN('" & SqlText(科目代码.Text) & "')) WHERE 科目代码 LIKE '" & SqlText(OldCode) & "%' AND 科目代码<>'" & SqlText(科目代码.Text) & "'", FrmLogin.SystemCon)
                     Cmd.ExecuteNonQuery()
                 End If
             End If
