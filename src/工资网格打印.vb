@@ -63,7 +63,7 @@ Friend Class 工资网格打印
                                 Exit For
                             End If
                         End If
-                        If Column = Grid.Cols.Count - 1 And RowBegin + Lines < Grid.Rows.Count - 1 Then
+                        If Column = Grid.Cols.Count - 1 And RowBegin + Lines < Grid.Rows.Count Then
                             ColBegin = 0
                             RowBegin += Lines - 1
                         End If
@@ -102,7 +102,7 @@ Friend Class 工资网格打印
                         Exit For
                     End If
                 End If
-                If Column = Grid.Cols.Count - 1 And RowBegin + Lines < Grid.Rows.Count - 1 Then
+                If Column = Grid.Cols.Count - 1 And RowBegin + Lines < Grid.Rows.Count Then
                     ColBegin = 0
                     RowBegin += Lines - 1
                     NewPage = True
