@@ -159,6 +159,27 @@ Public Class 凭证Tests
                 End Sub)
     End Sub
 
+    '从序时簿打开一张红字凭证后点 新增：新录的金额不带红字，按正数保存
+    <Fact>
+    Public Sub 红字凭证后新增_新金额按正数保存()
+        界面.运行(Sub()
+                    准备()
+                    凭证(1, -100)
+                    Dim F = 序时簿()
+                    选(F, 1)
+                    当出现(Of Frm财务处理_记账凭证)(Sub(v)
+                                                        v.新增.PerformClick()
+                                                        分录(v, 0, "1001  库存现金", "12345", "")
+                                                        分录(v, 1, "6001  主营业务收入", "", "12345")
+                                                        v.保存.PerformClick()
+                                                        v.Close()
+                                                    End Sub)
+                    GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F.C1FlexGrid1, {EventArgs.Empty})
+                    F.Close()
+                    Assert.Equal(123.45, CDbl(查("SELECT SUM(借方金额) FROM 记账凭证 WHERE 顺序号<>1")))
+                End Sub)
+    End Sub
+
     <Fact>
     Public Sub 凭证过账_必须审核时不过账未审核的凭证()
         界面.运行(Sub()

@@ -59,6 +59,32 @@ Public Class 期末Tests
                 End Sub)
     End Sub
 
+    '已有一个同名的模板：新模板的分录只挂在新模板下
+    <Fact>
+    Public Sub 自动转账_同名模板各有各的分录()
+        界面.运行(Sub()
+                    准备()
+                    查("INSERT INTO 自动转账(名称,凭证字) VALUES ('结转管理费用','转')")
+                    界面.当出现(Of Frm财务处理_自动转账)(Sub(f) 稍后(f, Sub()
+                                                       界面.当出现(Of Frm财务处理_自动转账_明细)(Sub(m)
+                                                                                            m.名称.Text = "结转管理费用"
+                                                                                            m.BtnAddRow.PerformClick()
+                                                                                            m.C1FlexGrid1(1, 0) = "结转管理费用"
+                                                                                            m.C1FlexGrid1(1, 1) = "4103"
+                                                                                            m.C1FlexGrid1(1, 2) = "借"
+                                                                                            m.C1FlexGrid1(1, 3) = "ACCT(""0,0,0,JF,6602:6602"")"
+                                                                                            m.C1FlexGrid1(1, 4) = False
+                                                                                            m.BtnOK.PerformClick()
+                                                                                        End Sub)
+                                                       f.BtnAdd.PerformClick()
+                                                       f.Close()
+                                                   End Sub))
+                    点击("自动转账")
+                    Assert.Equal(0, CInt(查("SELECT COUNT(*) FROM 自动转账明细 WHERE 序号ID=(SELECT MIN(ID) FROM 自动转账)")))
+                    Assert.Equal(1, CInt(查("SELECT COUNT(*) FROM 自动转账明细 WHERE 序号ID=(SELECT MAX(ID) FROM 自动转账)")))
+                End Sub)
+    End Sub
+
     <Fact>
     Public Sub 自动转账_没有凭证和发生额时照样生成()
         界面.运行(Sub()

@@ -175,6 +175,36 @@ Public Class 系统管理Tests
                 End Sub)
     End Sub
 
+    '改一个科目的代码：它下面各级科目的代码和上级代码都跟着改，先改二级科目，再改一级科目
+    <Fact>
+    Public Sub 会计科目_改代码后各级下级科目跟着改()
+        界面.运行(Sub()
+                    For Each 科目 In {"1002  1 银行存款", "100201 1002 2 工行", "10020101 100201 3 活期"}
+                        Dim S = 科目.Split(" "c)
+                        查("INSERT INTO 会计科目(科目代码,上级代码,科目级别,科目名称,科目全称,类别,借贷方向) VALUES (?,?,?,?,?,'资产','借')", S(0), S(1), CInt(S(2)), S(3), S(3))
+                    Next
+                    For Each 改 As String() In {New String() {"100201", "100202"}, New String() {"1002", "1003"}}
+                        Dim 代码 As String() = 改
+                        界面.当出现(Of Frm财务处理_科目明细)(Sub(m) 稍后(m, Sub()
+                                                                            m.科目代码.Text = 代码(1)
+                                                                            m.BtnOK.PerformClick()
+                                                                        End Sub))
+                    Next
+                    界面.当出现(Of Frm财务处理_会计科目)(Sub(f) 稍后(f, Sub()
+                                                                       For Each 原代码 In {"100201", "1002"}
+                                                                           f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find(原代码, True)(0)
+                                                                           f.BtnModify.PerformClick()
+                                                                       Next
+                                                                       f.BtnOK.PerformClick()
+                                                                   End Sub))
+                    点击("会计科目")
+                    Assert.Empty(界面.消息)
+                    Assert.Equal("100302", 查("SELECT 上级代码 FROM 会计科目 WHERE 科目代码='10030201'"))
+                    Assert.Equal("1003", 查("SELECT 上级代码 FROM 会计科目 WHERE 科目代码='100302'"))
+                    Assert.Equal(0, CInt(查("SELECT COUNT(*) FROM 会计科目 WHERE LEFT(科目代码,4)='1002' OR LEFT(上级代码,4)='1002'")))
+                End Sub)
+    End Sub
+
     <Fact>
     Public Sub 初始数据_录入期初余额并保存()
         界面.运行(Sub()
