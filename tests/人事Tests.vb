@@ -181,13 +181,27 @@ Public Class 人事Tests
                     点工资菜单("职员")
                     新增职员("001", "张三")
                     Dim 页数 As String = ""
+                    Dim 每页行数 As Integer
                     出现后(Of Frm打印预览)(Sub(f)
                                           页数 = f.PageCount.Text
+                                          Dim 页 = f.PrintPreviewControl1.Document.DefaultPageSettings
+                                          每页行数 = CInt((页.PaperSize.Height - 页.Margins.Top - 页.Margins.Bottom - 140) / 窗体.Frm工资管理_人事档案.C1FlexGrid1.Rows.DefaultSize)
                                           f.DialogResult = DialogResult.Cancel
                                       End Sub)
                     窗体.Frm工资管理_人事档案.打印预览.PerformClick()
                     Assert.Equal("1", 页数)
                     Assert.Equal({"新增成功！"}, 界面.消息)
+                    '一页印表头和 每页行数-1 个职员：多出的最后一个职员印在第二页
+                    For i = 2 To 每页行数
+                        查("INSERT INTO 人事档案(职员代码,职员姓名) VALUES (?,?)", Format(i, "000"), "职员" & i)
+                    Next
+                    窗体.Frm工资管理_人事档案.刷新.PerformClick()
+                    出现后(Of Frm打印预览)(Sub(f)
+                                          页数 = f.PageCount.Text
+                                          f.DialogResult = DialogResult.Cancel
+                                      End Sub)
+                    窗体.Frm工资管理_人事档案.打印预览.PerformClick()
+                    Assert.Equal("2", 页数)
                 End Sub)
     End Sub
 
