@@ -229,12 +229,12 @@ Public Class Frm公共_基础资料
                                 MsgBox(Me.Text + """" + NewFrm固定资产_资产类别.项目名称.Value + """已存在！")
                             Case Else
                                 cmd = New OleDbCommand("UPDATE " & Me.Text & " SET 项目名称=?,计量单位=?,预计使用期数=?,固定资产科目=?,累计折旧科目=?,折旧方法=?,卡片编码前缀=?,卡片编码位数=? WHERE 项目名称=?", FrmLogin.SystemCon)
-                                cmd.Parameters.AddWithValue("?", NewFrm固定资产_资产类别.项目名称.Text.ToString)
-                                cmd.Parameters.AddWithValue("?", CType(NewFrm固定资产_资产类别.计量单位, C1.Win.C1Input.C1TextBox).Text.ToString)
+                                cmd.Parameters.AddWithValue("?", NewFrm固定资产_资产类别.项目名称.Text)
+                                cmd.Parameters.AddWithValue("?", CType(NewFrm固定资产_资产类别.计量单位, C1.Win.C1Input.C1TextBox).Text)
                                 cmd.Parameters.AddWithValue("?", CType(NewFrm固定资产_资产类别.预计使用期数, C1.Win.C1Input.C1TextBox).Value.ToString)
                                 cmd.Parameters.AddWithValue("?", CType(NewFrm固定资产_资产类别.固定资产科目, C1.Win.C1Input.C1TextBox).Value.ToString)
                                 cmd.Parameters.AddWithValue("?", CType(NewFrm固定资产_资产类别.累计折旧科目, C1.Win.C1Input.C1TextBox).Value.ToString)
-                                cmd.Parameters.AddWithValue("?", CType(NewFrm固定资产_资产类别.折旧方法, C1.Win.C1Input.C1TextBox).Text.ToString)
+                                cmd.Parameters.AddWithValue("?", CType(NewFrm固定资产_资产类别.折旧方法, C1.Win.C1Input.C1TextBox).Text)
                                 cmd.Parameters.AddWithValue("?", NewFrm固定资产_资产类别.卡片编码前缀.Value.ToString)
                                 cmd.Parameters.AddWithValue("?", CType(NewFrm固定资产_资产类别.卡片编码位数, C1.Win.C1Input.C1TextBox).Value.ToString)
                                 ' The WHERE uses the old name, because the row is found before its
@@ -244,7 +244,7 @@ Public Class Frm公共_基础资料
                                 Frm基础资料_Load(sender, e)
                                 ' The entry is found again by its new name, since the reload may
                                 ' have moved it.
-                                ListBox1.SelectedIndex = ListBox1.FindStringExact(NewFrm固定资产_资产类别.项目名称.Text.ToString)
+                                ListBox1.SelectedIndex = ListBox1.FindStringExact(NewFrm固定资产_资产类别.项目名称.Text)
                         End Select
                     End If
                 Case Else

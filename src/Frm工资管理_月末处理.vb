@@ -44,10 +44,10 @@ Public Class Frm工资管理_月末处理
                         Exit Sub
                     End If
 
-                    Cmd = New OleDbCommand("UPDATE 账套设置 SET 工资管理当前期间='" & Format(Date当前期间.AddMonths(-1), "yyyy年MM月").ToString & "'", FrmLogin.SystemCon)
+                    Cmd = New OleDbCommand("UPDATE 账套设置 SET 工资管理当前期间='" & Format(Date当前期间.AddMonths(-1), "yyyy年MM月") & "'", FrmLogin.SystemCon)
                     Cmd.ExecuteNonQuery()
 
-                    FrmMdi.当前期间.Text = Format(Date当前期间.AddMonths(-1), "yyyy年MM月").ToString
+                    FrmMdi.当前期间.Text = Format(Date当前期间.AddMonths(-1), "yyyy年MM月")
                     MsgBox("反结账成功！", MsgBoxStyle.Information)
 
                 ' First click for closing only switches to the item page and leaves the dialog
@@ -115,10 +115,10 @@ Public Class Frm工资管理_月末处理
                             Cmd = New OleDbCommand("DELETE * FROM 工资表 WHERE 月份=" & CDbl(Format(Date当前期间.AddMonths(1), "yyyy.MM")).ToString, FrmLogin.SystemCon)
                             Cmd.ExecuteNonQuery()
                         Else
-                            Cmd = New OleDbCommand("UPDATE 账套设置 SET 工资管理当前期间='" & Format(Date当前期间.AddMonths(1), "yyyy年MM月").ToString & "'", FrmLogin.SystemCon)
+                            Cmd = New OleDbCommand("UPDATE 账套设置 SET 工资管理当前期间='" & Format(Date当前期间.AddMonths(1), "yyyy年MM月") & "'", FrmLogin.SystemCon)
                             Cmd.ExecuteNonQuery()
 
-                            FrmMdi.当前期间.Text = Format(Date当前期间.AddMonths(1), "yyyy年MM月").ToString
+                            FrmMdi.当前期间.Text = Format(Date当前期间.AddMonths(1), "yyyy年MM月")
                             MsgBox("结账成功！", MsgBoxStyle.Information)
                             Exit Select
                         End If
@@ -147,10 +147,10 @@ Public Class Frm工资管理_月末处理
                     Cmd = New OleDbCommand("UPDATE 工资表 SET 月份=" & CDbl(Format(Date当前期间.AddMonths(1), "yyyy.MM")).ToString & " WHERE 月份=0", FrmLogin.SystemCon)
                     Cmd.ExecuteNonQuery()
 
-                    Cmd = New OleDbCommand("UPDATE 账套设置 SET 工资管理当前期间='" & Format(Date当前期间.AddMonths(1), "yyyy年MM月").ToString & "'", FrmLogin.SystemCon)
+                    Cmd = New OleDbCommand("UPDATE 账套设置 SET 工资管理当前期间='" & Format(Date当前期间.AddMonths(1), "yyyy年MM月") & "'", FrmLogin.SystemCon)
                     Cmd.ExecuteNonQuery()
 
-                    FrmMdi.当前期间.Text = Format(Date当前期间.AddMonths(1), "yyyy年MM月").ToString
+                    FrmMdi.当前期间.Text = Format(Date当前期间.AddMonths(1), "yyyy年MM月")
                     MsgBox("结账成功！", MsgBoxStyle.Information)
 
             End Select

@@ -272,7 +272,7 @@ Public Class Frm工资管理_职员信息
                     Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.Row - 1)("相片") = Nothing
                 End If
                 '添加工资表
-                Cmd = New OleDb.OleDbCommand("SELECT ID FROM 工资表 WHERE 人事档案ID=" & Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.Row - 1)("ID").ToString & " AND 月份=" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "").ToString, FrmLogin.SystemCon)
+                Cmd = New OleDb.OleDbCommand("SELECT ID FROM 工资表 WHERE 人事档案ID=" & Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.Row - 1)("ID").ToString & " AND 月份=" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", ""), FrmLogin.SystemCon)
                 ' A payroll row for the current period is added only when the employee takes part
                 ' in payroll and no row exists yet.
                 If IsNothing(Cmd.ExecuteScalar) And Not Me.不参与工资核算.Checked Then
@@ -280,10 +280,10 @@ Public Class Frm工资管理_职员信息
                     Cmd.ExecuteNonQuery()
                 End If
                 ' 月份>= matches the current period and any later period.
-                Cmd = New OleDb.OleDbCommand("SELECT ID FROM 工资表 WHERE 人事档案ID=" & Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.Row - 1)("ID").ToString & " AND 月份>=" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "").ToString, FrmLogin.SystemCon)
+                Cmd = New OleDb.OleDbCommand("SELECT ID FROM 工资表 WHERE 人事档案ID=" & Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.Row - 1)("ID").ToString & " AND 月份>=" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", ""), FrmLogin.SystemCon)
                 If Not IsNothing(Cmd.ExecuteScalar) And Me.不参与工资核算.Checked Then
                     If MsgBox("该职员已存在本期的工资数据,选中不参与工资核算将删除该职员本期的工资数据,不影响该职员上期的工资数据,是否继续?", MsgBoxStyle.YesNo + MsgBoxStyle.Information) = MsgBoxResult.Yes Then
-                        Cmd = New OleDb.OleDbCommand("DELETE * FROM 工资表 WHERE 人事档案ID=" & Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.Row - 1)("ID").ToString & " AND 月份>=" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", "").ToString, FrmLogin.SystemCon)
+                        Cmd = New OleDb.OleDbCommand("DELETE * FROM 工资表 WHERE 人事档案ID=" & Frm工资管理_人事档案.Dv1(Frm工资管理_人事档案.C1FlexGrid1.Row - 1)("ID").ToString & " AND 月份>=" & FrmMdi.当前期间.Text.Replace("年", ".").Replace("月", ""), FrmLogin.SystemCon)
                         Cmd.ExecuteNonQuery()
                     Else
                         ' Leaving here keeps the field and photo updates already written above,

@@ -81,7 +81,7 @@ Partial Public Class Frm财务处理_记账凭证
                 End If
                 ' Another voucher with the same period, word and number is a duplicate, but this
                 ' voucher's own lines are excluded by 顺序号.
-                Cmd = New OleDb.OleDbCommand("SELECT COUNT(ID) FROM 记账凭证 WHERE 会计期间=" & Format(日期.Value, "yyyy.MM").ToString & " AND 凭证字='" & Replace(凭证字.Text, "'", "''") & "' AND 凭证号=" & 凭证号.Value.ToString & " AND 顺序号<>" & NoID.ToString, FrmLogin.SystemCon)
+                Cmd = New OleDb.OleDbCommand("SELECT COUNT(ID) FROM 记账凭证 WHERE 会计期间=" & Format(日期.Value, "yyyy.MM") & " AND 凭证字='" & Replace(凭证字.Text, "'", "''") & "' AND 凭证号=" & 凭证号.Value.ToString & " AND 顺序号<>" & NoID.ToString, FrmLogin.SystemCon)
                 If Cmd.ExecuteScalar > 0 Then
                     MsgBox("凭证""" & 凭证字.Text & " - " & 凭证号.Value.ToString & """已存在，保存不成功！", vbExclamation + vbOKOnly)
                     Exit Sub
