@@ -13,12 +13,12 @@ Partial Public Class Frm固定资产_固定资产卡片
     Private Sub 基础资料_ModalButtonClick(sender As Object, e As EventArgs) Handles 经济用途.ModalButtonClick, 计量单位.ModalButtonClick, 存放地点.ModalButtonClick, 折旧方法.ModalButtonClick, 使用状态.ModalButtonClick
         Try
             Using Frm公共_基础资料 As New Frm公共_基础资料
-            Frm公共_基础资料.Text = Sender.name
-            If Frm公共_基础资料.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' Text and value both get the same displayed item text.
-                Sender.Text = Frm公共_基础资料.ListBox1.GetItemText(Frm公共_基础资料.ListBox1.SelectedItem)
-                Sender.value = Frm公共_基础资料.ListBox1.GetItemText(Frm公共_基础资料.ListBox1.SelectedItem)
-            End If
+                Frm公共_基础资料.Text = Sender.name
+                If Frm公共_基础资料.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    ' Text and value both get the same displayed item text.
+                    Sender.Text = Frm公共_基础资料.ListBox1.GetItemText(Frm公共_基础资料.ListBox1.SelectedItem)
+                    Sender.value = Frm公共_基础资料.ListBox1.GetItemText(Frm公共_基础资料.ListBox1.SelectedItem)
+                End If
             End Using
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -12,40 +12,40 @@ Public Class Frm系统管理_账套设置
         ' dot: "#,##0.00" is 8 long with the dot at index 5, so 8 - 6 = 2. With no dot, IndexOf
         ' gives -1, the "0" becomes the full length, and the result is 0.
         Try
-        While Myreader.Read
-            单位名称.Text = Myreader("单位名称")
-            会计制度.Text = Myreader("所属行业")
-            科目结构.Text = Myreader("科目结构")
-            启用期间.Text = Myreader("启用期间")
-            开户银行.Text = Myreader("开户银行")
-            银行账号.Text = Myreader("银行账号")
-            地址.Text = Myreader("地址")
-            电话.Text = Myreader("电话")
-            财务处理当前期间.Text = Myreader("财务处理当前期间")
-            本年利润科目.Value = Myreader("本年利润科目")
-            利润分配科目.Value = Myreader("利润分配科目")
-            数量小数位.Value = Strings.Len(Myreader("数量格式")) - (Myreader("数量格式").IndexOf(".") + 1).ToString.Replace("0", Strings.Len(Myreader("数量格式")))
-            单价小数位.Value = Strings.Len(Myreader("单价格式")) - (Myreader("单价格式").IndexOf(".") + 1).ToString.Replace("0", Strings.Len(Myreader("单价格式")))
-            保存后立即新增.Checked = Myreader("保存后立即新增")
-            结账前备份.Checked = Myreader("结账前备份")
-            凭证过账前必须审核.Checked = Myreader("凭证过账前必须审核")
-            不允许跨年度反结账.Checked = Myreader("不允许跨年度反结账")
-            不允许手工修改凭证号.Checked = Myreader("不允许手工修改凭证号")
-            打印前保存凭证.Checked = Myreader("打印前保存凭证")
-            固定资产当前期间.Text = Myreader("固定资产当前期间")
-            工资管理当前期间.Text = Myreader("工资管理当前期间")
-            出纳管理当前期间.Text = Myreader("出纳管理当前期间")
-            固定资产减值准备科目.Value = Myreader("固定资产减值准备科目")
-            允许从总账引入日记账.Checked = Myreader("允许从总账引入日记账")
+            While Myreader.Read
+                单位名称.Text = Myreader("单位名称")
+                会计制度.Text = Myreader("所属行业")
+                科目结构.Text = Myreader("科目结构")
+                启用期间.Text = Myreader("启用期间")
+                开户银行.Text = Myreader("开户银行")
+                银行账号.Text = Myreader("银行账号")
+                地址.Text = Myreader("地址")
+                电话.Text = Myreader("电话")
+                财务处理当前期间.Text = Myreader("财务处理当前期间")
+                本年利润科目.Value = Myreader("本年利润科目")
+                利润分配科目.Value = Myreader("利润分配科目")
+                数量小数位.Value = Strings.Len(Myreader("数量格式")) - (Myreader("数量格式").IndexOf(".") + 1).ToString.Replace("0", Strings.Len(Myreader("数量格式")))
+                单价小数位.Value = Strings.Len(Myreader("单价格式")) - (Myreader("单价格式").IndexOf(".") + 1).ToString.Replace("0", Strings.Len(Myreader("单价格式")))
+                保存后立即新增.Checked = Myreader("保存后立即新增")
+                结账前备份.Checked = Myreader("结账前备份")
+                凭证过账前必须审核.Checked = Myreader("凭证过账前必须审核")
+                不允许跨年度反结账.Checked = Myreader("不允许跨年度反结账")
+                不允许手工修改凭证号.Checked = Myreader("不允许手工修改凭证号")
+                打印前保存凭证.Checked = Myreader("打印前保存凭证")
+                固定资产当前期间.Text = Myreader("固定资产当前期间")
+                工资管理当前期间.Text = Myreader("工资管理当前期间")
+                出纳管理当前期间.Text = Myreader("出纳管理当前期间")
+                固定资产减值准备科目.Value = Myreader("固定资产减值准备科目")
+                允许从总账引入日记账.Checked = Myreader("允许从总账引入日记账")
 
-            备份计划间隔.Value = Myreader("备份周期")
-            退出提醒备份.Checked = Myreader("退出提醒备份")
-            备份路径.Text = Myreader("备份路径")
+                备份计划间隔.Value = Myreader("备份周期")
+                退出提醒备份.Checked = Myreader("退出提醒备份")
+                备份路径.Text = Myreader("备份路径")
 
-        End While
+            End While
         Finally
-        ' Closing the reader frees the shared connection for later commands.
-        Myreader.Close()
+            ' Closing the reader frees the shared connection for later commands.
+            Myreader.Close()
         End Try
     End Sub
 

@@ -119,8 +119,9 @@ Public Class Frm财务处理_科目明细
                     Myreader.Close()
                     Cmd = New OleDbCommand("UPDATE 会计科目 SET 科目代码='" & SqlText(科目代码.Text) & "',科目名称='" & SqlText(科目名称.Text) & "',科目级别=1,类别='" & SqlText(科目类别.Text) & "',助记码='" & SqlText(助记码.Text) & "',借贷方向='" & 借方.Checked.ToString.Replace("True", "借").Replace("False", "贷") & "',结算类科目=" & CInt(结算类科目.Checked).ToString & ",数量金额核算=" & CInt(数量金额核算.Checked).ToString & " WHERE 科目代码='" & SqlText(OldCode) & "'", FrmLogin.SystemCon)
                     Cmd.ExecuteNonQuery()
-                    ' Every row below OldCode gets the new prefix on its code and parent code. Example: new "1003",
-                    ' child "100201" → "1003" + RIGHT("100201", 2) = "100301".
+                    ' Every row below OldCode, at any level, gets the new prefix on its code and
+                    ' parent code. Example: new "1003", child "100201" → "1003" + RIGHT("100201", 2)
+                    ' = "100301".
                     Cmd = New OleDbCommand("UPDATE 会计科目 SET 上级代码='" & SqlText(科目代码.Text) & "'+RIGHT(上级代码,LEN(上级代码)-LEN('" & SqlText(科目代码.Text) & "')),科目代码='" & SqlText(科目代码.Text) & "'+RIGHT(科目代码,LEN(科目代码)-LEN('" & SqlText(科目代码.Text) & "')) WHERE 科目代码 LIKE '" & SqlText(OldCode) & "%' AND 科目代码<>'" & SqlText(科目代码.Text) & "'", FrmLogin.SystemCon)
                     Cmd.ExecuteNonQuery()
                 End If

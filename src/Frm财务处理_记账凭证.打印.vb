@@ -246,14 +246,14 @@ Partial Public Class Frm财务处理_记账凭证
                 Cmd = New OleDbCommand("SELECT 数量格式,单价格式 FROM 账套设置", FrmLogin.SystemCon)
                 Myreader = Cmd.ExecuteReader
                 Try
-                ' Decimal places are the number of characters after the ".". For example, "0.000"
-                ' has length 5 and the dot at position 2, giving 3. With no dot the position is 0,
-                ' the Replace turns it into the full length, and the result is 0. If several rows
-                ' come back, the last one read wins.
-                While Myreader.Read
-                    数量.DecimalPlaces = Len(Myreader.Item("数量格式")) - (Myreader.Item("数量格式").IndexOf(".") + 1).ToString.Replace("0", Len(Myreader.Item("数量格式")))
-                    单价.DecimalPlaces = Len(Myreader.Item("单价格式")) - (Myreader.Item("单价格式").IndexOf(".") + 1).ToString.Replace("0", Len(Myreader.Item("单价格式")))
-                End While
+                    ' Decimal places are the number of characters after the ".". For example, "0.000"
+                    ' has length 5 and the dot at position 2, giving 3. With no dot the position is 0,
+                    ' the Replace turns it into the full length, and the result is 0. If several rows
+                    ' come back, the last one read wins.
+                    While Myreader.Read
+                        数量.DecimalPlaces = Len(Myreader.Item("数量格式")) - (Myreader.Item("数量格式").IndexOf(".") + 1).ToString.Replace("0", Len(Myreader.Item("数量格式")))
+                        单价.DecimalPlaces = Len(Myreader.Item("单价格式")) - (Myreader.Item("单价格式").IndexOf(".") + 1).ToString.Replace("0", Len(Myreader.Item("单价格式")))
+                    End While
                 Finally
                     Myreader.Close()
                 End Try

@@ -102,47 +102,47 @@ Partial Public Class Frm财务处理_记账凭证
                     Cmd.CommandText = "SELECT * FROM 记账凭证 WHERE 顺序号=" & Frm财务处理_账簿.MyTable.Rows(Frm财务处理_账簿.C1FlexGrid1.Row - 1).Item("顺序号").ToString & " ORDER BY ID"
                     Myreader = Cmd.ExecuteReader
                     Try
-                    Dim line As Short = 0
-                    While Myreader.Read
-                        ' The grid always keeps at least 5 rows. Each line past the fifth adds one
-                        ' row.
-                        If line >= 5 Then
-                            C1FlexGrid1.Rows.Count += 1
-                        Else
-                            C1FlexGrid1.Rows.Count = 5
-                        End If
-                        ' Type, attachment count and the red marking come from the first line
-                        ' only.
-                        If line = 0 Then
-                            附单据.Value = CDec(Myreader.Item("附件数"))
-                            凭证字.Text = Myreader.Item("凭证字")
-                            凭证号.ForeColor = Color.Red
-                            凭证字.ForeColor = Color.Red
-                        End If
-                        C1FlexGrid1.Rows(line).Item("摘要") = Myreader.Item("摘要")
-                        C1FlexGrid1.Rows(line).Item("会计科目") = ChangeKm(CStr(Myreader.Item("科目代码")))
-                        If CDbl(Myreader.Item("借方金额")) < 0 Then
-                            C1FlexGrid1.GetCellRange(line, 2).StyleNew.ForeColor = Color.Red
-                        Else
-                            C1FlexGrid1.GetCellRange(line, 2).StyleNew.ForeColor = Color.Black
-                        End If
-                        If CDbl(Myreader.Item("贷方金额")) < 0 Then
-                            C1FlexGrid1.GetCellRange(line, 3).StyleNew.ForeColor = Color.Red
-                        Else
-                            C1FlexGrid1.GetCellRange(line, 3).StyleNew.ForeColor = Color.Black
-                        End If
-                        If Math.Abs(Myreader.Item("借方金额")) > 0 Then
-                            ' Amounts go into the grid as whole cents with no separator, e.g.
-                            ' 12.34 becomes "1234". Below 1 a leading "0" is added, so 0.05
-                            ' becomes "05". The sign is dropped and shown by the red colour
-                            ' instead.
-                            If Math.Abs(Myreader.Item("借方金额")) < 1 Then Me.C1FlexGrid1.Rows(line).Item("借方金额") = "0" & Math.Abs(CInt(Myreader.Item("借方金额") * 100)).ToString Else Me.C1FlexGrid1.Rows(line).Item("借方金额") = Math.Abs(CInt(Myreader.Item("借方金额") * 100)).ToString
-                        End If
-                        If Math.Abs(Myreader.Item("贷方金额")) > 0 Then
-                            If Math.Abs(Myreader.Item("贷方金额")) < 1 Then Me.C1FlexGrid1.Rows(line).Item("贷方金额") = "0" & Math.Abs(CInt(Myreader.Item("贷方金额") * 100)).ToString Else Me.C1FlexGrid1.Rows(line).Item("贷方金额") = Math.Abs(CInt(Myreader.Item("贷方金额") * 100)).ToString
-                        End If
-                        line += 1
-                    End While
+                        Dim line As Short = 0
+                        While Myreader.Read
+                            ' The grid always keeps at least 5 rows. Each line past the fifth adds one
+                            ' row.
+                            If line >= 5 Then
+                                C1FlexGrid1.Rows.Count += 1
+                            Else
+                                C1FlexGrid1.Rows.Count = 5
+                            End If
+                            ' Type, attachment count and the red marking come from the first line
+                            ' only.
+                            If line = 0 Then
+                                附单据.Value = CDec(Myreader.Item("附件数"))
+                                凭证字.Text = Myreader.Item("凭证字")
+                                凭证号.ForeColor = Color.Red
+                                凭证字.ForeColor = Color.Red
+                            End If
+                            C1FlexGrid1.Rows(line).Item("摘要") = Myreader.Item("摘要")
+                            C1FlexGrid1.Rows(line).Item("会计科目") = ChangeKm(CStr(Myreader.Item("科目代码")))
+                            If CDbl(Myreader.Item("借方金额")) < 0 Then
+                                C1FlexGrid1.GetCellRange(line, 2).StyleNew.ForeColor = Color.Red
+                            Else
+                                C1FlexGrid1.GetCellRange(line, 2).StyleNew.ForeColor = Color.Black
+                            End If
+                            If CDbl(Myreader.Item("贷方金额")) < 0 Then
+                                C1FlexGrid1.GetCellRange(line, 3).StyleNew.ForeColor = Color.Red
+                            Else
+                                C1FlexGrid1.GetCellRange(line, 3).StyleNew.ForeColor = Color.Black
+                            End If
+                            If Math.Abs(Myreader.Item("借方金额")) > 0 Then
+                                ' Amounts go into the grid as whole cents with no separator, e.g.
+                                ' 12.34 becomes "1234". Below 1 a leading "0" is added, so 0.05
+                                ' becomes "05". The sign is dropped and shown by the red colour
+                                ' instead.
+                                If Math.Abs(Myreader.Item("借方金额")) < 1 Then Me.C1FlexGrid1.Rows(line).Item("借方金额") = "0" & Math.Abs(CInt(Myreader.Item("借方金额") * 100)).ToString Else Me.C1FlexGrid1.Rows(line).Item("借方金额") = Math.Abs(CInt(Myreader.Item("借方金额") * 100)).ToString
+                            End If
+                            If Math.Abs(Myreader.Item("贷方金额")) > 0 Then
+                                If Math.Abs(Myreader.Item("贷方金额")) < 1 Then Me.C1FlexGrid1.Rows(line).Item("贷方金额") = "0" & Math.Abs(CInt(Myreader.Item("贷方金额") * 100)).ToString Else Me.C1FlexGrid1.Rows(line).Item("贷方金额") = Math.Abs(CInt(Myreader.Item("贷方金额") * 100)).ToString
+                            End If
+                            line += 1
+                        End While
                     Finally
                         Myreader.Close()
                     End Try

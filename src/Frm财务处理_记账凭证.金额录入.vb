@@ -237,13 +237,13 @@ Partial Public Class Frm财务处理_记账凭证
 			If Me.C1FlexGrid1.ColSel = 1 Then
 				Me.C1FlexGrid1.EndInit()
 				Using frm As Frm财务处理_会计科目 = New Frm财务处理_会计科目()
-				If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
-					' Throws if the node has no space or nothing is selected; the two Enters
-					' commit the code and move past the cell.
-					Me.C1FlexGrid1.Item(Me.C1FlexGrid1.RowSel, Me.C1FlexGrid1.ColSel) = frm.TreeView1.SelectedNode.Text.Substring(0, frm.TreeView1.SelectedNode.Text.IndexOf(" "))
-					System.Windows.Forms.SendKeys.Send("{Enter}")
-					System.Windows.Forms.SendKeys.Send("{Enter}")
-				End If
+					If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+						' Throws if the node has no space or nothing is selected; the two Enters
+						' commit the code and move past the cell.
+						Me.C1FlexGrid1.Item(Me.C1FlexGrid1.RowSel, Me.C1FlexGrid1.ColSel) = frm.TreeView1.SelectedNode.Text.Substring(0, frm.TreeView1.SelectedNode.Text.IndexOf(" "))
+						System.Windows.Forms.SendKeys.Send("{Enter}")
+						System.Windows.Forms.SendKeys.Send("{Enter}")
+					End If
 				End Using
 			End If
 		Catch ex As Exception

@@ -1,7 +1,7 @@
-' Stands in for System.Data.OleDb.OleDbConnection (and its OleDbTransaction) with the Microsoft.Jet.OLEDB.4.0 provider (Mono's
-' System.Data.OleDb throws NotImplementedException and the Jet engine can't be had): a ledger file is an
-' SQLite database opened through Mono.Data.Sqlite; "Data Source" names the file, the provider and the
-' Jet database password have no SQLite counterpart and are not checked.
+' Stands in for System.Data.OleDb.OleDbConnection and OleDbTransaction with the Microsoft.Jet.OLEDB.4.0
+' provider (Mono's System.Data.OleDb throws NotImplementedException and the Jet engine can't be had): a
+' ledger file is an SQLite database opened through Mono.Data.Sqlite; "Data Source" names the file, the
+' provider and the Jet database password have no SQLite counterpart and are not checked.
 Imports System.Collections.Generic
 Imports System.IO
 Imports Mono.Data.Sqlite
