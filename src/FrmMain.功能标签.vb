@@ -280,7 +280,10 @@ Partial Public Class FrmMain
                             ' last ledger used.
                             My.Computer.FileSystem.WriteAllText(Directory.GetCurrentDirectory & "\Login.ini", DBPath, False)
                             FrmMdi.Text = "jalbelor - " & DBPath
-                            FrmMdi.操作员.Text = "系统管理员"
+                            ' The operator stays who logged in; the login window opens on the
+                            ' restored ledger, as 打开账套 does, to log in as one of its users.
+                            FrmLogin.TextBox1.Text = ""
+                            FrmLogin.Show()
                         End If
                     End If
                 Case "账套整理"

@@ -45,7 +45,13 @@ Public Class Frm系统管理_用户权限
                             ' Runs once per ancestor up to the root: 凭证录入 is at level 3, so i goes
                             ' 2, 1, 0 and reaches 凭证, 财务处理 and 全部权限.
                             For i As Int16 = MyNode.Level - 1 To 0 Step -1
-                                If p.Parent.ImageIndex <> 2 Then
+                                ' A parent still unmarked (0, or -1 for the root) after an earlier child
+                                ' was loaded holds only unmarked ones, so with this one it is half; so
+                                ' is a parent of a half-marked p.
+                                If p.Parent.ImageIndex <= 0 And (p.Index > 0 Or p.ImageIndex = 2) Then
+                                    p.Parent.ImageIndex = 2
+                                    p.Parent.SelectedImageIndex = 2
+                                ElseIf p.Parent.ImageIndex <> 2 Then
                                     p.Parent.ImageIndex = 1
                                     p.Parent.SelectedImageIndex = 1
                                 End If

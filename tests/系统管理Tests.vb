@@ -63,6 +63,31 @@ Public Class 系统管理Tests
                 End Sub)
     End Sub
 
+    '上级下第一个明细未授权、其余都已授权：重开授权窗口时上级显示半勾
+    <Fact>
+    Public Sub 授权_部分授权的上级显示半勾()
+        界面.运行(Sub()
+                    Dim 图标 As Integer
+                    新增并授权(Sub(q)
+                              For Each 名 In {"账套备份", "账套恢复", "账套整理", "账套设置", "在线升级"}
+                                  q.TreeView1.Nodes.Find(名, True)(0).ImageIndex = 1
+                              Next
+                              q.BtnOK.PerformClick()
+                          End Sub)
+                    界面.当出现(Of Frm系统管理_用户权限)(Sub(q)
+                                                      图标 = q.TreeView1.Nodes.Find("系统设置", True)(0).ImageIndex
+                                                      q.BtnCancel.PerformClick()
+                                                  End Sub)
+                    界面.当出现(Of Frm系统管理_用户管理)(Sub(f) 稍后(f, Sub()
+                                                                       f.用户列表.SelectedItem = "会计甲"
+                                                                       f.Btn授权.PerformClick()
+                                                                       f.BtnClose.PerformClick()
+                                                                   End Sub))
+                    点击("用户管理")
+                    Assert.Equal(2, 图标)
+                End Sub)
+    End Sub
+
     '点一个明细权限后用关闭框关窗口：问是否保存，答是则存下
     <Fact>
     Public Sub 授权_点明细权限后关闭时问是否保存()
@@ -119,13 +144,18 @@ Public Class 系统管理Tests
         界面.运行(Sub()
                     Dim 备份 As String = 新文件("备份.AIB")
                     查("INSERT INTO 结算方式(项目名称) VALUES (?)", "支票")
+                    查("INSERT INTO 系统登录表(用户名称,密码,账套恢复) VALUES (?,?,?)", "会计甲", "", True)
                     界面.文件对话框(备份)
                     点击("账套备份")
                     查("DELETE FROM 结算方式")
+                    '只有恢复权限的用户恢复后仍是本人，登录窗口打开以登录恢复的账套
+                    登录("会计甲", "")
                     界面.文件对话框(备份)
                     点击("账套恢复")
                     Assert.Equal(Path.GetDirectoryName(备份), Path.GetDirectoryName(窗体.FrmLogin.SystemCon.DataSource))
                     Assert.Equal("支票", 查("SELECT 项目名称 FROM 结算方式"))
+                    Assert.Equal("会计甲", 窗体.FrmMdi.操作员.Text)
+                    Assert.True(窗体.FrmLogin.Visible)
                 End Sub)
     End Sub
 
