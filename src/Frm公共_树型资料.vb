@@ -170,6 +170,8 @@ Public Class Frm公共_树型资料
     End Sub
     Private Sub BtnDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDel.Click
         Try
+            ' Moves not yet saved are written first, so the rows below are found as the tree shows them.
+            Save()
             Cmd = New OleDbCommand("SELECT * FROM " + Me.Text + " WHERE 上级代码=?", FrmLogin.SystemCon)
             Cmd.Parameters.AddWithValue("@上级代码", TreeView1.SelectedNode.Text.Substring(0, 10).TrimEnd(" "))
             ' ExecuteScalar returns Nothing when no row has this node as its parent.
@@ -227,8 +229,8 @@ Public Class Frm公共_树型资料
                 Case TreeView1.SelectedNode.PrevNode IsNot Nothing
                     TreeView1.SelectedNode.PrevNode.Nodes.Insert(TreeView1.SelectedNode.PrevNode.Nodes.Count, TreeView1.SelectedNode.Clone)
                     TreeView1.SelectedNode = TreeView1.SelectedNode.PrevNode.LastNode
-                ' Up is disabled for TreeView1.TopNode, which keeps this branch from being reached
-                ' from the first root.
+                ' Up is disabled for the first root, which keeps this branch from being reached
+                ' from it.
                 Case TreeView1.SelectedNode.PrevNode Is Nothing And TreeView1.SelectedNode.Parent.Parent Is Nothing
                     TreeView1.Nodes.Insert(TreeView1.SelectedNode.Parent.Index, TreeView1.SelectedNode.Clone)
                     ' Inserting at the parent's index pushes the parent down by one. For a parent
@@ -277,7 +279,7 @@ Public Class Frm公共_树型资料
             Me.BtnUp.Enabled = True
             Me.BtnModify.Enabled = TreeView1.Nodes.Count <> 0
             Me.BtnDel.Enabled = TreeView1.Nodes.Count <> 0
-            If e.Node Is TreeView1.TopNode Then
+            If e.Node Is TreeView1.Nodes(0) Then
                 Me.BtnUp.Enabled = False
             End If
             ' Down is disabled only on the last root node, where there is nowhere further down to
@@ -319,6 +321,13 @@ Public Class Frm公共_树型资料
                 Dim targetNode As TreeNode = CType(sender, TreeView).GetNodeAt(targetPoint)
 
                 Dim moveNode As TreeNode = CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
+                ' A node dropped on itself or on a node below it stays where it is, since removing
+                ' it would take the clone with it.
+                Dim 上级 As TreeNode = targetNode
+                Do Until 上级 Is Nothing OrElse 上级 Is moveNode
+                    上级 = 上级.Parent
+                Loop
+                If 上级 Is moveNode Then Exit Sub
                 ' The dropped node becomes the last child of the node under the cursor. As with Up
                 ' and Down, the clone is added before the original is removed.
                 targetNode.Nodes.Add(moveNode.Clone)

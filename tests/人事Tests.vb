@@ -89,6 +89,62 @@ Public Class 人事Tests
                 End Sub)
     End Sub
 
+    <Fact> Sub 下移出上级后删除原上级不删它()
+        界面.运行(Sub()
+                    查("INSERT INTO 部门(项目代码,上级代码,项目名称,节点位置) VALUES ('01','','生产部',0)")
+                    查("INSERT INTO 部门(项目代码,上级代码,项目名称,节点位置) VALUES ('0101','01','一车间',0)")
+                    查("INSERT INTO 部门(项目代码,上级代码,项目名称,节点位置) VALUES ('02','','销售部',1)")
+                    出现后(Of Frm公共_树型资料)(Sub(f)
+                                                 f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes(0)
+                                                 f.BtnDown.PerformClick()
+                                                 f.TreeView1.SelectedNode = f.TreeView1.Nodes(0)
+                                                 f.BtnDel.PerformClick()
+                                                 f.BtnOK.PerformClick()
+                                             End Sub)
+                    点工资菜单("部门")
+                    Assert.Equal("", 查("SELECT 上级代码 FROM 部门 WHERE 项目代码='0101'"))
+                    Assert.Empty(界面.消息.Where(Function(M) M.Contains("存在下级")))
+                End Sub)
+    End Sub
+
+    <Fact> Sub 部门多到滚动时只有首个部门不能上移()
+        界面.运行(Sub()
+                    For i = 1 To 40
+                        查("INSERT INTO 部门(项目代码,上级代码,项目名称,节点位置) VALUES (?,'',?,?)", Format(i, "00"), "部门" & i, i)
+                    Next
+                    Dim 首个可上移, 顶上可上移 As Boolean
+                    出现后(Of Frm公共_树型资料)(Sub(f)
+                                                 首个可上移 = f.BtnUp.Enabled
+                                                 f.TreeView1.TopNode = f.TreeView1.Nodes(10)
+                                                 f.TreeView1.SelectedNode = f.TreeView1.Nodes(10)
+                                                 顶上可上移 = f.BtnUp.Enabled
+                                                 f.BtnOK.PerformClick()
+                                             End Sub)
+                    点工资菜单("部门")
+                    Assert.False(首个可上移)
+                    Assert.True(顶上可上移)
+                End Sub)
+    End Sub
+
+    <Fact> Sub 部门拖到自己的下级上不丢失()
+        界面.运行(Sub()
+                    查("INSERT INTO 部门(项目代码,上级代码,项目名称,节点位置) VALUES ('01','','生产部',0)")
+                    查("INSERT INTO 部门(项目代码,上级代码,项目名称,节点位置) VALUES ('0101','01','一车间',0)")
+                    查("INSERT INTO 部门(项目代码,上级代码,项目名称,节点位置) VALUES ('02','','销售部',1)")
+                    Dim 根数 As Integer
+                    出现后(Of Frm公共_树型资料)(Sub(f)
+                                                 Dim 拖 = f.TreeView1.Nodes(0), 到 = f.TreeView1.Nodes(0).Nodes(0)
+                                                 Dim 点 = f.TreeView1.PointToScreen(New Drawing.Point(到.Bounds.X + 2, 到.Bounds.Y + 2))
+                                                 GetType(Frm公共_树型资料).GetMethod("TreeView1_DragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {f.TreeView1, New DragEventArgs(New DataObject(拖), 0, 点.X, 点.Y, DragDropEffects.Move, DragDropEffects.Move)})
+                                                 根数 = f.TreeView1.Nodes.Count
+                                                 f.BtnOK.PerformClick()
+                                             End Sub)
+                    点工资菜单("部门")
+                    Assert.Equal(2, 根数)
+                    Assert.Equal("01", 查("SELECT 上级代码 FROM 部门 WHERE 项目代码='0101'"))
+                End Sub)
+    End Sub
+
     <Fact> Sub 新增职员存入人事档案和本期工资表()
         界面.运行(Sub()
                     点工资菜单("职员")
