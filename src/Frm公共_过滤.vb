@@ -191,27 +191,28 @@ Public Class Frm公共_过滤
             For i = 0 To Me.TableLayoutPanel1.Controls.Count - 1
                 If Me.TableLayoutPanel1.Controls(i).Enabled And Me.TableLayoutPanel1.Controls(i).Text <> "" And Me.TableLayoutPanel1.GetColumn(Me.TableLayoutPanel1.Controls(i)) = 3 Then
                     If i > 2 Then  '到第二行时加入且或关系
-                        Me.SQLresult += Me.TableLayoutPanel1.Controls(i - 3).Text
+                        Me.SQLresult += Me.TableLayoutPanel1.Controls(i - 3).Text.Replace("且", " AND ").Replace("或", " OR ")
                     End If
+                    '比较关系转换为运算符（只转换比较关系，列名与值不变）
+                    Dim 运算符 As String = Me.TableLayoutPanel1.Controls(i - 1).Text.Replace("包含", " LIKE ").Replace("不等于", " <> ").Replace("大于等于", " >= ").Replace("小于等于", " <= ").Replace("等于", " = ").Replace("大于", " > ").Replace("小于", " < ")
                     If Me.TableLayoutPanel1.Controls(i - 1).Text <> "包含" Then
                         Dim tmpStr As String = Me.FilterTable.Columns(Me.TableLayoutPanel1.Controls(i - 2).Text).DataType.ToString
                         If tmpStr = "System.DateTime" Then
                             Date.Parse(Me.TableLayoutPanel1.Controls(i).Text)
-                            Me.SQLresult += "[" & Me.TableLayoutPanel1.Controls(i - 2).Text & "]" & Me.TableLayoutPanel1.Controls(i - 1).Text & "#" & Me.TableLayoutPanel1.Controls(i).Text & "#"
+                            Me.SQLresult += "[" & Me.TableLayoutPanel1.Controls(i - 2).Text & "]" & 运算符 & "#" & Me.TableLayoutPanel1.Controls(i).Text & "#"
                         ElseIf tmpStr = "System.Double" OrElse tmpStr = "System.Int32" Then
                             Double.Parse(Me.TableLayoutPanel1.Controls(i).Text)
-                            Me.SQLresult += "[" & Me.TableLayoutPanel1.Controls(i - 2).Text & "]" & Me.TableLayoutPanel1.Controls(i - 1).Text & Me.TableLayoutPanel1.Controls(i).Text
+                            Me.SQLresult += "[" & Me.TableLayoutPanel1.Controls(i - 2).Text & "]" & 运算符 & Me.TableLayoutPanel1.Controls(i).Text
                         Else
-                            Me.SQLresult += "[" & Me.TableLayoutPanel1.Controls(i - 2).Text & "]" & Me.TableLayoutPanel1.Controls(i - 1).Text & "'" & Me.TableLayoutPanel1.Controls(i).Text.Replace("'", "''") & "'"
+                            Me.SQLresult += "[" & Me.TableLayoutPanel1.Controls(i - 2).Text & "]" & 运算符 & "'" & Me.TableLayoutPanel1.Controls(i).Text.Replace("'", "''") & "'"
                         End If
                     Else
-                        Me.SQLresult += "[" & Me.TableLayoutPanel1.Controls(i - 2).Text & "]" & Me.TableLayoutPanel1.Controls(i - 1).Text & "'%" & Me.TableLayoutPanel1.Controls(i).Text.Replace("'", "''") & "%'"
+                        Me.SQLresult += "[" & Me.TableLayoutPanel1.Controls(i - 2).Text & "]" & 运算符 & "'%" & Me.TableLayoutPanel1.Controls(i).Text.Replace("'", "''") & "%'"
                     End If
                 End If
             Next
-            '比较关系与且或转换为运算符
-            Me.SQLresult = Me.SQLresult.Replace("包含", " LIKE ").Replace("且", " AND ").Replace("或", " OR ").Replace("不等于", " <> ").Replace("大于等于", " >= ").Replace("小于等于", " <= ").Replace("等于", " = ").Replace("大于", " > ").Replace("小于", " < ")
-            If Me.SQLresult.IndexOfAny(CType("AND", Char())) = 1 Then
+            '首个条件前的且或去掉
+            If Me.SQLresult.StartsWith(" AND ") Or Me.SQLresult.StartsWith(" OR ") Then
                 Me.SQLresult = Me.SQLresult.Remove(0, 4)
             End If
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
