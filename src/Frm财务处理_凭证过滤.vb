@@ -256,44 +256,44 @@ Public Class Frm财务处理_凭证过滤
                 If TableLayoutPanel1.Controls.Item(i).Enabled = True And TableLayoutPanel1.Controls.Item(i).Text <> "" And TableLayoutPanel1.GetColumn(TableLayoutPanel1.Controls.Item(i)) = 3 Then '过滤按第四列指定的条件
                     ' Only rows after the first have a connector in front.
                     If i > 2 Then
-                        SQLresult = SQLresult + TableLayoutPanel1.Controls.Item(i - 3).Text   '连接符
+                        SQLresult = SQLresult + TableLayoutPanel1.Controls.Item(i - 3).Text.Replace("且", " and ").Replace("或", " or ")   '连接符
                     End If
                     Dim FieldName As String = FilterColumnName(TableLayoutPanel1.Controls.Item(i - 2).Text)
+                    ' Only the operator's words become SQL, so field names and values keep theirs. Longer
+                    ' operators go before the ones they contain: "大于等于" becomes " >= ", not "大于 = ".
+                    Dim 运算符 As String = TableLayoutPanel1.Controls.Item(i - 1).Text.Replace("包含", " like ").Replace("不等于", " <> ").Replace("大于等于", " >= ").Replace("小于等于", " <= ").Replace("等于", " = ").Replace("大于", " > ").Replace("小于", " < ")
                     If TableLayoutPanel1.Controls.Item(i - 1).Text <> "包含" Then
                         Dim Myvartype As String = FilterTable.Columns(FieldName).DataType.ToString '获取SQL关键字类型
                         If Myvartype = "System.DateTime" Then
                             ' Dates go out as #-delimited literals in invariant format, so the
                             ' result does not depend on the user's culture.
-                            SQLresult = SQLresult & "[" & FieldName & "]" & TableLayoutPanel1.Controls.Item(i - 1).Text & "#" & Date.Parse(TableLayoutPanel1.Controls.Item(i).Text).ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#" '添加日期型过滤条件
+                            SQLresult = SQLresult & "[" & FieldName & "]" & 运算符 & "#" & Date.Parse(TableLayoutPanel1.Controls.Item(i).Text).ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#" '添加日期型过滤条件
                         ElseIf Myvartype = "System.Double" OrElse Myvartype = "System.Int32" OrElse Myvartype = "System.Double" Then
                             ' The round-trip format with the invariant culture always uses a
                             ' period as decimal separator.
-                            SQLresult = SQLresult & "[" & FieldName & "]" & TableLayoutPanel1.Controls.Item(i - 1).Text & Double.Parse(TableLayoutPanel1.Controls.Item(i).Text).ToString("R", Globalization.CultureInfo.InvariantCulture)  '添加数值型过滤条件
+                            SQLresult = SQLresult & "[" & FieldName & "]" & 运算符 & Double.Parse(TableLayoutPanel1.Controls.Item(i).Text).ToString("R", Globalization.CultureInfo.InvariantCulture)  '添加数值型过滤条件
                         Else
                             ' Single quotes are doubled so the value stays inside the string
                             ' literal.
-                            SQLresult = SQLresult & "[" & FieldName & "]" & TableLayoutPanel1.Controls.Item(i - 1).Text & "'" & TableLayoutPanel1.Controls.Item(i).Text.Replace("'", "''") & "'"   '默认是字符串或其他
+                            SQLresult = SQLresult & "[" & FieldName & "]" & 运算符 & "'" & TableLayoutPanel1.Controls.Item(i).Text.Replace("'", "''") & "'"   '默认是字符串或其他
                         End If
                     Else '包含处理
-                        ' The operator text stays "包含" here and becomes " like " below; the value
-                        ' is wrapped in % wildcards.
-                        SQLresult = SQLresult & "[" & FieldName & "]" & TableLayoutPanel1.Controls.Item(i - 1).Text & "'%" & TableLayoutPanel1.Controls.Item(i).Text.Replace("'", "''") & "%'"
+                        ' The value is wrapped in % wildcards.
+                        SQLresult = SQLresult & "[" & FieldName & "]" & 运算符 & "'%" & TableLayoutPanel1.Controls.Item(i).Text.Replace("'", "''") & "%'"
                     End If
                 End If
             Next
-            ' Replace order matters: longer operators go before the ones they contain, so "大于等于"
-            ' becomes " >= " rather than "大于 = ". Example: "[借方金额]大于等于100" becomes "[借方金额] >=
-            ' 100". Each checked status button appends " AND 过账标志=..." or " AND 审核标志=..."; "全部"
+            ' Each checked status button appends " AND 过账标志=..." or " AND 审核标志=..."; "全部"
             ' appends nothing.
-            SQLresult = SQLresult.Replace("包含", " like ").Replace("且", " and ").Replace("或", " or ").Replace("不等于", " <> ").Replace("大于等于", " >= ").Replace("小于等于", " <= ").Replace("等于", " = ").Replace("大于", " > ").Replace("小于", " < ") + _
+            SQLresult = SQLresult + _
                 r11.Checked.ToString.Replace("False", "").Replace("True", " AND 过账标志=False") + _
                 r12.Checked.ToString.Replace("True", " AND 过账标志=True").Replace("False", "") + _
                 r21.Checked.ToString.Replace("False", "").Replace("True", " AND 审核标志=False") + _
                 r22.Checked.ToString.Replace("True", " AND 审核标志=True").Replace("False", "")
-            ' With no row conditions the string starts with " AND", whose "A" sits at index 1, so
-            ' the first four characters are cut. Example: " AND 过账标志=False AND 审核标志=False" becomes
+            ' With no condition in the first row the string starts with a connector, so the first
+            ' four characters are cut. Example: " AND 过账标志=False AND 审核标志=False" becomes
             ' " 过账标志=False AND 审核标志=False".
-            If SQLresult.IndexOfAny("AND") = 1 Then SQLresult = SQLresult.Remove(0, 4)
+            If SQLresult.StartsWith(" AND ") Or SQLresult.StartsWith(" and ") Or SQLresult.StartsWith(" or ") Then SQLresult = SQLresult.Remove(0, 4)
             If SQLresult <> "" Then SQLresult = " WHERE " + SQLresult
             '赋值并退出
             Me.DialogResult = System.Windows.Forms.DialogResult.OK

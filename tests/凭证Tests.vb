@@ -105,6 +105,35 @@ Public Class 凭证Tests
         Return 窗体.Frm财务处理_账簿
     End Function
 
+    '过滤：首行的值清空，次行 或 摘要 包含"大于"：只列出摘要含"大于"的凭证
+    <Fact>
+    Public Sub 序时簿_按摘要过滤()
+        界面.运行(Sub()
+                    准备()
+                    凭证(1, 100)
+                    凭证(2, 200)
+                    查("UPDATE 记账凭证 SET 摘要=? WHERE 顺序号=2", "收回大于一年的欠款")
+                    当出现(Of Frm财务处理_凭证过滤)(Sub(f)
+                                                        Dim C = f.TableLayoutPanel1.Controls
+                                                        C(0).Text = "摘要"
+                                                        CType(C(1), ComboBox).SelectedItem = "包含"
+                                                        C(2).Text = "收"
+                                                        CType(C(3), ComboBox).SelectedItem = "或"
+                                                        C(4).Text = "摘要"
+                                                        CType(C(5), ComboBox).SelectedItem = "包含"
+                                                        C(6).Text = "大于"
+                                                        C(2).Text = ""
+                                                        f.r13.Checked = True
+                                                        f.r23.Checked = True
+                                                        f.BtnOK.PerformClick()
+                                                        If f.Visible Then f.Close()
+                                                    End Sub)
+                    点击("凭证管理")
+                    Assert.Empty(界面.消息)
+                    Assert.Equal(3, 窗体.Frm财务处理_账簿.C1FlexGrid1.Rows.Count)
+                End Sub)
+    End Sub
+
     '选中一行（先离开它，命令才按这一行的标志启用）
     Private Sub 选(ByVal F As Frm财务处理_账簿, ByVal 行 As Integer)
         F.C1FlexGrid1.Row = If(行 = 1, 3, 1)
