@@ -116,7 +116,8 @@ Public Class Frm工资管理_工资项目
 
     ''' <summary>
     ''' Renaming adds the new column, copies the values across, drops the old column, then renames
-    ''' the item row. The copy must run before the drop or the data is lost. The grid still holds
+    ''' the item row; a 人事项目 item has no column in 工资表, so only its row is renamed (the dialog
+    ''' keeps the type). The copy must run before the drop or the data is lost. The grid still holds
     ''' the old name until AddFlex runs, so the old name is read from it throughout. exist is always
     ''' True, so these tests act as plain conditions. When the name is unchanged, nothing is
     ''' written, not even a changed type.
@@ -132,12 +133,14 @@ Public Class Frm工资管理_工资项目
                 If exist = (ModifyForm.CmbName.Text = C1FlexGrid1(C1FlexGrid1.RowSel, 0)) Then
                 Else
                     If exist = (C1FlexGrid1.FindRow(ModifyForm.CmbName.Text, 1, 0, True, True, True) = -1 And ModifyForm.CmbName.Text <> C1FlexGrid1(C1FlexGrid1.RowSel, 0)) Then
-                        Cmd = New OleDbCommand("ALTER TABLE 工资表 ADD COLUMN " & QuoteName(ModifyForm.CmbName.Text) & " " & ColumnType(ModifyForm.CmbLx.Text), FrmLogin.SystemCon)
-                        Cmd.ExecuteNonQuery()
-                        Cmd = New OleDbCommand("UPDATE 工资表 SET " & QuoteName(ModifyForm.CmbName.Text) & "=" & QuoteName(C1FlexGrid1(C1FlexGrid1.RowSel, 0).ToString), FrmLogin.SystemCon)
-                        Cmd.ExecuteNonQuery()
-                        Cmd = New OleDbCommand("ALTER TABLE 工资表 DROP " & QuoteName(C1FlexGrid1(C1FlexGrid1.RowSel, 0).ToString), FrmLogin.SystemCon)
-                        Cmd.ExecuteNonQuery()
+                        If ModifyForm.CmbLx.Text <> "人事项目" Then
+                            Cmd = New OleDbCommand("ALTER TABLE 工资表 ADD COLUMN " & QuoteName(ModifyForm.CmbName.Text) & " " & ColumnType(ModifyForm.CmbLx.Text), FrmLogin.SystemCon)
+                            Cmd.ExecuteNonQuery()
+                            Cmd = New OleDbCommand("UPDATE 工资表 SET " & QuoteName(ModifyForm.CmbName.Text) & "=" & QuoteName(C1FlexGrid1(C1FlexGrid1.RowSel, 0).ToString), FrmLogin.SystemCon)
+                            Cmd.ExecuteNonQuery()
+                            Cmd = New OleDbCommand("ALTER TABLE 工资表 DROP " & QuoteName(C1FlexGrid1(C1FlexGrid1.RowSel, 0).ToString), FrmLogin.SystemCon)
+                            Cmd.ExecuteNonQuery()
+                        End If
                         Cmd = New OleDbCommand("UPDATE 工资项目 SET 列名=?,数据类型=? WHERE 列名=?", FrmLogin.SystemCon)
                         Cmd.Parameters.AddWithValue("列名", ModifyForm.CmbName.Text)
                         Cmd.Parameters.AddWithValue("数据类型", ModifyForm.CmbLx.Text)

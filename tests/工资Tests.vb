@@ -115,6 +115,24 @@ Public Class 工资Tests
                 End Sub)
     End Sub
 
+    <Fact> Sub 人事项目改名()
+        界面.运行(Sub()
+                    查("INSERT INTO 工资项目(列名,数据类型,排序) VALUES ('职员姓名','人事项目',1)")
+                    出现后(Of Frm工资管理_工资项目)(Sub(f)
+                                                 出现后(Of Frm工资管理_工资项目_子项)(Sub(z)
+                                                                                  z.CmbName.Text = "部门"
+                                                                                  z.BtnOK.PerformClick()
+                                                                              End Sub)
+                                                 f.C1FlexGrid1.Row = 1
+                                                 f.BtnModify.PerformClick()
+                                                 f.BtnOK.PerformClick()
+                                             End Sub)
+                    点标签("工资项目")
+                    Assert.Equal("部门", 查("SELECT 列名 FROM 工资项目 WHERE 数据类型='人事项目'"))
+                    Assert.Empty(界面.消息)
+                End Sub)
+    End Sub
+
     <Fact> Sub 月末结账转下期且试用期不过三期()
         界面.运行(Sub()
                     准备()
