@@ -251,13 +251,13 @@ Partial Public Class Frm工资管理_人事档案
             ElseIf Ist = (TreeView1.SelectedNode.Text = "全部") Then
                 Dv1.RowFilter = ("部门 LIKE '%'")
             ElseIf Ist = (TreeView1.SelectedNode.ImageIndex = 0) Then
-                Sub_TreeNode = ""
+                ' The branch's own staff are listed too, and those of every department below it.
+                Sub_TreeNode = "部门='" & TreeView1.SelectedNode.Name & "' OR "
                 For Each Childr As TreeNode In TreeView1.SelectedNode.Nodes
                     Sub_Tree(Childr)
                 Next
                 ' This drops the trailing " OR " (4 characters). For example, "部门='A' OR 部门='B' OR
-                ' " becomes "部门='A' OR 部门='B'". If no descendant matched, the filter is left as it
-                ' was.
+                ' " becomes "部门='A' OR 部门='B'".
                 If Sub_TreeNode.Length > 4 Then
                     Dv1.RowFilter = (Sub_TreeNode.Substring(0, Len(Sub_TreeNode) - 4))
                 End If
@@ -277,9 +277,7 @@ Partial Public Class Frm工资管理_人事档案
     '**********************************************************************
     Private Sub Sub_Tree(ByVal N As TreeNode)
         Try
-            If N.SelectedImageIndex = 2 Then
-                Sub_TreeNode = Sub_TreeNode & "部门='" & N.Name & "' OR "
-            End If
+            Sub_TreeNode = Sub_TreeNode & "部门='" & N.Name & "' OR "
             For Each Childr As TreeNode In N.Nodes
                 Sub_Tree(Childr)
             Next

@@ -26,14 +26,14 @@ Public Class Frm工资管理_人员选择
                     Dv1.RowFilter = "部门 LIKE '%'"
                 Else
                     If TreeView1.SelectedNode.ImageIndex = 0 Then
-                        Sub_TreeNode = ""
+                        ' The branch's own staff are listed too, and those of every department
+                        ' below it.
+                        Sub_TreeNode = "部门='" & TreeView1.SelectedNode.Name & "' OR "
                         For Each n As TreeNode In TreeView1.SelectedNode.Nodes
                             Sub_Tree(n)
                         Next
                         ' Each clause ends in " OR ", so the last four characters are cut. For
-                        ' example, "部门='A' OR 部门='B' OR " becomes "部门='A' OR 部门='B'". With no
-                        ' department below the node, the string stays empty and the previous
-                        ' filter stays in place.
+                        ' example, "部门='A' OR 部门='B' OR " becomes "部门='A' OR 部门='B'".
                         If Sub_TreeNode.Length > 4 Then
                             Dv1.RowFilter = Sub_TreeNode.Substring(0, Len(Sub_TreeNode) - 4)
                         End If
@@ -58,9 +58,9 @@ Public Class Frm工资管理_人员选择
 
     Private Sub Sub_Tree(ByVal n As TreeNode)
         Try
-            ' Every leaf department below the branch is collected by its full name, which is what
-            ' 人事档案.部门 holds.
-            If n.SelectedImageIndex = 2 Then Sub_TreeNode = Sub_TreeNode & "部门='" & n.Name & "' OR "
+            ' Every department below the branch, leaf or not, is collected by its full name, which
+            ' is what 人事档案.部门 holds.
+            Sub_TreeNode = Sub_TreeNode & "部门='" & n.Name & "' OR "
             For Each n2 As TreeNode In n.Nodes
                 Sub_Tree(n2)
             Next
