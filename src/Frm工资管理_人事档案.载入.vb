@@ -246,10 +246,11 @@ Partial Public Class Frm工资管理_人事档案
         Try
             ' Ist is always True, so each branch just tests its own condition.
             Dim Ist = True
+            ' 全部 sets no filter, so staff whose 部门 is null (none entered) are listed too.
             If Ist = IsNothing(TreeView1.SelectedNode) Then
-                Dv1.RowFilter = ("部门 LIKE '%'")
+                Dv1.RowFilter = ("")
             ElseIf Ist = (TreeView1.SelectedNode.Text = "全部") Then
-                Dv1.RowFilter = ("部门 LIKE '%'")
+                Dv1.RowFilter = ("")
             ElseIf Ist = (TreeView1.SelectedNode.ImageIndex = 0) Then
                 ' The branch's own staff are listed too, and those of every department below it.
                 Sub_TreeNode = "部门='" & TreeView1.SelectedNode.Name & "' OR "

@@ -19,11 +19,11 @@ Public Class Frm工资管理_人员选择
     Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
         Try
             If IsNothing(TreeView1.SelectedNode) Then
-                ' Rows whose 部门 is null do not match LIKE '%'.
-                Dv1.RowFilter = "部门 LIKE '%'"
+                ' No filter at all, so staff whose 部门 is null (none entered) are listed too.
+                Dv1.RowFilter = ""
             Else
                 If (TreeView1.SelectedNode.Text = "全部") Then
-                    Dv1.RowFilter = "部门 LIKE '%'"
+                    Dv1.RowFilter = ""
                 Else
                     If TreeView1.SelectedNode.ImageIndex = 0 Then
                         ' The branch's own staff are listed too, and those of every department

@@ -384,17 +384,20 @@ Public Class 人事Tests
                 End Sub)
     End Sub
 
-    '生产部 下后来加了 一车间：选 生产部 也列出仍在 生产部 本身的张三
+    '生产部 下后来加了 一车间：选 生产部 也列出仍在 生产部 本身的张三；没填部门的王五在“全部”下也列出
     <Fact> Sub 选上级部门含其本身的职员()
         界面.运行(Sub()
                     查("INSERT INTO 部门(项目代码,上级代码,项目名称,项目全称,节点位置) VALUES ('01','','生产部','生产部',0)")
                     查("INSERT INTO 部门(项目代码,上级代码,项目名称,项目全称,节点位置) VALUES ('0101','01','一车间','生产部 - 一车间',0)")
                     查("INSERT INTO 人事档案(职员代码,职员姓名,部门) VALUES ('001','张三','生产部')")
                     查("INSERT INTO 人事档案(职员代码,职员姓名,部门) VALUES ('002','李四','生产部 - 一车间')")
+                    查("INSERT INTO 人事档案(职员代码,职员姓名,部门) VALUES ('003','王五',NULL)")
                     点工资菜单("职员")
                     Dim F = 窗体.Frm工资管理_人事档案
                     F.TreeView1.SelectedNode = F.TreeView1.Nodes(0).Nodes(0)
                     Assert.Equal(3, F.C1FlexGrid1.Rows.Count)
+                    F.TreeView1.SelectedNode = F.TreeView1.Nodes(0)
+                    Assert.Equal(4, F.C1FlexGrid1.Rows.Count)
                 End Sub)
     End Sub
 

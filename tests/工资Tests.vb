@@ -115,21 +115,27 @@ Public Class 工资Tests
                 End Sub)
     End Sub
 
-    '生产部 下后来加了 一车间：选 生产部 也列出仍在 生产部 本身的张三
+    '生产部 下后来加了 一车间：选 生产部 也列出仍在 生产部 本身的张三；没填部门的赵六在“全部”下也列出
     <Fact> Sub 人员选择选上级部门含其本身的职员()
         界面.运行(Sub()
                     准备()
                     查("INSERT INTO 部门(项目代码,上级代码,项目名称,项目全称,节点位置) VALUES ('01','','生产部','生产部',0)")
                     查("INSERT INTO 部门(项目代码,上级代码,项目名称,项目全称,节点位置) VALUES ('0101','01','一车间','生产部 - 一车间',0)")
                     查("INSERT INTO 人事档案(职员代码,职员姓名,部门) VALUES ('003','王五','生产部 - 一车间')")
+                    查("INSERT INTO 人事档案(职员代码,职员姓名,部门) VALUES ('004','赵六',NULL)")
                     点标签("计件工资")
+                    Dim 全部 As Integer
                     出现后(Of Frm工资管理_人员选择)(Sub(f)
+                                                 f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes(0)
+                                                 f.TreeView1.SelectedNode = f.TreeView1.Nodes(0)
+                                                 全部 = f.C1FlexGrid1.Rows.Count - 1
                                                  f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes(0)
                                                  f.BtnAllSel.PerformClick()
                                                  f.BtnOK.PerformClick()
                                              End Sub)
                     窗体.Frm工资管理_工资录入.增加.PerformClick()
                     Assert.Equal(2L, CLng(查("SELECT COUNT(*) FROM 计件工资")))
+                    Assert.Equal(4, 全部)
                     Assert.Empty(界面.消息)
                 End Sub)
     End Sub
