@@ -63,6 +63,7 @@ Partial Public Class Frm财务处理_记账凭证
     End Sub
 
     Private Sub 保存_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 保存.Click
+        Dim Tran As OleDb.OleDbTransaction = Nothing
         Try
             ' Only when the voucher's maker differs from the operator is the 修改其他用户凭证 right
             ' checked.
@@ -86,13 +87,14 @@ Partial Public Class Frm财务处理_记账凭证
                     MsgBox("凭证""" & 凭证字.Text & " - " & 凭证号.Value.ToString & """已存在，保存不成功！", vbExclamation + vbOKOnly)
                     Exit Sub
                 End If
-                ' Saving replaces the voucher: every line with this 顺序号 is deleted, then the
-                ' current grid lines are inserted again under the same 顺序号.
-                Cmd = New OleDb.OleDbCommand("DELETE * FROM 记账凭证 WHERE 顺序号=" & NoID.ToString, FrmLogin.SystemCon)
+                ' Saving replaces the voucher in one transaction: every line with this 顺序号 is
+                ' deleted, then the current grid lines are inserted again under the same 顺序号.
+                Tran = FrmLogin.SystemCon.BeginTransaction()
+                Cmd = New OleDb.OleDbCommand("DELETE * FROM 记账凭证 WHERE 顺序号=" & NoID.ToString, FrmLogin.SystemCon, Tran)
                 Cmd.ExecuteNonQuery()
                 ' The next voucher number is computed after the old lines are deleted, so this
                 ' voucher's own number is not counted in the maximum.
-                Dim No As Short = (CheckMax(Format(日期.Value, "yyyy.MM"), 凭证字.Text) + 1)
+                Dim No As Short = (CheckMax(Format(日期.Value, "yyyy.MM"), 凭证字.Text, Tran) + 1)
                 Dim Money1, Money2 As Double
                 Dim I As Short
                 For I = 0 To 行数 - 1
@@ -119,11 +121,12 @@ Partial Public Class Frm财务处理_记账凭证
                     End If
                     ' The account display is expected as code, space, name; only the text before
                     ' the first space is stored. Text with no space makes Substring throw, and the
-                    ' catch reports it. Empty settlement date becomes Null, and empty quantity or
-                    ' price becomes '0'.
-                    Cmd = New OleDb.OleDbCommand("INSERT INTO 记账凭证(顺序号,会计期间, 附件数, 日期, 凭证字, 凭证号,制单人,摘要,科目代码,借方金额,贷方金额,结算方式,结算号,结算日期,数量,单价,系统模块,业务描述,序号ID) VALUES ('" & NoID.ToString & "','" & Format(日期.Value, "yyyy.MM") & "','" & 附单据.Value & "','" & 日期.Value & "','" & Replace(凭证字.Text, "'", "''") & "','" & 凭证号.Value.ToString & "','" & Replace(FrmMdi.操作员.Text, "'", "''") & "','" & Replace(CStr(C1FlexGrid1.Item(I, 0)), "'", "''") & "','" & Replace(C1FlexGrid1.GetDataDisplay(I, 1).Substring(0, C1FlexGrid1.GetDataDisplay(I, 1).IndexOf(" ")), "'", "''") & "','" & Money1 & "','" & Money2 & "','" & Replace(C1FlexGrid1.GetDataDisplay(I, C1FlexGrid1.Cols.IndexOf("结算方式")), "'", "''") & "','" & Replace(C1FlexGrid1.GetDataDisplay(I, C1FlexGrid1.Cols.IndexOf("结算号")), "'", "''") & "'," & QuotedOr(C1FlexGrid1.GetDataDisplay(I, C1FlexGrid1.Cols.IndexOf("结算日期")), "Null") & "," & QuotedOr(C1FlexGrid1.GetDataDisplay(I, C1FlexGrid1.Cols.IndexOf("数量")), "'0'") & "," & QuotedOr(C1FlexGrid1.GetDataDisplay(I, C1FlexGrid1.Cols.IndexOf("单价")), "'0'") & ",'" & Replace(Sys, "'", "''") & "','" & Replace(Rpt, "'", "''") & "','" & ItemID.ToString & "')", FrmLogin.SystemCon)
+                    ' catch rolls the voucher back and reports it. Empty settlement date becomes
+                    ' Null, and empty quantity or price becomes '0'.
+                    Cmd = New OleDb.OleDbCommand("INSERT INTO 记账凭证(顺序号,会计期间, 附件数, 日期, 凭证字, 凭证号,制单人,摘要,科目代码,借方金额,贷方金额,结算方式,结算号,结算日期,数量,单价,系统模块,业务描述,序号ID) VALUES ('" & NoID.ToString & "','" & Format(日期.Value, "yyyy.MM") & "','" & 附单据.Value & "','" & 日期.Value & "','" & Replace(凭证字.Text, "'", "''") & "','" & 凭证号.Value.ToString & "','" & Replace(FrmMdi.操作员.Text, "'", "''") & "','" & Replace(CStr(C1FlexGrid1.Item(I, 0)), "'", "''") & "','" & Replace(C1FlexGrid1.GetDataDisplay(I, 1).Substring(0, C1FlexGrid1.GetDataDisplay(I, 1).IndexOf(" ")), "'", "''") & "','" & Money1 & "','" & Money2 & "','" & Replace(C1FlexGrid1.GetDataDisplay(I, C1FlexGrid1.Cols.IndexOf("结算方式")), "'", "''") & "','" & Replace(C1FlexGrid1.GetDataDisplay(I, C1FlexGrid1.Cols.IndexOf("结算号")), "'", "''") & "'," & QuotedOr(C1FlexGrid1.GetDataDisplay(I, C1FlexGrid1.Cols.IndexOf("结算日期")), "Null") & "," & QuotedOr(C1FlexGrid1.GetDataDisplay(I, C1FlexGrid1.Cols.IndexOf("数量")), "'0'") & "," & QuotedOr(C1FlexGrid1.GetDataDisplay(I, C1FlexGrid1.Cols.IndexOf("单价")), "'0'") & ",'" & Replace(Sys, "'", "''") & "','" & Replace(Rpt, "'", "''") & "','" & ItemID.ToString & "')", FrmLogin.SystemCon, Tran)
                     Cmd.ExecuteNonQuery()
                 Next
+                Tran.Commit()
                 If Not CellDoubleClick Then
                     Cmd = New OleDb.OleDbCommand("SELECT 保存后立即新增 FROM 账套设置", FrmLogin.SystemCon)
                     If Cmd.ExecuteScalar = True Then
@@ -142,6 +145,9 @@ Partial Public Class Frm财务处理_记账凭证
                 DlgResult = False
             End If
         Catch ex As Exception
+            If Tran IsNot Nothing AndAlso Tran.Connection IsNot Nothing Then
+                Tran.Rollback()
+            End If
             MsgBox(ex.Message)
         End Try
     End Sub

@@ -143,10 +143,11 @@ Partial Public Class Frm财务处理_记账凭证
             MsgBox(ex.Message)
         End Try
     End Sub
-    Private Function CheckMax(ByVal D As String, ByVal P As String) As Short
+    Private Function CheckMax(ByVal D As String, ByVal P As String, Optional ByVal T As OleDbTransaction = Nothing) As Short
         Try
-            ' D is concatenated into the SQL, so it must be a numeric literal.
-            Cmd = New OleDbCommand("SELECT MAX(凭证号) FROM 记账凭证 WHERE 会计期间=" & D & " AND 凭证字=?", FrmLogin.SystemCon)
+            ' D is concatenated into the SQL, so it must be a numeric literal. T is the save's
+            ' open transaction, if any.
+            Cmd = New OleDbCommand("SELECT MAX(凭证号) FROM 记账凭证 WHERE 会计期间=" & D & " AND 凭证字=?", FrmLogin.SystemCon, T)
             Cmd.Parameters.AddWithValue("@凭证字", P)
             ' When there are no vouchers, MAX is NULL and the result stays 0.
             If Not IsDBNull(Cmd.ExecuteScalar) Then

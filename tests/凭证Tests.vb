@@ -300,4 +300,25 @@ Public Class 凭证Tests
                     Assert.Equal(123.45, CDbl(查("SELECT SUM(贷方金额) FROM 记账凭证 WHERE 科目代码='6001'")))
                 End Sub)
     End Sub
+
+    '从序时簿打开一张凭证，第二行的科目只录了代码就保存：保存不成，原来的两行都还在
+    <Fact>
+    Public Sub 修改凭证保存失败_原凭证不丢()
+        界面.运行(Sub()
+                    准备()
+                    凭证(1, 100)
+                    Dim F = 序时簿()
+                    选(F, 1)
+                    当出现(Of Frm财务处理_记账凭证)(Sub(v)
+                                                        v.C1FlexGrid1(1, 1) = "6001"
+                                                        v.保存.PerformClick()
+                                                        v.Close()
+                                                    End Sub)
+                    GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F.C1FlexGrid1, {EventArgs.Empty})
+                    F.Close()
+                    Assert.Equal(1, 界面.消息.Count)
+                    Assert.Equal(2, CInt(查("SELECT COUNT(*) FROM 记账凭证 WHERE 顺序号=1")))
+                    Assert.Equal(100.0, CDbl(查("SELECT SUM(贷方金额) FROM 记账凭证 WHERE 科目代码='6001'")))
+                End Sub)
+    End Sub
 End Class
