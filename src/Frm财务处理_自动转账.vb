@@ -13,13 +13,14 @@ Public Class Frm财务处理_自动转账
             Dim Year As String = Format(CDate(FrmMdi.当前期间.Text), "yyyy")
             Dim 月1 As String = Format(CDate(FrmMdi.当前期间.Text), "MM")
             Dim 月2 As String = Format(CDate(FrmMdi.当前期间.Text), "MM")
+            Dim 年差 As Integer = 0 '负的期间跨过年初时，年度随之往前推
             For Each sibStr As String In S.Split(",")
                 Select Case F1
                     Case 0
                         Select Case sibStr
                             Case Is < 0
                                 Dim myDate As Date = CDate(Year & "-" & 月1)
-                                Year = Format(myDate.AddMonths(sibStr), "yyyy")
+                                Year = Format(myDate.AddYears(sibStr), "yyyy")
                             Case Is > 0
                                 Year = Format(CDate(sibStr & "-" & 月1), "yyyy")
                         End Select
@@ -28,6 +29,7 @@ Public Class Frm财务处理_自动转账
                             Case Is < 0
                                 Dim myDate As Date = CDate(Year & "-" & 月1)
                                 月1 = Format(myDate.AddMonths(sibStr), "MM")
+                                年差 = myDate.AddMonths(sibStr).Year - myDate.Year
                             Case Is > 0
                                 月1 = Format(CDate(Year & "-" & sibStr), "MM")
                         End Select
@@ -36,6 +38,7 @@ Public Class Frm财务处理_自动转账
                             Case Is < 0
                                 Dim myDate As Date = CDate(Year & "-" & 月2)
                                 月2 = Format(myDate.AddMonths(sibStr), "MM")
+                                年差 = myDate.AddMonths(sibStr).Year - myDate.Year
                             Case Is > 0
                                 月2 = Format(CDate(Year & "-" & sibStr), "MM")
                         End Select
@@ -47,6 +50,7 @@ Public Class Frm财务处理_自动转账
                 End Select
                 F1 += 1
             Next
+            Year = CStr(CInt(Year) + 年差)
             N = SqlText(N)
             F = SqlText(F)
             '数据提取

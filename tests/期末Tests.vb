@@ -104,6 +104,29 @@ Public Class 期末Tests
                 End Sub)
     End Sub
 
+    '上年的凭证：2023年03月 10、2023年12月 20；取数公式的负年度按年、负期间跨年时连年度一起往前推
+    <Fact>
+    Public Sub 自动转账_负的年度和期间取上年的数()
+        界面.运行(Sub()
+                    准备()
+                    查("UPDATE 账套设置 SET 启用期间='2023年01月'")
+                    凭证(1, "6602", "1001", 300, True)
+                    For Each 行 In {New Object() {2023.03, 10}, New Object() {2023.12, 20}}
+                        查("INSERT INTO 记账凭证(顺序号,会计期间,日期,凭证字,凭证号,摘要,科目代码,借方金额,贷方金额,制单人,过账标志) VALUES (9,?,#2023-01-01#,'转',9,'上年','6602',?,0,'系统管理员',TRUE)", 行(0), 行(1))
+                    Next
+                    查("INSERT INTO 自动转账(名称,凭证字,选中) VALUES ('上年','转',-1)")
+                    For Each 行 In {New Object() {"6602", "借", "-1,0,0,JF"}, New Object() {"1001", "贷", "0,-3,-3,JF"}, New Object() {"4103", "贷", "0,0,-3,Y"}, New Object() {"6001", "贷", "0,-3,0,C"}}
+                        查("INSERT INTO 自动转账明细(序号ID,摘要,科目代码,借贷,取数公式) VALUES (1,'上年',?,?,?)", 行(0), 行(1), "ACCT(""" & 行(2) & ",6602:6602"")")
+                    Next
+                    界面.当出现(Of Frm财务处理_自动转账)(Sub(f) 稍后(f, Sub()
+                                                                      f.BtnRun.PerformClick()
+                                                                      f.Close()
+                                                                  End Sub))
+                    点击("自动转账")
+                    Assert.Equal("10|20|30|10", String.Join("|", {"6602", "1001", "4103", "6001"}.Select(Function(k) CDbl(查("SELECT 借方金额+贷方金额 FROM 记账凭证 WHERE 业务描述='自动转账' AND 科目代码=?", k)))))
+                End Sub)
+    End Sub
+
     <Fact>
     Public Sub 结转损益_损益科目余额转入本年利润()
         界面.运行(Sub()
