@@ -179,6 +179,7 @@ Partial Class Frm财务处理_凭证汇总
         '起始凭证号
         '
         Me.起始凭证号.Enabled = False
+        Me.起始凭证号.Maximum = New Decimal(New Integer() {50000, 0, 0, 0})
         Me.起始凭证号.Location = New System.Drawing.Point(98, 98)
         Me.起始凭证号.Name = "起始凭证号"
         Me.起始凭证号.Size = New System.Drawing.Size(109, 21)
@@ -187,6 +188,7 @@ Partial Class Frm财务处理_凭证汇总
         '终止凭证号
         '
         Me.终止凭证号.Enabled = False
+        Me.终止凭证号.Maximum = New Decimal(New Integer() {50000, 0, 0, 0})
         Me.终止凭证号.Location = New System.Drawing.Point(242, 98)
         Me.终止凭证号.Name = "终止凭证号"
         Me.终止凭证号.Size = New System.Drawing.Size(109, 21)

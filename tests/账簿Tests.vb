@@ -164,6 +164,24 @@ Public Class 账簿Tests
                 End Sub)
     End Sub
 
+    '选一个凭证字：凭证号过了 100 也照样汇总
+    <Fact>
+    Public Sub 凭证汇总表_按凭证字汇总_凭证号过百()
+        界面.运行(Sub()
+                    准备()
+                    凭证(5, "2024-03-08", "收", 101, "1001", "6001", 70, 0)
+                    当出现(Of Frm财务处理_凭证汇总)(Sub(d)
+                                                     d.起始日期.Value = New Date(2024, 3, 1)
+                                                     d.终止日期.Value = New Date(2024, 3, 31)
+                                                     d.凭证字.Text = "收"
+                                                     d.BtnOK.PerformClick()
+                                                 End Sub)
+                    Dim F = 报表("凭证汇总表")
+                    Assert.Equal(New String() {}, 界面.消息.ToArray)
+                    Assert.Equal({"1001|库存现金|70.00|", "6001|主营业务收入||70.00", "|合计|70.00|70.00"}, 各行(F, "科目代码", "科目名称", "借方金额", "贷方金额"))
+                End Sub)
+    End Sub
+
     <Fact>
     Public Sub 科目日报表_上日本日余额()
         界面.运行(Sub()
