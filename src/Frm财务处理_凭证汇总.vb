@@ -28,6 +28,8 @@ Public Class Frm财务处理_凭证汇总
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If Myreader IsNot Nothing AndAlso Not Myreader.IsClosed Then Myreader.Close()
         End Try
     End Sub
     ''' <summary>
@@ -63,6 +65,9 @@ Public Class Frm财务处理_凭证汇总
             凭证字.SelectedIndex = 0
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            ' Closing the reader frees the shared connection for later commands.
+            If Myreader IsNot Nothing AndAlso Not Myreader.IsClosed Then Myreader.Close()
         End Try
     End Sub
 End Class
