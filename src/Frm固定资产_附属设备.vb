@@ -41,8 +41,12 @@ Public Class Frm固定资产_附属设备
     End Sub
 
     Private Sub BtnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click
+        ' The old rows are deleted and the grid rows written in one transaction, so an empty
+        ' required cell or a failed insert leaves the stored rows as they were.
+        Dim Tran As OleDbTransaction = Nothing
         Try
-            Cmd = New OleDbCommand("DELETE * FROM 附属设备 WHERE 资产编码=?", FrmLogin.SystemCon)
+            Tran = FrmLogin.SystemCon.BeginTransaction()
+            Cmd = New OleDbCommand("DELETE * FROM 附属设备 WHERE 资产编码=?", FrmLogin.SystemCon, Tran)
             Cmd.Parameters.AddWithValue("@资产编码", ZCPM)
             Cmd.ExecuteNonQuery()
             Dim I As Int16
@@ -67,7 +71,7 @@ Public Class Frm固定资产_附属设备
                     MsgBox("第" & I.ToString & "行存放地点不能为空！", MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
-                Cmd = New OleDbCommand("INSERT INTO 附属设备(资产编码,设备编码,设备名称,登记日期,规格型号,计量单位,数量,金额,存放地点,备注) VALUES (?,?,?,?,?,?,?,?,?,?)", FrmLogin.SystemCon)
+                Cmd = New OleDbCommand("INSERT INTO 附属设备(资产编码,设备编码,设备名称,登记日期,规格型号,计量单位,数量,金额,存放地点,备注) VALUES (?,?,?,?,?,?,?,?,?,?)", FrmLogin.SystemCon, Tran)
                 Cmd.Parameters.AddWithValue("@资产编码", ZCPM)
                 Dim J As Integer
                 ' OleDb binds ? placeholders by position, not name, so ZCPM must be added first
@@ -78,9 +82,12 @@ Public Class Frm固定资产_附属设备
                 Next
                 Cmd.ExecuteNonQuery()
             Next
+            Tran.Commit()
             Me.DialogResult = Windows.Forms.DialogResult.OK
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If Tran IsNot Nothing AndAlso Tran.Connection IsNot Nothing Then Tran.Rollback()
         End Try
     End Sub
 

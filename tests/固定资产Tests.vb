@@ -174,6 +174,34 @@ Public Class 固定资产Tests
                 End Sub)
     End Sub
 
+    '附属设备有一行缺必填项时确定：提示并保留原有的附属设备；补上后确定即存入
+    <Fact>
+    Public Sub 附属设备_必填项为空时不丢原有行()
+        界面.运行(Sub()
+                    准备()
+                    卡片("BG0001", 6000, "平均年限法", 60)
+                    查("INSERT INTO 附属设备(资产编码,设备编码,设备名称,计量单位,数量,存放地点) VALUES ('BG0001','SB01','显示器','台',1,'存放地点甲')")
+                    点击("固定资产增加")
+                    管理.C1FlexGrid1.Row = 1
+                    Dim 存下 As Object = Nothing
+                    界面.当出现(Of Frm固定资产_附属设备)(Sub(f)
+                                                                      f.C1FlexGrid1(1, 1) = ""
+                                                                      f.BtnOK.PerformClick()
+                                                                      存下 = 查("SELECT 设备名称 FROM 附属设备 WHERE 资产编码='BG0001' AND 设备编码='SB01'")
+                                                                      f.C1FlexGrid1(1, 1) = "键盘"
+                                                                      f.BtnOK.PerformClick()
+                                                                  End Sub)
+                    界面.当出现(Of Frm固定资产_固定资产卡片)(Sub(f)
+                                                                         f.附属设备.PerformClick()
+                                                                         f.Close()
+                                                                     End Sub)
+                    GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(管理.C1FlexGrid1, New Object() {EventArgs.Empty})
+                    Assert.Equal({"第1行设备名称不能为空！"}, 界面.消息)
+                    Assert.Equal("显示器", 存下)
+                    Assert.Equal("键盘", 查("SELECT 设备名称 FROM 附属设备 WHERE 资产编码='BG0001' AND 设备编码='SB01'"))
+                End Sub)
+    End Sub
+
     '变动后的新卡片从当时的累计折旧接着计提，先前的折旧不再计入第二次
     <Fact>
     Public Sub 变动卡片_其后计提不重复计算已提折旧()
