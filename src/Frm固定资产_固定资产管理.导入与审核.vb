@@ -52,8 +52,8 @@ Partial Public Class Frm固定资产_固定资产管理
                 For i = frm.起始行.Value To frm.终止行.Value
                     ' Row 0 of the mapping grid is its header.
                     For j = 1 To frm.C1FlexGrid1.Rows.Count - 1
-                        ' 未对应工作表列的项目不作基础资料检查
-                        If frm.Flex.Cols.IndexOf(CStr(frm.C1FlexGrid1.Rows(j).Item("工作表列名"))) <> -1 Then
+                        ' 未对应工作表列的项目和空单元格不作基础资料检查（导入时取表的默认值）
+                        If frm.Flex.Cols.IndexOf(CStr(frm.C1FlexGrid1.Rows(j).Item("工作表列名"))) <> -1 AndAlso Not IsNothing(frm.Flex.Rows(i).Item(frm.C1FlexGrid1.Rows(j).Item("工作表列名"))) Then
                         Select Case frm.C1FlexGrid1.Rows(j).Item("表格列名")
                             Case "资产类别", "变动方式", "经济用途", "计量单位", "存放地点", "折旧方法", "增加方式"
                                 ' The table name comes from the column caption. 增加方式 values are

@@ -401,6 +401,8 @@ Public Class 固定资产Tests
                                 R.CreateCell(J).SetCellValue(列(J))
                             ElseIf 列(J) = "资产编码" Then
                                 R.CreateCell(J).SetCellValue("DR0" & I)
+                            ElseIf 列(J) = "经济用途" And I = 2 Then
+                                '空的基础资料单元格取表的默认值
                             ElseIf 列(J) = "原值" Or 列(J) = "预计使用期数" Or 列(J) = "数量" Then
                                 R.CreateCell(J).SetCellValue(If(列(J) = "原值", 1000.0 * I, If(列(J) = "数量", 1.0, 60.0)))
                             ElseIf 列(J) = "入账日期" Or 列(J) = "开始使用日期" Then
@@ -423,6 +425,7 @@ Public Class 固定资产Tests
                     Assert.Equal(3, 管理.C1FlexGrid1.Rows.Count)
                     Assert.Equal(2, CInt(查("SELECT COUNT(*) FROM 固定资产 WHERE 备注='新增' AND 会计期间=2024.03 AND 使用部门='01' AND 固定资产科目='1601' AND 审核人=''")))
                     Assert.Equal(2000.0, CDbl(查("SELECT 原值 FROM 固定资产 WHERE 资产编码='DR02'")))
+                    Assert.Equal("", 查("SELECT 经济用途 FROM 固定资产 WHERE 资产编码='DR02'"))
                 End Sub)
     End Sub
 
