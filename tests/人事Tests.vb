@@ -217,29 +217,12 @@ Public Class 人事Tests
                 End Sub)
     End Sub
 
-    <Fact> Sub 过滤姓名含比较词的职员()
-        界面.运行(Sub()
-                    点工资菜单("职员")
-                    新增职员("001", "王小于")
-                    新增职员("002", "李四")
-                    出现后(Of Frm公共_过滤)(Sub(f)
-                                              f.TableLayoutPanel1.GetControlFromPosition(1, 0).Text = "职员姓名"
-                                              CType(f.TableLayoutPanel1.GetControlFromPosition(2, 0), ComboBox).SelectedIndex = 0
-                                              f.TableLayoutPanel1.GetControlFromPosition(3, 0).Text = "王小于"
-                                              f.BtnOK.PerformClick()
-                                          End Sub)
-                    窗体.Frm工资管理_人事档案.过滤.PerformClick()
-                    Dim G = 窗体.Frm工资管理_人事档案.C1FlexGrid1
-                    Assert.Equal(2, G.Rows.Count)
-                    Assert.Equal("王小于", G(1, "职员姓名"))
-                End Sub)
-    End Sub
-
-    <Fact> Sub 过滤首行清空时次行用或()
+    '首行的值清空、次行 或 职员姓名 等于 王小于（姓名含比较词）：只列出王小于
+    <Fact> Sub 过滤首行清空时次行用或且值含比较词()
         界面.运行(Sub()
                     点工资菜单("职员")
                     新增职员("001", "张三")
-                    新增职员("002", "李四")
+                    新增职员("002", "王小于")
                     出现后(Of Frm公共_过滤)(Sub(f)
                                               Dim T = f.TableLayoutPanel1
                                               T.GetControlFromPosition(1, 0).Text = "职员姓名"
@@ -248,14 +231,14 @@ Public Class 人事Tests
                                               CType(T.GetControlFromPosition(0, 1), ComboBox).SelectedIndex = 1
                                               T.GetControlFromPosition(1, 1).Text = "职员姓名"
                                               CType(T.GetControlFromPosition(2, 1), ComboBox).SelectedIndex = 0
-                                              T.GetControlFromPosition(3, 1).Text = "李四"
+                                              T.GetControlFromPosition(3, 1).Text = "王小于"
                                               T.GetControlFromPosition(3, 0).Text = ""
                                               f.BtnOK.PerformClick()
                                           End Sub)
                     窗体.Frm工资管理_人事档案.过滤.PerformClick()
                     Dim G = 窗体.Frm工资管理_人事档案.C1FlexGrid1
                     Assert.Equal(2, G.Rows.Count)
-                    Assert.Equal("李四", G(1, "职员姓名"))
+                    Assert.Equal("王小于", G(1, "职员姓名"))
                 End Sub)
     End Sub
 
