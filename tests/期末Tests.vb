@@ -104,6 +104,26 @@ Public Class 期末Tests
                 End Sub)
     End Sub
 
+    '取数公式的科目范围里没有科目：只报错，不生成凭证，前面已算好的分录也不留
+    <Fact>
+    Public Sub 自动转账_取数出错时不生成凭证()
+        界面.运行(Sub()
+                    准备()
+                    查("INSERT INTO 自动转账(名称,凭证字,选中) VALUES ('预提','转',-1)")
+                    For Each 行 In {New Object() {"6602", "借", "100"}, New Object() {"1001", "贷", "ACCT(""0,0,0,Y,9999:9999"")"}}
+                        查("INSERT INTO 自动转账明细(序号ID,摘要,科目代码,借贷,取数公式) VALUES (1,'预提',?,?,?)", 行(0), 行(1), 行(2))
+                    Next
+                    界面.当出现(Of Frm财务处理_自动转账)(Sub(f) 稍后(f, Sub()
+                                                                      f.BtnRun.PerformClick()
+                                                                      f.Close()
+                                                                  End Sub))
+                    点击("自动转账")
+                    Assert.Single(界面.消息)
+                    Assert.Equal(0, CInt(查("SELECT COUNT(*) FROM 记账凭证")))
+                    Assert.Equal(0, CInt(查("SELECT COUNT(*) FROM 自动凭证")))
+                End Sub)
+    End Sub
+
     '上年的凭证：2023年03月 10、2023年12月 20；取数公式的负年度按年、负期间跨年时连年度一起往前推
     <Fact>
     Public Sub 自动转账_负的年度和期间取上年的数()
