@@ -26,6 +26,19 @@ Public Class 期末Tests
         Return CDbl(查("SELECT SUM(借方金额)-SUM(贷方金额) FROM 记账凭证 WHERE 科目代码=?", 科目))
     End Function
 
+    '选中的模板 1（分录：科目代码、借贷、取数公式），在自动转账窗口里生成凭证
+    Private Sub 生成凭证(ByVal 分录 As IEnumerable(Of Object()))
+        查("INSERT INTO 自动转账(名称,凭证字,选中) VALUES ('预提','转',-1)")
+        For Each 行 In 分录
+            查("INSERT INTO 自动转账明细(序号ID,摘要,科目代码,借贷,取数公式) VALUES (1,'预提',?,?,?)", 行(0), 行(1), 行(2))
+        Next
+        界面.当出现(Of Frm财务处理_自动转账)(Sub(f) 稍后(f, Sub()
+                                                          f.BtnRun.PerformClick()
+                                                          f.Close()
+                                                      End Sub))
+        点击("自动转账")
+    End Sub
+
     <Fact>
     Public Sub 自动转账_新增模板后生成一张平衡的凭证()
         界面.运行(Sub()
@@ -89,15 +102,7 @@ Public Class 期末Tests
     Public Sub 自动转账_没有凭证和发生额时照样生成()
         界面.运行(Sub()
                     准备()
-                    查("INSERT INTO 自动转账(名称,凭证字,选中) VALUES ('预提','转',-1)")
-                    For Each 行 In {New Object() {"6602", "借", "ACCT(""0,0,0,JF,6602:6602"")+100"}, New Object() {"1001", "贷", "100"}}
-                        查("INSERT INTO 自动转账明细(序号ID,摘要,科目代码,借贷,取数公式) VALUES (1,'预提',?,?,?)", 行(0), 行(1), 行(2))
-                    Next
-                    界面.当出现(Of Frm财务处理_自动转账)(Sub(f) 稍后(f, Sub()
-                                                                      f.BtnRun.PerformClick()
-                                                                      f.Close()
-                                                                  End Sub))
-                    点击("自动转账")
+                    生成凭证({New Object() {"6602", "借", "ACCT(""0,0,0,JF,6602:6602"")+100"}, New Object() {"1001", "贷", "100"}})
                     Assert.Equal({"生成一张凭证字号为""转-1""的转账凭证！" & vbCrLf}, 界面.消息)
                     Assert.Equal(100.0, 余额("6602"))
                     Assert.Equal(-100.0, 余额("1001"))
@@ -109,15 +114,7 @@ Public Class 期末Tests
     Public Sub 自动转账_取数出错时不生成凭证()
         界面.运行(Sub()
                     准备()
-                    查("INSERT INTO 自动转账(名称,凭证字,选中) VALUES ('预提','转',-1)")
-                    For Each 行 In {New Object() {"6602", "借", "100"}, New Object() {"1001", "贷", "ACCT(""0,0,0,Y,9999:9999"")"}}
-                        查("INSERT INTO 自动转账明细(序号ID,摘要,科目代码,借贷,取数公式) VALUES (1,'预提',?,?,?)", 行(0), 行(1), 行(2))
-                    Next
-                    界面.当出现(Of Frm财务处理_自动转账)(Sub(f) 稍后(f, Sub()
-                                                                      f.BtnRun.PerformClick()
-                                                                      f.Close()
-                                                                  End Sub))
-                    点击("自动转账")
+                    生成凭证({New Object() {"6602", "借", "100"}, New Object() {"1001", "贷", "ACCT(""0,0,0,Y,9999:9999"")"}})
                     Assert.Single(界面.消息)
                     Assert.Equal(0, CInt(查("SELECT COUNT(*) FROM 记账凭证")))
                     Assert.Equal(0, CInt(查("SELECT COUNT(*) FROM 自动凭证")))
@@ -134,15 +131,7 @@ Public Class 期末Tests
                     For Each 行 In {New Object() {2023.03, 10}, New Object() {2023.12, 20}}
                         查("INSERT INTO 记账凭证(顺序号,会计期间,日期,凭证字,凭证号,摘要,科目代码,借方金额,贷方金额,制单人,过账标志) VALUES (9,?,#2023-01-01#,'转',9,'上年','6602',?,0,'系统管理员',TRUE)", 行(0), 行(1))
                     Next
-                    查("INSERT INTO 自动转账(名称,凭证字,选中) VALUES ('上年','转',-1)")
-                    For Each 行 In {New Object() {"6602", "借", "-1,0,0,JF"}, New Object() {"1001", "贷", "0,-3,-3,JF"}, New Object() {"4103", "贷", "0,0,-3,Y"}, New Object() {"6001", "贷", "0,-3,0,C"}}
-                        查("INSERT INTO 自动转账明细(序号ID,摘要,科目代码,借贷,取数公式) VALUES (1,'上年',?,?,?)", 行(0), 行(1), "ACCT(""" & 行(2) & ",6602:6602"")")
-                    Next
-                    界面.当出现(Of Frm财务处理_自动转账)(Sub(f) 稍后(f, Sub()
-                                                                      f.BtnRun.PerformClick()
-                                                                      f.Close()
-                                                                  End Sub))
-                    点击("自动转账")
+                    生成凭证({New Object() {"6602", "借", "-1,0,0,JF"}, New Object() {"1001", "贷", "0,-3,-3,JF"}, New Object() {"4103", "贷", "0,0,-3,Y"}, New Object() {"6001", "贷", "0,-3,0,C"}}.Select(Function(行) New Object() {行(0), 行(1), "ACCT(""" & 行(2) & ",6602:6602"")"}))
                     Assert.Equal("10|20|30|10", String.Join("|", {"6602", "1001", "4103", "6001"}.Select(Function(k) CDbl(查("SELECT 借方金额+贷方金额 FROM 记账凭证 WHERE 业务描述='自动转账' AND 科目代码=?", k)))))
                 End Sub)
     End Sub
