@@ -126,7 +126,7 @@ Public Class Frm财务处理_自动转账
             End Select
             ACCT = Format(ACCT, "F2")
         Catch ex As Exception
-            Throw '取不到数时由调用者报错，不按 0 生成凭证
+            Throw '取不到数时交给调用者报错，不当作 0（自动转账不生成这张凭证，报表单元格不取 0）
         End Try
     End Function
     Private Sub BtnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnAdd.Click
